@@ -1,0 +1,4 @@
+Partial Class frmConfiguration
+    Inherits System.Windows.Forms.Form
+
+End Class

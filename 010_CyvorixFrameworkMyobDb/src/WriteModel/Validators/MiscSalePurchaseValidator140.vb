@@ -1,0 +1,40 @@
+Namespace WriteModel.Validators
+''' <summary>
+''' Accepts only miscellaneous sale and purchase records. It adds no field checks of its own, so the
+''' result and message come from CardRecordOnTransactionValidator140.
+''' </summary>
+<System.Runtime.InteropServices.ComVisible(False)> _
+Public Class MiscSalePurchaseValidator140
+    Implements IMyobRecordValidator
+    Private _ErrorDescription As String
+    Private _ValidTables As String() = {"Import_Miscellaneous_Sales", "Import_Miscellaneous_Purchases"}
+
+    Public ReadOnly Property ErrorDescription() As String Implements IMyobRecordValidator.ErrorDescription
+        Get
+            Return _ErrorDescription
+        End Get
+    End Property
+    Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+        Dim ValidTable As Boolean = False
+        For Each ValidTableName As String In _ValidTables
+            If value.Table.TableName = ValidTableName Then
+                ValidTable = True
+                Exit For
+            End If
+        Next
+        ' A wrong table is treated as a caller error and throws. ErrorDescription keeps its
+        ' previous value.
+        If ValidTable = False Then
+            Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only " & _
+              "Miscellaneous Sale and Purchase records are allowed for the " & Me.GetType.Name & ".")
+        End If
+        Dim cardRecordValidator As IMyobRecordValidator = _
+            New CardRecordOnTransactionValidator140("CoLastName", "CardID", "RecordID")
+        Dim RetVal As Boolean = cardRecordValidator.IsValidRecord(value)
+        ' This is set on every call that gets past the table check, whether it passes or fails.
+        _ErrorDescription = cardRecordValidator.ErrorDescription
+        Return RetVal
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Public Class MyobSerialLicenseValidatorMulti
+    Inherits LicenseValidatorMulti(Of MyobSerialMulti)
+End Class
