@@ -47,21 +47,9 @@ Public Class ExceptionHandlerHelper
         Dim bitmap As New Bitmap(bounds.Right, bounds.Bottom)
         Dim g As Graphics = Graphics.FromImage(bitmap)
         Try
-            Const SRCCOPY As Integer = &HCC0020
-            ' GetDC(0) returns the whole-screen DC. It must be released with ReleaseDC, and
-            ' the bitmap's HDC must be released before the Graphics is disposed, which is why
-            ' the Try blocks are nested in this order.
-            Dim memHdc As Integer = GetDC(0)
-            Try
-                Dim hdc As IntPtr = g.GetHdc()
-                Try
-                    BitBlt(hdc.ToInt32, 0, 0, bounds.Right, bounds.Bottom, memHdc, 0, 0, SRCCOPY)
-                Finally
-                    g.ReleaseHdc(hdc)
-                End Try
-            Finally
-                ReleaseDC(0, memHdc)
-            End Try
+            ' Copied through GDI+, which Mono's System.Drawing also provides; user32's GetDC does
+            ' not exist there.
+            g.CopyFromScreen(0, 0, 0, 0, New Size(bounds.Right, bounds.Bottom))
         Finally
             g.Dispose()
         End Try
