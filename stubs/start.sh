@@ -4,3 +4,6 @@
 # Source it or run it; the servers keep running in the background.
 stubs="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 bash "$stubs/LicenseServer/start.sh" 8741
+# The MYOB ODBC driver's stand-in (SQLite behind the MYOB driver names) and its sample company file.
+export MYOB_COMPANY_FILE="${MYOB_COMPANY_FILE:-$HOME/.local/share/Cyvorix/MyobSample/Sample.myo}"
+sh "$stubs/MyobOdbc/setup.sh" "$MYOB_COMPANY_FILE"

@@ -42,6 +42,9 @@ Namespace Import
       Public Enum DeleteTypeEnum
          TemporaryTables
          LiveTables
+         BeforeDelete
+         BeforeInsert
+         ClearingTable
       End Enum
 
       Private _DeleteType As DeleteTypeEnum

@@ -130,12 +130,12 @@ Public Class ConsolidationSqlHistoricalRollover
 
         ' A loaded lock file means another user has the company file open. This is checked before
         ' this method opens either file.
-        Dim lockFile As Connection.MyobLockFile = New Connection.MyobLockFile(newFinancialYearFile.MyobCompanyFileConnection)
+        Dim lockFile As Connection.MyobLockFile = New Connection.MyobLockFile(DirectCast(newFinancialYearFile.MyobCompanyFileConnection, Connection.MyobFileConnection))
         lockFile.Load()
         If lockFile.IsLoaded Then _
             Throw New ArgumentException(String.Format("Unable to rollover {0}. This file is currently already open by another user.", newFinancialYearFile.MyobCompanyFileConnection.ConnectionProperties.Name), "newFinancialYearFile")
 
-        lockFile = New Connection.MyobLockFile(priorYearFile.MyobCompanyFileConnection)
+        lockFile = New Connection.MyobLockFile(DirectCast(priorYearFile.MyobCompanyFileConnection, Connection.MyobFileConnection))
         lockFile.Load()
         If lockFile.IsLoaded Then _
             Throw New ArgumentException(String.Format("Unable to rollover {0}. This file is currently already open by another user.", priorYearFile.MyobCompanyFileConnection.ConnectionProperties.Name), "priorYearFile")

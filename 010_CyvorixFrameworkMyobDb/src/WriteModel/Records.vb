@@ -438,6 +438,15 @@ Namespace WriteModel
         End Property
 
         ''' <summary>
+        ''' The name the row converters read columns by.
+        ''' </summary>
+        Public ReadOnly Property Item(ByVal columnName As String) As MyobItem
+            Get
+                Return Me(columnName)
+            End Get
+        End Property
+
+        ''' <summary>
         ''' Int16 and Int32 indexes are both accepted, and a Nothing index fails at GetType.
         ''' </summary>
         Default Public ReadOnly Property Column(ByVal idx As Object) As MyobItem
@@ -725,7 +734,7 @@ Namespace WriteModel
 
             ' Schemas are compared by reference. A record from a table with an equal but
             ' separately built schema object is still rejected.
-            If rec.Table.TableSchema IsNot _Table.TableSchema Then
+            If rec.Schema IsNot _Schema Then
                 Throw New ArgumentException("The record being inserted must have the same schema as all other records in the collection.")
             End If
     End Sub

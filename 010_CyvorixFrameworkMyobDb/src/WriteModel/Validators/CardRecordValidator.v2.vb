@@ -38,7 +38,7 @@ Namespace WriteModel.Validators
     ''' Throws ArgumentException for a record from a table outside _ValidTables. Otherwise it
     ''' returns False, with ErrorDescription set, only when all three identifying fields are empty.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       Dim isValidTable As Boolean = False
       For Each validTable As String In _ValidTables
 
@@ -95,7 +95,7 @@ Namespace WriteModel.Validators
       End Get
     End Property
 
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       Dim isValidTable As Boolean = False
       For Each validTable As String In _ValidTables
 
@@ -144,7 +144,7 @@ Namespace WriteModel.Validators
       End Get
     End Property
 
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       Dim isValidTable As Boolean = False
       For Each validTable As String In _ValidTables
 
@@ -193,7 +193,7 @@ Namespace WriteModel.Validators
       End Get
     End Property
 
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       Dim isValidTable As Boolean = False
       For Each validTable As String In _ValidTables
 
@@ -242,7 +242,7 @@ Namespace WriteModel.Validators
       End Get
     End Property
 
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       Dim isValidTable As Boolean = False
       For Each validTable As String In _ValidTables
 
@@ -318,7 +318,7 @@ Public Class CardRecordOnTransactionValidator140 : Implements IMyobRecordValidat
     ''' throws ArgumentException instead of returning False, because the validator does not fit that
     ''' table. The checks run in constructor order, so only the first missing column is reported.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       If Not value.Schema.Contains(_CoLastNameColumnName) Then
         Throw New ArgumentException("Unable to validate card record fields on transaction for table '" & value.Table.TableName & "', cannot find CoLastName column '" & _CoLastNameColumnName & "'.")
       End If
@@ -382,7 +382,7 @@ Public Class CardRecordOnTransactionValidator140 : Implements IMyobRecordValidat
     ''' Throws when a configured column is missing from the schema, and returns False only when all
     ''' three columns are present but empty.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       If Not value.Schema.Contains(_CoLastNameColumnName) Then
         Throw New ArgumentException("Unable to validate card record fields on transaction for table '" & value.Table.TableName & "', cannot find CoLastName column '" & _CoLastNameColumnName & "'.")
       End If
@@ -440,7 +440,7 @@ Public Class CardRecordOnTransactionValidator125 : Implements IMyobRecordValidat
     ''' Throws when a configured column is missing from the schema, and returns False only when all
     ''' three columns are present but empty.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       If Not value.Schema.Contains(_CoLastNameColumnName) Then
         Throw New ArgumentException("Unable to validate card record fields on transaction for table '" & value.Table.TableName & "', cannot find CoLastName column '" & _CoLastNameColumnName & "'.")
       End If
@@ -499,7 +499,7 @@ Public Class CardRecordOnTransactionValidator124 : Implements IMyobRecordValidat
     ''' Throws when a configured column is missing from the schema, and returns False only when all
     ''' three columns are present but empty.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       If Not value.Schema.Contains(_CoLastNameColumnName) Then
         Throw New ArgumentException("Unable to validate card record fields on transaction for table '" & value.Table.TableName & "', cannot find CoLastName column '" & _CoLastNameColumnName & "'.")
       End If
@@ -565,7 +565,7 @@ Namespace WriteModel.Validators
     ''' Throws when a configured column is missing from the schema, and returns False only when all
     ''' three columns are present but empty.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       If Not value.Schema.Contains(_CoLastNameColumnName) Then
         Throw New ArgumentException("Unable to validate card record fields on transaction for table '" & value.Table.TableName & "', cannot find CoLastName column '" & _CoLastNameColumnName & "'.")
       End If
@@ -627,7 +627,7 @@ Namespace WriteModel.Validators
     ''' Throws when a configured column is missing from the schema, and returns False only when all
     ''' three columns are present but empty.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       If Not value.Schema.Contains(_CoLastNameColumnName) Then
         Throw New ArgumentException("Unable to validate card record fields on transaction for table '" & value.Table.TableName & "', cannot find CoLastName column '" & _CoLastNameColumnName & "'.")
       End If
@@ -689,7 +689,7 @@ Namespace WriteModel.Validators
     ''' Throws when a configured column is missing from the schema, and returns False only when all
     ''' three columns are present but empty.
     ''' </summary>
-    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
+    Public Function IsValidRecord(ByVal value As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
       If Not value.Schema.Contains(_CoLastNameColumnName) Then
         Throw New ArgumentException("Unable to validate card record fields on transaction for table '" & value.Table.TableName & "', cannot find CoLastName column '" & _CoLastNameColumnName & "'.")
       End If

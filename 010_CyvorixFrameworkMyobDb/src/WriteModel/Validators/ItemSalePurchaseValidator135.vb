@@ -31,14 +31,14 @@ Public Class ItemSalePurchaseValidator135
         End If
         ' Nothing and "" both count as blank. OrElse skips ValueAsString when Value is Nothing. A
         ' value of only spaces passes.
-        If value.Item("ItemNumber").Value Is Nothing OrElse value.Item("ItemNumber").ValueAsString = String.Empty Then
+        If value.Column("ItemNumber").Value Is Nothing OrElse value.Column("ItemNumber").ValueAsString = String.Empty Then
             _ErrorDescription = "The ItemNumber field was blank on a line item. All line items must have an Item Number set."
             Return False
         End If
         ' With no line items this loop does nothing and the card check decides. The first blank
         ' line stops the scan.
         For Each lineItem As MyobRecord In value.LineItems
-            If lineItem.Item("ItemNumber").Value Is Nothing OrElse lineItem.Item("ItemNumber").ValueAsString = String.Empty Then
+            If lineItem.Column("ItemNumber").Value Is Nothing OrElse lineItem.Column("ItemNumber").ValueAsString = String.Empty Then
                 _ErrorDescription = "The ItemNumber field was blank on a line item. All line items must have an Item Number set."
                 Return False
             End If

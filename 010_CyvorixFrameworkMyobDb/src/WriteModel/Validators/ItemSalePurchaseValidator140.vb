@@ -31,14 +31,14 @@ Public Class ItemSalePurchaseValidator140
         End If
         ' Nothing and "" both count as blank. OrElse skips ValueAsString when Value is Nothing.
         ' The header is checked before any line item.
-        If value.Item("ItemNumber").Value Is Nothing OrElse value.Item("ItemNumber").ValueAsString = String.Empty Then
+        If value.Column("ItemNumber").Value Is Nothing OrElse value.Column("ItemNumber").ValueAsString = String.Empty Then
             _ErrorDescription = "The ItemNumber field was blank on a line item. All line items must have an Item Number set."
             Return False
         End If
         ' An empty LineItems collection goes straight to the card check. The first blank line
         ' returns False.
         For Each lineItem As MyobRecord In value.LineItems
-            If lineItem.Item("ItemNumber").Value Is Nothing OrElse lineItem.Item("ItemNumber").ValueAsString = String.Empty Then
+            If lineItem.Column("ItemNumber").Value Is Nothing OrElse lineItem.Column("ItemNumber").ValueAsString = String.Empty Then
                 _ErrorDescription = "The ItemNumber field was blank on a line item. All line items must have an Item Number set."
                 Return False
             End If

@@ -1,0 +1,130 @@
+Imports System.Data.Odbc
+Imports System.IO
+Imports Cyvorix.Framework.MyobDb.Common
+Imports Cyvorix.Framework.MyobDb.Connection
+Imports Cyvorix.Framework.MyobDb.WriteModel
+Imports Xunit
+
+''' <summary>
+''' 010 against the MYOB ODBC stand-in (stubs/MyobOdbc/setup.sh registers the drivers and makes the
+''' sample company file; MYOB_COMPANY_FILE names it when it is not at the default place). Each test
+''' works on its own copy of the sample company file.
+''' </summary>
+Public Class MyobDbTests
+
+    Private Shared Function CopyOfSampleCompany() As String
+        Dim sample As String = Environment.GetEnvironmentVariable("MYOB_COMPANY_FILE")
+        If String.IsNullOrEmpty(sample) Then sample = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), ".local/share/Cyvorix/MyobSample/Sample.myo")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "MyobDbTests-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim company As String = Path.Combine(folder, "Sample.myo")
+        File.Copy(sample, company)
+        File.WriteAllText(Path.Combine(folder, "myobp.exe"), String.Empty)
+        Return company
+    End Function
+
+    Private Shared Function Properties(ByVal company As String, ByVal access As MyobConnectionAccessTypeEnum) As MyobFileConnectionProperties
+        Dim p As New MyobFileConnectionProperties
+        p.Driver = "MYOAU1001"
+        p.AccessType = access
+        p.Username = "Administrator"
+        p.Password = ""
+        p.DatafilePathAndFilename = company
+        p.ApplicationPathAndFilename = Path.Combine(Path.GetDirectoryName(company), "myobp.exe")
+        Return p
+    End Function
+
+    Private Shared Function NewSaleRow(ByVal table As MyobTable, ByVal description As String, ByVal amount As Double) As MyobRecord
+        Dim row As MyobRecord = table.NewRow
+        row.Column("CardID").Value = "ACME"
+        row.Column("InvoiceNumber").Value = "00000200"
+        row.Column("SaleDate").Value = #3/24/2013#
+        row.Column("Description").Value = description
+        row.Column("AccountNumber").Value = 41000
+        row.Column("ExTaxAmount").Value = amount
+        row.Column("GSTAmount").Value = amount / 10
+        row.Column("IncTaxAmount").Value = amount * 1.1
+        row.Column("TaxCode").Value = "GST"
+        row.Column("SaleStatus").Value = MyobSaleStatus.Invoice
+        Return row
+    End Function
+
+    <Fact>
+    Public Sub OpensCompanyFileAndReadsATable()
+        Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Read))
+            conn.Open()
+            Assert.Equal(13.5, conn.SchemaVersion)
+            Assert.Equal("AUS", conn.CountryCode)
+            Dim customers As DataTable = conn.ReadDataTable("SELECT CardIdentification, Name FROM Customers ORDER BY CardIdentification")
+            Assert.Equal(New String() {"ACME", "jdoe"}, customers.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CardIdentification"))).ToArray())
+            conn.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WritesASaleWithItsDetailLineAndReadsItBack()
+        Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Write))
+            conn.Open()
+            Dim table As New MyobTable(MyobSchemaVersionEnum2.Version135, MyobTableEnum.ServiceSales)
+            Dim queue As New MyobWriteQueue
+            Dim heading As MyobRecord = NewSaleRow(table, "Installation", 200.0)
+            heading.IsFirstMultiLineRecord = True
+            queue.AddRecord(heading)
+            Dim detail As MyobRecord = NewSaleRow(table, "Call-out fee", 50.0)
+            detail.FirstMultiLineRecord = heading
+            queue.AddRecord(detail)
+
+            conn.WriteQueue(queue)
+
+            Assert.Equal(0, conn.LastWriteErrors.Count)
+            Assert.Equal(1, conn.LastWriteSuccessful.Count)
+            Dim cmd As New OdbcCommand("SELECT s.TotalLines, s.TotalTax, s.InvoiceDate, c.CardIdentification, (SELECT count(*) FROM SaleLines l WHERE l.SaleID = s.SaleID) AS Lines FROM Sales s INNER JOIN Customers c ON c.CardRecordID = s.CardRecordID WHERE s.InvoiceNumber = ?")
+            cmd.Parameters.AddWithValue("InvoiceNumber", "00000200")
+            Dim sale As DataRow = conn.ReadDataTable(cmd).Rows(0)
+            Assert.Equal(250.0, CDbl(sale("TotalLines")), 6)
+            Assert.Equal(25.0, CDbl(sale("TotalTax")), 6)
+            Assert.Equal(#3/24/2013#, CDate(sale("InvoiceDate")))
+            Assert.Equal("ACME", CStr(sale("CardIdentification")))
+            Assert.Equal(2, CInt(sale("Lines")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RefusesASaleThatBreaksItsValidatorWithTheError()
+        Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Write))
+            conn.Open()
+            Dim table As New MyobTable(MyobSchemaVersionEnum2.Version135, MyobTableEnum.ServiceSales)
+            Dim sale As MyobRecord = NewSaleRow(table, "No customer", 10.0)
+            sale.Column("CardID").Value = Nothing
+            sale.IsFirstMultiLineRecord = True
+            Dim queue As New MyobWriteQueue
+            queue.AddRecord(sale)
+
+            Assert.Throws(Of MyobDataException)(Sub() conn.WriteQueue(queue))
+
+            Assert.Equal(1, conn.LastWriteErrors.Count)
+            Assert.Equal(MyobErrorType.Validation, conn.LastWriteErrors(0).Type)
+            Assert.Contains("All card record fields were empty", conn.LastWriteErrors(0).Description)
+            Assert.Equal(0, conn.ReadScalarInt32("SELECT count(*) FROM Sales WHERE InvoiceNumber = '00000200'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionStringNamesTheDriverAndTheKeysSet()
+        Dim company As String = CopyOfSampleCompany()
+        Dim p As MyobFileConnectionProperties = Properties(company, MyobConnectionAccessTypeEnum.Write)
+        p.Key = "DEVKEY"
+        p.DuplicateInserts = MyobConnectionDuplicateInsertEnum.Reject
+
+        Dim s As String = p.ToConnectionString()
+
+        Assert.StartsWith("Driver={MYOAU1001}; TYPE=MYOB; SQL_LOGIN_TIMEOUT = 90; ", s)
+        For Each part As String In New String() {"UID=Administrator; ", "PWD=; ", "DATABASE=" & company & "; ", "KEY=DEVKEY; ", "ACCESS_TYPE=READ_WRITE; ", "INSERT_TYPE=REJECT; ", "HOST_EXE_PATH="}
+            Assert.Contains(part, s)
+        Next
+        Assert.DoesNotContain("NETWORK_PROTOCOL", s)
+        p.DuplicateInserts = MyobConnectionDuplicateInsertEnum.Delete
+        Assert.Throws(Of MyobConnectionStringException)(Function() p.ToConnectionString())
+    End Sub
+
+End Class
