@@ -7,3 +7,5 @@ bash "$stubs/LicenseServer/start.sh" 8741
 # The MYOB ODBC driver's stand-in (SQLite behind the MYOB driver names) and its sample company file.
 export MYOB_COMPANY_FILE="${MYOB_COMPANY_FILE:-$HOME/.local/share/Cyvorix/MyobSample/Sample.myo}"
 sh "$stubs/MyobOdbc/setup.sh" "$MYOB_COMPANY_FILE"
+# The VelriRen PSA web API's stand-in on 127.0.0.1:8085 (VelriRenSite http://127.0.0.1:8085).
+bash "$stubs/PsaServer/start.sh" 8085

@@ -16,7 +16,7 @@ Public Class ClientToken
         End Get
     End Property
 
-    Public ReadOnly Property ClientToken() As Guid
+    Public ReadOnly Property ClientGuid() As Guid
         Get
             Return _ClientToken
         End Get

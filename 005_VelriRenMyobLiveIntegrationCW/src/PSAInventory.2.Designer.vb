@@ -421,6 +421,10 @@ Partial Public Class PSAInventory
             Me.columnSerialNumbers = MyBase.Columns("SerialNumbers")
             Me.columnLineNumber = MyBase.Columns("LineNumber")
             Me.columnMYOBTax = MyBase.Columns("MYOBTax")
+            Me.columnMYOBExTaxTotal = MyBase.Columns("MYOBExTaxTotal")
+            Me.columnMYOBExTaxPrice = MyBase.Columns("MYOBExTaxPrice")
+            Me.columnMYOBIncTaxTotal = MyBase.Columns("MYOBIncTaxTotal")
+            Me.columnMYOBIncTaxPrice = MyBase.Columns("MYOBIncTaxPrice")
         End Sub
 
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
@@ -517,6 +521,14 @@ Partial Public Class PSAInventory
             MyBase.Columns.Add(Me.columnLineNumber)
             Me.columnMYOBTax = New Global.System.Data.DataColumn("MYOBTax", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMYOBTax)
+            Me.columnMYOBExTaxTotal = New Global.System.Data.DataColumn("MYOBExTaxTotal", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBExTaxTotal)
+            Me.columnMYOBExTaxPrice = New Global.System.Data.DataColumn("MYOBExTaxPrice", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBExTaxPrice)
+            Me.columnMYOBIncTaxTotal = New Global.System.Data.DataColumn("MYOBIncTaxTotal", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBIncTaxTotal)
+            Me.columnMYOBIncTaxPrice = New Global.System.Data.DataColumn("MYOBIncTaxPrice", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBIncTaxPrice)
         End Sub
 
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _

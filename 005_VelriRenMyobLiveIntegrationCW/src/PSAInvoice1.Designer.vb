@@ -411,6 +411,11 @@ Partial Public Class PSAInvoice
             Me.columnSerialNumbers = MyBase.Columns("SerialNumbers")
             Me.columnSerialized = MyBase.Columns("Serialized")
             Me.columnItemTaxable = MyBase.Columns("ItemTaxable")
+            Me.columnMYOBExTaxTotal = MyBase.Columns("MYOBExTaxTotal")
+            Me.columnMYOBExTaxPrice = MyBase.Columns("MYOBExTaxPrice")
+            Me.columnMYOBIncTaxTotal = MyBase.Columns("MYOBIncTaxTotal")
+            Me.columnMYOBIncTaxPrice = MyBase.Columns("MYOBIncTaxPrice")
+            Me.columnMYOBTax = MyBase.Columns("MYOBTax")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -519,6 +524,16 @@ Partial Public Class PSAInvoice
             MyBase.Columns.Add(Me.columnSerialized)
             Me.columnItemTaxable = New Global.System.Data.DataColumn("ItemTaxable", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnItemTaxable)
+            Me.columnMYOBExTaxTotal = New Global.System.Data.DataColumn("MYOBExTaxTotal", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBExTaxTotal)
+            Me.columnMYOBExTaxPrice = New Global.System.Data.DataColumn("MYOBExTaxPrice", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBExTaxPrice)
+            Me.columnMYOBIncTaxTotal = New Global.System.Data.DataColumn("MYOBIncTaxTotal", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBIncTaxTotal)
+            Me.columnMYOBIncTaxPrice = New Global.System.Data.DataColumn("MYOBIncTaxPrice", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBIncTaxPrice)
+            Me.columnMYOBTax = New Global.System.Data.DataColumn("MYOBTax", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMYOBTax)
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

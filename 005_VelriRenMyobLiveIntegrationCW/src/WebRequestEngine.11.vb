@@ -229,7 +229,7 @@ Partial Public Class WebRequestEngine
 
     'NOTE JSON attributes must be all lowercase  [JsonProperty("criteria")] - se I changed all UPPERCASE, .Net familiar get _ prefix on vars
 
-    Public Class _transaction
+    Partial Public Class _transaction
         'Desc:  Required for GL update and Application. 
         ''Ranking: ID= 100, Customer Input and CW no payment = 100, Payment and customer payment = 100
         Property id As String

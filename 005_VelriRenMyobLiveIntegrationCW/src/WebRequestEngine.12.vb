@@ -374,7 +374,7 @@ Partial Public Class WebRequestEngine
     ''' id is a list of strings here, while every other class in this file holds a single string id,
     ''' so copying ids between these types means picking or joining entries.
     ''' </summary>
-    Public Class _expensebilldetail
+    Partial Public Class _expensebilldetail
         Public Property id As List(Of String)
         Public Property documentDate As String
         Public Property glTypeId As String
@@ -398,7 +398,7 @@ Partial Public Class WebRequestEngine
     ''' These properties carry no JsonProperty attributes, so under default Newtonsoft.Json settings
     ''' each name is the JSON key it maps to. Renaming one changes what is read or written.
     ''' </summary>
-    Public Class _expense
+    Partial Public Class _expense
         Public Property id As String
         Public Property documentDate As String
         Public Property documentType As String
@@ -429,7 +429,7 @@ Partial Public Class WebRequestEngine
     ''' Nothing in this class keeps total equal to the sum of the detail totals. detail stays
     ''' Nothing until a list is assigned, so test it before looping.
     ''' </summary>
-    Public Class _ExpenseBills
+    Partial Public Class _ExpenseBills
         Public Property id As String
         Public Property documentDate As String
         Public Property documentType As String
@@ -449,7 +449,7 @@ Partial Public Class WebRequestEngine
     ''' one to an entry in the other. Both lists, and taxLevels, are Nothing until a list is
     ''' assigned.
     ''' </summary>
-    Public Class _purchasetransaction
+    Partial Public Class _purchasetransaction
         Public Property id As String
         Public Property documentDate As String
         Public Property documentNumber As String

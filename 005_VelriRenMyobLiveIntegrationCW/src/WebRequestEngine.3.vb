@@ -5,29 +5,6 @@ Imports System.Xml
 
 Partial Public Class WebRequestEngine
 
-    ''' <summary>
-    ''' Public property to let you use JSON Debugging
-    ''' </summary>
-    ''' <value>jsonDebug</value>
-    ''' <returns>true/false</returns>
-    ''' <remarks></remarks>
-    Public Property JSONDebug() As Boolean
-
-    ''' <summary>
-    ''' Holds log4net for JSON
-    ''' </summary>
-    ''' <value>LoggerWriteXMLData</value>
-    ''' <returns>log4net</returns>
-    ''' <remarks></remarks>
-    Public Property LoggerWriteXMLData() As log4net.ILog
-
-    ''' <summary>
-    ''' Public Property - Is log4net running
-    ''' </summary>
-    ''' <value>log4net</value>
-    ''' <returns>true/false</returns>
-    ''' <remarks></remarks>
-    Public Property IsDebugEnabled() As Boolean
 
 
     ''' <summary>

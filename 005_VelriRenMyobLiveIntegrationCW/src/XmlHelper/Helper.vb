@@ -5,7 +5,7 @@ Namespace XmlHelper
     ''' Shared, stateless helpers for reading GL export XML; every member is Shared, so no instance
     ''' is needed.
     ''' </summary>
-    Public Class Helper
+    Partial Public Class Helper
 
 
 #Region " Public Functions "
