@@ -1,4 +1,4 @@
-Imports VelriRen.MyobIntegration.WebRequests
+Imports VelriRen.MyobLiveIntegration.CW
 Imports Cyvorix.Framework.MyobDb
 
 ''' <summary>
@@ -83,7 +83,7 @@ Public Class Constants
         ''' <summary>
         ''' Maps the configured country and MYOB product version to a schema. Several versions share
         ''' one schema. For example, under AUS, Enterprise6, Premier12 and Accounting18 all map to
-        ''' Version_Aus_16_18.
+        ''' Version124.
         ''' </summary>
         Public Shared ReadOnly Property MyobSchema As Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2
             Get
@@ -97,46 +97,46 @@ Public Class Constants
                     Case "AUS"
                         ' Reading this property also sets the shared default country on MyobTable.
                         ' The country is therefore assigned here only when the schema is read.
-                        WriteModel.MyobTable.DefaultCountry = Cyvorix.Framework.MyobDb.Common.MyobCountryEnum.Aus
+                        WriteModel.MyobTable.DefaultCountry = Cyvorix.Framework.MyobDb.Common.MyobCountryEnum.Australia
 
                         Select Case Helper.Configuration.MYOBVersion
                             Case "Enterprise6"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_16_18
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version124
 
                             Case "Premier12"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_16_18
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version124
 
                             Case "Accounting18"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_16_18
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version124
 
                             Case "Enterprise65"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_18_19_V13
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version125
 
                             Case "Premier125"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_18_19_V13
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version125
 
                             Case "Accounting185"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_18_19_V13
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version125
 
                             Case "Enterprise19"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_19_19_V13
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version135
 
                             Case "Premier19"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_19_19_V13
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version135
 
                             Case "Accounting19"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_19_19_V13
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version135
 
                             Case "Enterprise1913"
-                                ' The "1913" versions select Version_Aus_19_19_2. Only the AUS
+                                ' The "1913" versions select Version140. Only the AUS
                                 ' branch lists them, so under NZ they yield no schema.
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_19_19_2
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version140
 
                             Case "Premier1913"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_19_19_2
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version140
 
                             Case "Accounting1913"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_Aus_19_19_2
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version140
                         End Select
 
                     ' NZ maps fewer versions than AUS. Enterprise65, Premier125, Accounting185 and
@@ -146,22 +146,22 @@ Public Class Constants
 
                         Select Case Helper.Configuration.MYOBVersion
                             Case "Enterprise6"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_NZ_16_18
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version124
 
                             Case "Premier12"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_NZ_16_18
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version124
 
                             Case "Accounting18"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_NZ_16_18
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version124
 
                             Case "Enterprise19"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_NZ_19_19
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version135
 
                             Case "Premier19"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_NZ_19_19
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version135
 
                             Case "Accounting19"
-                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version_NZ_19_19
+                                schema = Cyvorix.Framework.MyobDb.Common.MyobSchemaVersionEnum2.Version135
 
                         End Select
                 End Select
@@ -181,7 +181,7 @@ Public Class Constants
         Public Shared ReadOnly Property ItemSalesTable() As WriteModel.MyobTable
             Get
                 If IsNothing(_ItemSalesTable) Then
-                    _ItemSalesTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.SalesItems)
+                    _ItemSalesTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.ItemSales)
                 End If
                 Return _ItemSalesTable
             End Get
@@ -191,7 +191,7 @@ Public Class Constants
         Public Shared ReadOnly Property ServiceSalesTable() As WriteModel.MyobTable
             Get
                 If IsNothing(_ServiceSalesTable) Then
-                    _ServiceSalesTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.SalesServices)
+                    _ServiceSalesTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.ServiceSales)
                 End If
                 Return _ServiceSalesTable
             End Get
@@ -201,7 +201,7 @@ Public Class Constants
         Public Shared ReadOnly Property ItemPurchasesTable() As WriteModel.MyobTable
             Get
                 If IsNothing(_ItemPurchasesTable) Then
-                    _ItemPurchasesTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.PurchasesItems)
+                    _ItemPurchasesTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.ItemPurchases)
                 End If
                 Return _ItemPurchasesTable
             End Get
@@ -211,7 +211,7 @@ Public Class Constants
         Public Shared ReadOnly Property ServicePurchaseTable() As WriteModel.MyobTable
             Get
                 If IsNothing(_ServicePurchaseTable) Then
-                    _ServicePurchaseTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.PurchasesServices)
+                    _ServicePurchaseTable = New WriteModel.MyobTable(MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.ServicePurchases)
                 End If
                 Return _ServicePurchaseTable
             End Get

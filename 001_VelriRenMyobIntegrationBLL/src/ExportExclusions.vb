@@ -1,4 +1,4 @@
-Imports VelriRen.MyobIntegration.WebRequests
+Imports VelriRen.MyobLiveIntegration.CW
 
 ''' <summary>
 ''' Transactions left out of an export, grouped by kind: invoices, purchases and expenses.

@@ -2,7 +2,7 @@ Imports Cyvorix.Framework.LicenseValidator
 Imports Cyvorix.Framework.MyobDb.Connection
 Imports System.Reflection
 Imports System.Text
-Imports VelriRen.MyobIntegration.WebRequests
+Imports VelriRen.MyobLiveIntegration.CW
 Imports Cyvorix.Framework.Crypto
 Imports log4net
 
@@ -516,17 +516,17 @@ Public Class Helper
         UpdateElement(oNode, oDoc, "CategoryText", oConfiguration.CategoryText, False)
 
         If String.IsNullOrEmpty(oConfiguration.ExportInvoiceAs) Then
-            oConfiguration.ExportInvoiceAs = WebRequests.Enums.InvoiceExportOptions.Delivery.ToString
+            oConfiguration.ExportInvoiceAs = WebRequests.Enums.InvoiceExportOptions.ItemSales.ToString
         End If
         UpdateElement(oNode, oDoc, "ExportInvoiceAs", oConfiguration.ExportInvoiceAs, False)
 
         If String.IsNullOrEmpty(oConfiguration.ExportExpenseAs) Then
-            oConfiguration.ExportExpenseAs = WebRequests.Enums.ExpenseExportOptions.Order.ToString
+            oConfiguration.ExportExpenseAs = WebRequests.Enums.ExpenseExportOptions.ServicePurchases.ToString
         End If
         UpdateElement(oNode, oDoc, "ExportExpenseAs", oConfiguration.ExportExpenseAs, False)
 
         If String.IsNullOrEmpty(oConfiguration.ExportInventoryAS) Then
-            oConfiguration.ExportInventoryAS = WebRequests.Enums.PurchaseExportOptions.NormalOrder.ToString
+            oConfiguration.ExportInventoryAS = WebRequests.Enums.PurchaseExportOptions.ItemPurchases.ToString
         End If
         UpdateElement(oNode, oDoc, "ExportInventoryAS", oConfiguration.ExportInventoryAS, False)
         UpdateElement(oNode, oDoc, "IsIncludeInvoice", oConfiguration.IsIncludeInvoice.ToString, False)
@@ -1097,10 +1097,6 @@ Public Class Helper
         oWebRequestEngine.LoggerWriteXMLData = log4net.LogManager.GetLogger("VelriRen.MyobIntegration.WriteXMLData")
         oWebRequestEngine.LoggerCore.Info("Test VelriRen Connection Start.")
 
-        ' The client token is fetched before the test request and passed to it.
-        Dim clientToken = oWebRequestEngine.GetClientToken(oWebRequestSettings)
-
-
         Dim PublicClientSpecificKey As Boolean = True
         Dim ClientActive As Boolean = True
         Dim BillingAmountValid As Boolean = True
@@ -1111,7 +1107,7 @@ Public Class Helper
 
         ' The result's ErrorMessage is returned as it is, so the caller gets whatever text the
         ' engine reports.
-        Dim oWebRequestResult As IWebRequestResult = oWebRequestEngine.TestConnection(Date.Today, "", clientToken, oWebRequestSettings)
+        Dim oWebRequestResult As IWebRequestResult = oWebRequestEngine.TestConnection(Date.Today, "")
 
         If oWebRequestResult.IsError Then
             If Not oWebRequestResult.Exception Is Nothing Then
@@ -1194,7 +1190,7 @@ Public Class Helper
     ''' </summary>
     Public Shared Function GetTemplateMyobConnectionProperties() As MyobFileConnectionProperties
         Dim oMyobFileConnectionProperties As New MyobFileConnectionProperties
-        oMyobFileConnectionProperties.AccessType = Cyvorix.Framework.MyobDb.Common.MyobConnectionAccessTypeEnum.WriteExcludingPayroll
+        oMyobFileConnectionProperties.AccessType = Cyvorix.Framework.MyobDb.Common.MyobConnectionAccessTypeEnum.Write
         oMyobFileConnectionProperties.CardIdentifyBy = Cyvorix.Framework.MyobDb.Common.MyobConnectionCardIdentifyByEnum.ConnectUserid
         oMyobFileConnectionProperties.NetworkProtocol = Cyvorix.Framework.MyobDb.Common.MyobConnectionNetworkProtocolEnum.TCPIP
         oMyobFileConnectionProperties.AutoCommit = Cyvorix.Framework.MyobDb.Common.MyobConnectionAutoCommitEnum.On
@@ -1208,7 +1204,7 @@ Public Class Helper
     ''' </summary>
     Public Shared Function GetTemplateMyobReadConnectionProperties() As MyobFileConnectionProperties
         Dim oMyobFileConnectionProperties As New MyobFileConnectionProperties
-        oMyobFileConnectionProperties.AccessType = Cyvorix.Framework.MyobDb.Common.MyobConnectionAccessTypeEnum.ReadOnly
+        oMyobFileConnectionProperties.AccessType = Cyvorix.Framework.MyobDb.Common.MyobConnectionAccessTypeEnum.Read
         Return oMyobFileConnectionProperties
     End Function
 

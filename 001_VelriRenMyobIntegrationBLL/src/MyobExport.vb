@@ -1,13 +1,13 @@
 Imports log4net
-Imports VelriRen.MyobIntegration.WebRequests
+Imports VelriRen.MyobLiveIntegration.CW
 Imports Cyvorix.Framework.LicenseValidator
 Imports Cyvorix.Framework.MyobDb
 Imports Cyvorix.Framework.MyobDb.Common
 Imports Cyvorix.Framework.MyobDb.Connection
 Imports Cyvorix.Framework.MyobDb.WriteModel
-Imports VelriRen.MyobIntegration.WebRequests.PSAInvoice
-Imports VelriRen.MyobIntegration.WebRequests.PSAInventory
-Imports VelriRen.MyobIntegration.WebRequests.PSAExpense
+Imports VelriRen.MyobLiveIntegration.CW.PSAInvoice
+Imports VelriRen.MyobLiveIntegration.CW.PSAInventory
+Imports VelriRen.MyobLiveIntegration.CW.PSAExpense
 Imports VelriRen.MyobIntegration.BLL.TaxCalculator
 
 
@@ -30,7 +30,7 @@ Public Class MyobExport
         End If
     End Sub
 
-    Public Function ExportToMyob(oBatch As VelriRen.MyobIntegration.WebRequests.Batch, _
+    Public Function ExportToMyob(oBatch As VelriRen.MyobLiveIntegration.CW.Batch, _
                             oExclusions As ExportExclusions, _
                             oConn As MyobFileConnection, _
                             ByRef oBackgroundWork As System.ComponentModel.BackgroundWorker, _
@@ -191,7 +191,7 @@ Public Class MyobExport
     ''' Queues customer cards, item cards and sales lines for every non-excluded invoice.
     ''' Amounts are worked out first.
     ''' </summary>
-    Public Sub ExportInvoices(oBatch As VelriRen.MyobIntegration.WebRequests.Batch, _
+    Public Sub ExportInvoices(oBatch As VelriRen.MyobLiveIntegration.CW.Batch, _
                             oExclusions As ExportExclusions, _
                             oConn As MyobFileConnection, _
                             oQueue As MyobWriteQueue, _
@@ -223,9 +223,9 @@ Public Class MyobExport
         ' Only Item and Service select a mapping. The precalculation and BuildSalesRecord both
         ' read oSalesMapping, so the option must be one of these two.
         Select Case oInvoiceExportOption
-            Case VelriRen.MyobIntegration.WebRequests.Enums.InvoiceExportOptions.Item
+            Case VelriRen.MyobLiveIntegration.CW.Enums.InvoiceExportOptions.ItemSales
                 oSalesMapping = oItemSalesMapping
-            Case VelriRen.MyobIntegration.WebRequests.Enums.InvoiceExportOptions.Service
+            Case VelriRen.MyobLiveIntegration.CW.Enums.InvoiceExportOptions.ServiceSales
                 oSalesMapping = oServiceSalesMapping
         End Select
 
@@ -238,7 +238,7 @@ Public Class MyobExport
         PreCalculateInvoiceAmounts(oBatch.InvoiceDataset, oSalesMapping, oExclusions)
 
         Dim oFirstRecord As MyobRecord = Nothing
-        For Each oInvoiceTransaction As VelriRen.MyobIntegration.WebRequests.PSAInvoice.TransactionRow In oBatch.InvoiceDataset.Transaction
+        For Each oInvoiceTransaction As VelriRen.MyobLiveIntegration.CW.PSAInvoice.TransactionRow In oBatch.InvoiceDataset.Transaction
             If Not oExclusions.Invoices.Contains(oInvoiceTransaction) Then
                 ' Resetting here keeps the lines of different invoices from being joined into
                 ' one sale.
@@ -253,7 +253,7 @@ Public Class MyobExport
                     ' Item cards are built only for the Item option. ST and SD lines get
                     ' neither an item card nor a sales record, and the precalculation skips
                     ' them too.
-                    If oInvoiceExportOption = VelriRen.MyobIntegration.WebRequests.Enums.InvoiceExportOptions.Item AndAlso NeedToWriteItemInvoice(oInvoiceTransactionDetail, ExistingItemList, oQueue) Then
+                    If oInvoiceExportOption = VelriRen.MyobLiveIntegration.CW.Enums.InvoiceExportOptions.ItemSales AndAlso NeedToWriteItemInvoice(oInvoiceTransactionDetail, ExistingItemList, oQueue) Then
                         If oInvoiceTransactionDetail.GLTypeID = "ST" OrElse oInvoiceTransactionDetail.GLTypeID = "SD" Then
                         Else
                             Dim ItemRecord As MyobRecord = BuildItemRecordFromInvoices(oInvoiceTransactionDetail, oItemMapping)
@@ -280,7 +280,7 @@ Public Class MyobExport
     ''' <summary>
     ''' Queues supplier cards and service purchase lines for every non-excluded expense.
     ''' </summary>
-    Public Sub ExportExpenses(oBatch As VelriRen.MyobIntegration.WebRequests.Batch, _
+    Public Sub ExportExpenses(oBatch As VelriRen.MyobLiveIntegration.CW.Batch, _
                     oExclusions As ExportExclusions, _
                     oConn As MyobFileConnection, _
                     oQueue As MyobWriteQueue, _
@@ -308,7 +308,7 @@ Public Class MyobExport
         Dim oPurchaseMapping As MyobMapping = Nothing
 
         Select Case oExpenseExportOption
-            Case VelriRen.MyobIntegration.WebRequests.Enums.ExpenseExportOptions.ServicePurchase
+            Case VelriRen.MyobLiveIntegration.CW.Enums.ExpenseExportOptions.ServicePurchases
                 oPurchaseMapping = oServicePurchaseMapping
         End Select
         Dim ExistingSupplierList As List(Of String) = Helper.RetrivingExistingMyobRecords("SELECT CardIdentification FROM Suppliers", "CardIdentification", oConn)
@@ -317,7 +317,7 @@ Public Class MyobExport
         PreCalculateExpenseAmounts(oBatch.ExpenseDataset, oExclusions)
 
         Dim oFirstRecord As MyobRecord = Nothing
-        For Each oExpenseTransaction As VelriRen.MyobIntegration.WebRequests.PSAExpense.ExpenseTransactionRow In oBatch.ExpenseDataset.ExpenseTransaction
+        For Each oExpenseTransaction As VelriRen.MyobLiveIntegration.CW.PSAExpense.ExpenseTransactionRow In oBatch.ExpenseDataset.ExpenseTransaction
             If Not oExclusions.Expenses.Contains(oExpenseTransaction) Then
                 oFirstRecord = Nothing
                 For Each oExpenseTransactionDetail As ExpenseDetailRow In oExpenseTransaction.GetChildRows("ExpenseTransaction_ExpenseDetail")
@@ -343,7 +343,7 @@ Public Class MyobExport
     ''' Queues supplier cards, item cards and purchase lines for every non-excluded purchase.
     ''' Freight lines are not written as lines.
     ''' </summary>
-    Public Sub ExportInventory(oBatch As VelriRen.MyobIntegration.WebRequests.Batch, _
+    Public Sub ExportInventory(oBatch As VelriRen.MyobLiveIntegration.CW.Batch, _
                             oExclusions As ExportExclusions, _
                             oConn As MyobFileConnection, _
                             oQueue As MyobWriteQueue, _
@@ -373,9 +373,9 @@ Public Class MyobExport
         Dim oPurchaseMapping As MyobMapping = Nothing
 
         Select Case oPurchaseExportOption
-            Case VelriRen.MyobIntegration.WebRequests.Enums.PurchaseExportOptions.Item
+            Case VelriRen.MyobLiveIntegration.CW.Enums.PurchaseExportOptions.ItemPurchases
                 oPurchaseMapping = oItemPurchasesMapping
-            Case VelriRen.MyobIntegration.WebRequests.Enums.PurchaseExportOptions.Service
+            Case VelriRen.MyobLiveIntegration.CW.Enums.PurchaseExportOptions.ServicePurchases
                 oPurchaseMapping = oServicePurchasesMapping
         End Select
         Dim ExistingSupplierList As List(Of String) = Helper.RetrivingExistingMyobRecords("SELECT CardIdentification FROM Suppliers", "CardIdentification", oConn)
@@ -385,7 +385,7 @@ Public Class MyobExport
         PreCalculateInventoryAmounts(oBatch.InventoryDataset, oPurchaseMapping, oExclusions)
 
         Dim oFirstRecord As MyobRecord = Nothing
-        For Each oPurchaseTransaction As VelriRen.MyobIntegration.WebRequests.PSAInventory.PurchaseTransactionRow In oBatch.InventoryDataset.PurchaseTransaction
+        For Each oPurchaseTransaction As VelriRen.MyobLiveIntegration.CW.PSAInventory.PurchaseTransactionRow In oBatch.InventoryDataset.PurchaseTransaction
             If Not oExclusions.Purchases.Contains(oPurchaseTransaction) Then
                 oFirstRecord = Nothing
                 For Each oPurchaseTransactionDetail As PurchaseDetailRow In oPurchaseTransaction.GetChildRows("PurchaseTransaction_PurchaseDetail")
@@ -397,7 +397,7 @@ Public Class MyobExport
                         End If
                     End If
 
-                    If oPurchaseExportOption = VelriRen.MyobIntegration.WebRequests.Enums.PurchaseExportOptions.Item Then
+                    If oPurchaseExportOption = VelriRen.MyobLiveIntegration.CW.Enums.PurchaseExportOptions.ItemPurchases Then
                         ' Item cards are built only for the Item option, and never for
                         ' freight, PT or FT lines.
                         If Not oPurchaseTransactionDetail.IsFreightPurchaseLine And Not oPurchaseTransactionDetail.GLTypeID = "PT" And Not oPurchaseTransactionDetail.GLTypeID = "FT" And NeedToWriteItemInventory(oPurchaseTransactionDetail, ExistingItemList, oQueue) Then
@@ -674,7 +674,7 @@ Public Class MyobExport
 
         ' Excluded transactions are skipped here as in the export loops, so only exported
         ' lines get amounts.
-        For Each oInvoiceTransaction As VelriRen.MyobIntegration.WebRequests.PSAInvoice.TransactionRow In Invoices.Transaction
+        For Each oInvoiceTransaction As VelriRen.MyobLiveIntegration.CW.PSAInvoice.TransactionRow In Invoices.Transaction
             If Not oExclusions.Invoices.Contains(oInvoiceTransaction) Then
                 Dim TaxCalculatorForThisInvoice As New VelriRen.MyobIntegration.BLL.TaxCalculator.TaxCalculator
                 For Each oTransactionDetail As WebRequests.PSAInvoice.TransactionDetailRow In oInvoiceTransaction.GetChildRows("Transaction_TransactionDetail")
@@ -774,7 +774,7 @@ Public Class MyobExport
         Dim iMultiplier As Integer
 
 
-        For Each oPurchaseTransaction As VelriRen.MyobIntegration.WebRequests.PSAInventory.PurchaseTransactionRow In Purchases.PurchaseTransaction
+        For Each oPurchaseTransaction As VelriRen.MyobLiveIntegration.CW.PSAInventory.PurchaseTransactionRow In Purchases.PurchaseTransaction
             If Not oExclusions.Purchases.Contains(oPurchaseTransaction) Then
                 Dim TaxCalculatorForThisInventory As New VelriRen.MyobIntegration.BLL.TaxCalculator.TaxCalculator
                 For Each oPurchaseTransactionDetail As WebRequests.PSAInventory.PurchaseDetailRow In oPurchaseTransaction.GetChildRows("PurchaseTransaction_PurchaseDetail")
@@ -822,7 +822,7 @@ Public Class MyobExport
         Dim fTaxRate As Decimal
         Dim sTaxKey As String
 
-        For Each oExpenseTransaction As VelriRen.MyobIntegration.WebRequests.PSAExpense.ExpenseTransactionRow In Expenses.ExpenseTransaction
+        For Each oExpenseTransaction As VelriRen.MyobLiveIntegration.CW.PSAExpense.ExpenseTransactionRow In Expenses.ExpenseTransaction
             If Not oExclusions.Expenses.Contains(oExpenseTransaction) Then
                 Dim TaxCalculatorForThisExpense As New VelriRen.MyobIntegration.BLL.TaxCalculator.TaxCalculator
                 For Each oExpenseTransactionDetail As WebRequests.PSAExpense.ExpenseDetailRow In oExpenseTransaction.GetChildRows("ExpenseTransaction_ExpenseDetail")
@@ -938,16 +938,16 @@ Public Class MyobExport
         ' invalid codes into 0. Each non-zero account switches on the matching Inventory, Sell
         ' or Buy flag, and Sell and Buy also take the configured tax code.
         If Convert.ToInt32(ThisRecord.Column("AssetAccount").Value) <> 0 Then
-            ThisRecord.Column("Inventory").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.True1
+            ThisRecord.Column("Inventory").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.Yes
         End If
 
         If Convert.ToInt32(ThisRecord.Column("IncomeAccount").Value) <> 0 Then
-            ThisRecord.Column("Sell").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.True1
+            ThisRecord.Column("Sell").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.Yes
             ThisRecord.Column("TaxCodeWhenSold").Value = _Configuration.MYOBTaxCodeWhenSold
         End If
 
         If Convert.ToInt32(ThisRecord.Column("ExpenseAccount").Value) <> 0 Then
-            ThisRecord.Column("Buy").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.True1
+            ThisRecord.Column("Buy").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.Yes
             ThisRecord.Column("TaxCodeWhenBought").Value = _Configuration.MYOBTaxCodeWhenBought
         End If
 
@@ -970,17 +970,17 @@ Public Class MyobExport
 
         ' Same account-driven flags as the invoice version.
         If Convert.ToInt32(ThisRecord.Column("IncomeAccount").Value) <> 0 Then
-            ThisRecord.Column("Sell").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.True1
+            ThisRecord.Column("Sell").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.Yes
             ThisRecord.Column("TaxCodeWhenSold").Value = _Configuration.MYOBTaxCodeWhenSold
         End If
 
         If Convert.ToInt32(ThisRecord.Column("ExpenseAccount").Value) <> 0 Then
-            ThisRecord.Column("Buy").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.True1
+            ThisRecord.Column("Buy").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.Yes
             ThisRecord.Column("TaxCodeWhenBought").Value = _Configuration.MYOBTaxCodeWhenBought
         End If
 
         If Convert.ToInt32(ThisRecord.Column("AssetAccount").Value) <> 0 Then
-            ThisRecord.Column("Inventory").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.True1
+            ThisRecord.Column("Inventory").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.Yes
         End If
 
         Return ThisRecord
@@ -1124,7 +1124,7 @@ Public Class MyobExport
             End If
 
             ' Sales lines are always written tax-exclusive. Only the tax code varies by line.
-            ThisRecord.Column("Inclusive").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.False2
+            ThisRecord.Column("Inclusive").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.No
             If oTransactionDetail.Taxable = True Then
                 ThisRecord.Column("TaxCode").Value = _Configuration.MYOBGSTTaxCode
             Else
@@ -1163,10 +1163,10 @@ Public Class MyobExport
                             ' Codes outside the cases below leave BalanceDueDays and
                             ' DiscountDays as they came from the mapping.
                             Select Case Convert.ToUInt32(arry(1))
-                                Case Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.UponReceipt1, Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.CashOnDelivery2
+                                Case Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.COD, Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.Prepaid
                                     ThisRecord.Column("BalanceDueDays").Value = 0
                                     ThisRecord.Column("DiscountDays").Value = 0
-                                Case Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.CurrentMonth4, Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.InAMonthWithDays6
+                                Case Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.OnDayOfMonth, Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.DayOfMonthAfterEndOfMnoth
                                     ThisRecord.Column("DiscountDays").Value = 1
 
                                     ' For the month-based codes the balance due day is held
@@ -1179,7 +1179,7 @@ Public Class MyobExport
                                     Else
                                         ThisRecord.Column("BalanceDueDays").Value = Convert.ToInt32(oTransactionDetail.TransactionRow.DueDays)
                                     End If
-                                Case Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.InAnumberOfDays3, Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.AfterEndOfCurrentMonth5
+                                Case Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.InNumberOfDays, Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.NumberOfDaysAfterEndOfMonth
                                     ThisRecord.Column("DiscountDays").Value = 0
                                     ThisRecord.Column("BalanceDueDays").Value = Convert.ToInt32(oTransactionDetail.TransactionRow.DueDays)
                             End Select
@@ -1346,10 +1346,10 @@ Public Class MyobExport
             ' Taxable purchase lines are flagged tax-inclusive, while sales lines are always
             ' exclusive.
             If oTransactionDetail.Taxable = True Then
-                ThisRecord.Column("Inclusive").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.True1
+                ThisRecord.Column("Inclusive").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.Yes
                 ThisRecord.Column("TaxCode").Value = _Configuration.MYOBGSTTaxCode
             Else
-                ThisRecord.Column("Inclusive").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.False2
+                ThisRecord.Column("Inclusive").Value = Cyvorix.Framework.MyobDb.Common.MyobBooleanNonZeroEnum.No
                 ThisRecord.Column("TaxCode").Value = _Configuration.MYOBTaxExemptCode
             End If
 
@@ -1502,7 +1502,7 @@ Public Class MyobExport
         ThisRecord.Column("AmountPaid").Value = CDbl(0)
         ' Expenses are due in a number of days, with 0 balance days, no discount and nothing
         ' paid.
-        ThisRecord.Column("PaymentIsDue").Value = Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.InAnumberOfDays3
+        ThisRecord.Column("PaymentIsDue").Value = Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.InNumberOfDays
         ThisRecord.Column("DiscountDays").Value = 0
         ThisRecord.Column("BalanceDueDays").Value = 0
 

@@ -3,7 +3,7 @@ Option Strict On
 
 Imports System
 Imports System.Linq
-Imports VelriRen.MyobIntegration.WebRequests
+Imports VelriRen.MyobLiveIntegration.CW
 Imports Cyvorix.Framework.MyobDb
 Imports log4net
 Imports System.Data

@@ -281,7 +281,7 @@ CREATE TABLE Import_Items (
   Inventory VARCHAR(10),
   AssetAccount INTEGER,
   IncomeAccount INTEGER,
-  ExpenseCostAccount INTEGER,
+  ExpenseAccount INTEGER,
   Description VARCHAR(255),
   TaxCodeWhenBought VARCHAR(3),
   TaxCodeWhenSold VARCHAR(3),

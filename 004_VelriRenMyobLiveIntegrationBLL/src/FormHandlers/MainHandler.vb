@@ -170,7 +170,7 @@ Public Class MainHandler
             Dim oPSAInvoice As CW.PSAInvoice = oBatch.InvoiceDataset
             Dim oPSAInvoiceValidator As New CW.PSAInvoiceValidator
 
-            Dim invoiceLists As List(Of Invoice)
+            Dim invoiceLists As List(Of MYOB.AccountRight.SDK.Contracts.Version2.Sale.Invoice)
             ' invoiceLists is only filled when InvoiceLookup is on, and it is only read under the
             ' same flag further down. Both checks must stay on the same setting.
             If oConfiguration.InvoiceLookup Then
@@ -215,7 +215,7 @@ Public Class MainHandler
                     ' characters or longer is compared unchanged.
                     Dim docNum1 As String = docNum2.ToString().PadLeft(13, "0"c)
 
-                    Dim x = (From i As Invoice In invoiceLists
+                    Dim x = (From i As MYOB.AccountRight.SDK.Contracts.Version2.Sale.Invoice In invoiceLists
                              Where i.Number = docNum2 Or i.Number = docNum1).FirstOrDefault()
 
                     If x IsNot Nothing Then
