@@ -101,6 +101,15 @@ Partial Public Class Invoice
             End Set
         End Property
 
+        Public Property IsValid() As Boolean
+            Get
+                Return CType(Me("IsValid"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("IsValid") = value
+            End Set
+        End Property
+
         Public Property TotalToApply() As Double
             Get
                 Return CType(Me("TotalToApply"), Double)

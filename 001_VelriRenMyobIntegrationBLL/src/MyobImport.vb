@@ -157,8 +157,16 @@ Public Class MyobImport
         Public Property FailedExport As Boolean
         Public Property ErrorMessage As String
         Public Property ExportException As Exception
+        Public Property ExportTransactionType As ExportTransactionTypeEnum
 
     End Class
+
+    ''' <summary>
+    ''' What an exported item sends back to the PSA; the payments window counts the failed InvoicePayment items.
+    ''' </summary>
+    Public Enum ExportTransactionTypeEnum
+        InvoicePayment
+    End Enum
 
 
 End Class

@@ -8,7 +8,9 @@ INSERT INTO ProductInformation VALUES ('MYOB Premier');
 
 INSERT INTO Accounts (AccountID, AccountNumber, AccountName, AccountTypeID) VALUES
   (1, 11110, 'Cheque Account', 'B'), (2, 38000, 'Retained Earnings', 'EQ'), (3, 39000, 'Current Year Earnings', 'EQ'),
-  (4, 41000, 'Sales', 'I'), (5, 51000, 'Purchases', 'COS'), (6, 63970, 'Subcontractors', 'EXP');
+  (4, 41000, 'Sales', 'I'), (5, 51000, 'Purchases', 'COS'), (6, 63970, 'Subcontractors', 'EXP'),
+  (7, 11300, 'Inventory', 'OCA'), (8, 41100, 'Product Sales', 'I'), (9, 41200, 'Service Income', 'I'),
+  (10, 51100, 'Cost of Sales', 'COS'), (11, 61100, 'General Expenses', 'EXP');
 INSERT INTO TaxCodes (TaxCode, TaxCodeDescription, TaxPercentageRate) VALUES
   ('GST', 'Goods & Services Tax', 10), ('FRE', 'GST Free', 0), ('N-T', 'Not Reportable', 0);
 INSERT INTO Jobs (JobNumber, JobName) VALUES ('J100', 'Office Fit-out');

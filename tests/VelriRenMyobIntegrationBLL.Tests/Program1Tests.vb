@@ -210,6 +210,30 @@ Public Class Program1Tests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' As the main window retrieves: the PSA batch is fetched and each document validated against the company
+    ''' file. Item RT-200 is in no sample company file; job J100 is.
+    ''' </summary>
+    <Fact>
+    Public Sub GetCreateBatchValidatesTheBatchAgainstTheCompanyFile()
+        StartPsa()
+        Dim settings = Helper.GetWebRequestSettingsFromConfiguration()
+        Dim psa = Engine()
+        Dim batch As Batch
+        Using conn = Connection()
+            conn.Open()
+            batch = psa.GetCreateBatch(ThruDate, "Other", "B1", True, True, True, "", Nothing, Nothing, conn, psa.GetClientToken(settings), settings,
+                CW.Enums.InvoiceExportOptions.ItemSales, CW.Enums.ExpenseExportOptions.ServicePurchases, CW.Enums.PurchaseExportOptions.ItemPurchases)
+        End Using
+
+        Dim invoice = batch.InvoiceDataset.Transaction.Single(Function(t) t.DocumentNumber = "INV1001")
+        Assert.False(invoice.IsValid)
+        Assert.Contains("Item Number 'RT-200' does not exist in MYOB.", invoice.ErrorMessage)
+        Assert.DoesNotContain("J100", invoice.ErrorMessage)
+        Dim purchase = batch.InventoryDataset.PurchaseTransaction.Single(Function(t) t.DocumentNumber = "PO2001")
+        Assert.Contains("Item Number 'RT-200' does not exist in MYOB.", purchase.ErrorMessage)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If _Psa IsNot Nothing AndAlso Not _Psa.HasExited Then _Psa.Kill()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)

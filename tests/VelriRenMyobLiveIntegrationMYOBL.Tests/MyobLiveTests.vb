@@ -110,7 +110,7 @@ Public Class MyobLiveTests
         Assert.True(repository.ExistCustomer("CUST001"))
         Assert.True(repository.ExistSupplier("SUPP001"))
         Assert.Equal("Network switch", repository.GetItem("HW100").Name)
-        Assert.True(repository.ExistAccount("4-1000"))
+        Assert.True(repository.ExistAccount("4-1100"))
         Assert.Equal("GST", repository.GetTaxCodeLink("GST").Code)
         Assert.False(repository.ExistCustomer("CUST999"))
         ' Header accounts are never matched.
@@ -128,7 +128,7 @@ Public Class MyobLiveTests
         queue.Add(New ItemBill With {.Number = "PO2001", .Date = New Date(2024, 4, 3), .Supplier = repository.GetSupplierLink("SUPP001"),
             .Lines = New List(Of ItemBillLine) From {New ItemBillLine With {.Item = repository.GetItemLink("HW100"), .BillQuantity = 1, .UnitPrice = 100, .Total = 100, .TaxCode = repository.GetTaxCodeLink("GST")}}}, "2")
         queue.Add(New ServiceInvoice With {.Number = "00000125", .Customer = repository.GetCustomerLinkOrDefault("GHOST"),
-            .Lines = New List(Of ServiceInvoiceLine) From {New ServiceInvoiceLine With {.Account = repository.GetAccountLink("4-2000"), .Total = 50}}}, "3")
+            .Lines = New List(Of ServiceInvoiceLine) From {New ServiceInvoiceLine With {.Account = repository.GetAccountLink("4-1200"), .Total = 50}}}, "3")
 
         Dim result As ExportResult = repository.ExportQueue(queue)
 
