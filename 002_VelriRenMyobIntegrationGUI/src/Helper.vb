@@ -6,6 +6,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.AppStyling
 
 Public Class Helper
+    Inherits BLL.Helper
 
 
 #Region " PercentageDataFilter "

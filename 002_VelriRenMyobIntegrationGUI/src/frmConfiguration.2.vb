@@ -23,15 +23,6 @@ Partial Public Class frmConfiguration
     Public Shared DMAECode As String = "DMAE"
     Public Shared DMAEValue As String = "On a Day of the Month After the end of the Month"
 
-    ''' <summary>
-    ''' Write-only: callers can hand in a message but not read it back through this property.
-    ''' </summary>
-    Public WriteOnly Property TestErrorMessage() As Global.VelriRen.MyobIntegration.BLL.Helper.TestErrorMessage
-        Set(value As Global.VelriRen.MyobIntegration.BLL.Helper.TestErrorMessage)
-            _TestErrorMessage = value
-        End Set
-    End Property
-
     Public Property IsFromLoadApplication() As Boolean
         Get
             Return _IsFromLoadApplication

@@ -465,13 +465,13 @@ Partial Public Class frmConfiguration
     ''' </summary>
     Private Sub PopulateInvoiceExportOption()
 
-        cboInvoiceExportOptions.Items.Add(VelriRen.MyobIntegration.WebRequests.Enums.InvoiceExportOptions.ItemSale, "Item Sales")
-        cboInvoiceExportOptions.Items.Add(VelriRen.MyobIntegration.WebRequests.Enums.InvoiceExportOptions.ServiceSale, "Service Sales")
+        cboInvoiceExportOptions.Items.Add(WebRequests.Enums.InvoiceExportOptions.ItemSales, "Item Sales")
+        cboInvoiceExportOptions.Items.Add(WebRequests.Enums.InvoiceExportOptions.ServiceSales, "Service Sales")
 
-        cboExpenseExportOptions.Items.Add(VelriRen.MyobIntegration.WebRequests.Enums.ExpenseExportOptions.ServicePurchases, "Service Purchases")
+        cboExpenseExportOptions.Items.Add(WebRequests.Enums.ExpenseExportOptions.ServicePurchases, "Service Purchases")
 
-        cboPurchaseExportOptions.Items.Add(VelriRen.MyobIntegration.WebRequests.Enums.PurchaseExportOptions.ItemPurchases, "Item Purchases")
-        cboPurchaseExportOptions.Items.Add(VelriRen.MyobIntegration.WebRequests.Enums.PurchaseExportOptions.ServicePurchases, "Service Purchases")
+        cboPurchaseExportOptions.Items.Add(WebRequests.Enums.PurchaseExportOptions.ItemPurchases, "Item Purchases")
+        cboPurchaseExportOptions.Items.Add(WebRequests.Enums.PurchaseExportOptions.ServicePurchases, "Service Purchases")
 
     End Sub
 

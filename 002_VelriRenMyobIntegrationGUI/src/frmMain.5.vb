@@ -397,19 +397,19 @@ Partial Public Class frmMain
 
         cboExpenseExportOptions.Items.Clear()
         ' Service Purchases is the only expense option and also the fallback.
-        cboExpenseExportOptions.Items.Add(ExpenseExportOptions.ServicePurchase, "Service Purchases")
+        cboExpenseExportOptions.Items.Add(ExpenseExportOptions.ServicePurchases, "Service Purchases")
 
         cboExpenseExportOptions.Value = Helper.Configuration.ExportExpenseAs
 
         If cboExpenseExportOptions.Value Is Nothing Then
-            cboExpenseExportOptions.Value = ExpenseExportOptions.ServicePurchase
+            cboExpenseExportOptions.Value = ExpenseExportOptions.ServicePurchases
         End If
 
 
         cboPurchaseExportOptions.Items.Clear()
         ' A Nothing configuration value falls back to Item Purchases.
         cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ItemPurchases, "Item Purchases")
-        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ServicePurchase, "Service Purchases")
+        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ServicePurchases, "Service Purchases")
 
         cboPurchaseExportOptions.Value = Helper.Configuration.ExportInventoryAS
 

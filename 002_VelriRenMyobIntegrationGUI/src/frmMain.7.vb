@@ -557,6 +557,7 @@ Partial Public Class frmMain
     Public Enum MainFormModeEnum As Integer
         Normal = 0
         Log = 1
+        LogMode = Log
     End Enum
 
     Private Enum ScreenModeEnum As Integer

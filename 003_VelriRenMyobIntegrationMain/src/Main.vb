@@ -28,7 +28,7 @@ Public Class Main
             Try
                 connection.Open()
 
-                Dim Table As New Cyvorix.Framework.MyobDb.WriteModel.MyobTable(BLL.Constants.MyobConstants.MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.Sale)
+                Dim Table As New Cyvorix.Framework.MyobDb.WriteModel.MyobTable(BLL.Constants.MyobConstants.MyobSchema, Cyvorix.Framework.MyobDb.Common.MyobTableEnum.ServicePurchases)
                 Dim rowQueue = New Cyvorix.Framework.MyobDb.WriteModel.MyobWriteQueue
                 Dim rowMain = Table.NewRow
                 ' Only the heading row carries this flag as True. Detail rows point back to it
@@ -46,7 +46,7 @@ Public Class Main
                 rowMain.Column("NonGSTImportAmount").Value = Convert.ToDouble(0.0)
                 rowMain.Column("PercentDiscount").Value = Convert.ToDouble(0.0)
                 rowMain.Column("AmountPaid").Value = Convert.ToDouble(0.0)
-                rowMain.Column("PaymentIsDue").Value = Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.CashOnDelivery
+                rowMain.Column("PaymentIsDue").Value = Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.COD
                 rowMain.Column("DiscountDays").Value = 0
                 rowMain.Column("BalanceDueDays").Value = 0
                 rowMain.Column("Job").Value = ""
@@ -68,7 +68,7 @@ Public Class Main
                 rowDetail.Column("NonGSTImportAmount").Value = Convert.ToDouble(0.0)
                 rowDetail.Column("PercentDiscount").Value = Convert.ToDouble(0.0)
                 rowDetail.Column("AmountPaid").Value = Convert.ToDouble(0.0)
-                rowDetail.Column("PaymentIsDue").Value = Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.CashOnDelivery
+                rowDetail.Column("PaymentIsDue").Value = Cyvorix.Framework.MyobDb.Common.MyobPaymentIsDue.COD
                 rowDetail.Column("DiscountDays").Value = 0
                 rowDetail.Column("BalanceDueDays").Value = 0
                 rowDetail.Column("Job").Value = ""
@@ -94,10 +94,10 @@ Public Class Main
         Dim log As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
 
         log.Debug("Setup Cyvorix Default Exception Handler")
-        Setup.SetApplicationClass(ApplicationClass.WindowsApplication)
+        Setup.SetApplicationClass(ApplicationClass.WindowsForms)
         ' This is registered before any form is created, so Application.ThreadException raised by
         ' the forms reaches the handler.
-        Setup.Register(RegisterWithEventHandler.ApplicationThreadException, DefaultExceptionFlags.None)
+        Setup.Register(RegisterWithEventHandler.Thread, DefaultExceptionFlags.Empty)
 
         log.InfoFormat("Starting {0} {1} with valid configuration.", BLL.Constants.ApplicationName, Assembly.GetEntryAssembly.GetName.Version.ToString)
 
@@ -168,7 +168,7 @@ Public Class Main
             AddHandler Application.ApplicationExit, AddressOf ApplicationClosed
             Application.Run(mainForm)
         Catch ex As Exception
-            Setup.Handle(ex, ApplicationClass.ConsoleApplication, DefaultExceptionFlags.None)
+            Setup.Handle(ex, ApplicationClass.Console, DefaultExceptionFlags.Empty)
         End Try
     End Sub
 
