@@ -316,7 +316,7 @@ Partial Public Class frmMain
             UseWaitCursor = False
             EnableRetrieveDataControls(True)
         End If
-        Dim myobInvoice As Invoice = DirectCast(e.Result, Invoice)
+        Dim myobInvoice As Invoice = If(e.Error Is Nothing, DirectCast(e.Result, Invoice), Nothing)
         'Bind data to grids
         Try
             grdInvoicePayments.SuspendRowSynchronization()
