@@ -30,6 +30,13 @@ Namespace MYOB.AccountRight.SDK.Contracts
         Public Property TokenType As String
 
         <Newtonsoft.Json.JsonIgnore>
+        Public ReadOnly Property ReceivedTime As DateTime
+            Get
+                Return _received
+            End Get
+        End Property
+
+        <Newtonsoft.Json.JsonIgnore>
         Public ReadOnly Property HasExpired As Boolean
             Get
                 Return DateTime.Now >= _received.AddSeconds(ExpiresIn)
