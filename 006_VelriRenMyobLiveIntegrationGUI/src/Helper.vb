@@ -3,6 +3,7 @@ Imports System
 Imports System.IO
 
 Public Class Helper
+    Inherits BLL.Helper
 
 #Region " Percentage Data Filter "
 

@@ -9,7 +9,6 @@ Imports MYOB.AccountRight.SDK.Configuration
 Imports System.Configuration
 Imports VelriRen.MyobLiveIntegration.BLL.Enums
 Imports Cyvorix.Framework.ImprovedDialog
-Imports VelriRen.MyobLiveIntegration.CW
 Imports Infragistics.Win
 Imports Cyvorix.Framework.DefaultExceptionHandler
 Imports VelriRen.MyobLiveIntegration.MYOBLive.Users
@@ -294,15 +293,15 @@ Partial Public Class frmConfiguration
     Private Sub PopulateInvoiceExportOption()
         ' Issue 4528, populate options for invoice export
         ' Initialize Invoice Export List
-        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.Inventory, "Item Sales")
-        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.Service, "Service Sales")
+        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ItemSales, "Item Sales")
+        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ServiceSales, "Service Sales")
 
         ' Initialize Expense Export List
-        cboExpenseExportOptions.Items.Add(ExpenseExportOptions.Service, "Service Purchases")
+        cboExpenseExportOptions.Items.Add(ExpenseExportOptions.ServicePurchases, "Service Purchases")
 
         ' Initialize Purchase Export List
-        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.Inventory, "Item Purchases")
-        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.Service, "Service Purchases")
+        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ItemPurchases, "Item Purchases")
+        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ServicePurchases, "Service Purchases")
     End Sub
 
     ''' <summary>

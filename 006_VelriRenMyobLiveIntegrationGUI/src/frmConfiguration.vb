@@ -65,7 +65,7 @@ Partial Public Class frmConfiguration
 
 #Region "Company File Section"
     Private WithEvents _presenter As NetCompanyFilePresenter
-    Private WithEvents _SelectedCompanyFile As CompanyFileInformation
+    Private WithEvents _SelectedCompanyFile As MYOBLive.Entities.MyobCompanyFile
     Private _IsLoadingCompanyFiles As Boolean = False
     Private _IsRefreshingSelectedCompanyFile As Boolean = False
     Private _TestLicense As Boolean = False
@@ -77,10 +77,10 @@ Partial Public Class frmConfiguration
     Private _TestErrorMessage As New TestErrorMessage
 
     ''' <summary>
-    ''' The presenter sets this through ICompanyFileView. The form never reads it back through the
-    ''' property.
+    ''' The program's start sets this after a failed splash check. The form never reads it back
+    ''' through the property.
     ''' </summary>
-    Public WriteOnly Property TestErrorMessage() As TestErrorMessage Implements ICompanyFileView.TestErrorMessage
+    Public WriteOnly Property TestErrorMessage() As TestErrorMessage
         Set(value As TestErrorMessage)
             _TestErrorMessage = value
         End Set

@@ -33,15 +33,6 @@ Partial Public Class frmMain
     '=====================================================
 #Region "MYOB To CW Background Worker"
 
-    ''' <summary>
-    ''' Carries the export result and the batch update result together out of DoWork through
-    ''' e.Result, which holds only one object.
-    ''' </summary>
-    Private Class ExportToMYOBResult
-        Public MYOBResult As MYOBLive.ExportResult
-        Public BatchUpdateResult As CW.WebRequestResultBase
-    End Class
-
     Private Sub bgwExportToMYOB_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles bgwExportToMYOB.DoWork
         Dim _logger As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
         _logger.InfoFormat("Export Data to Myob starts.")

@@ -26,11 +26,11 @@ Partial Public Class frmMain
         mnuInventoryDetails.Text = "Inventory: " & result.InventoryDataset.Tables(0).Rows.Count
         mnuLastRunDetails.Text = "Last Run: " & Now
 
-        ' A record counts as an error when its ErrorDetail flag is set; any error count above zero
+        ' A record counts as an error when it failed validation; any error count above zero
         ' adds that category to the balloon text.
-        Dim invoiceErrorCount As Integer = (From r In result.InvoiceDataset.Transaction Where r.ErrorDetail = True Select True).Count
-        Dim expenseErrorCount As Integer = (From r In result.ExpenseDataset.Expense Where r.ErrorDetail = True Select True).Count
-        Dim InventoryErrorCount As Integer = (From r In result.InventoryDataset.PurchaseDetail Where r.ErrorDetail = True Select True).Count
+        Dim invoiceErrorCount As Integer = (From r In result.InvoiceDataset.Transaction Where Not r.IsValid Select True).Count
+        Dim expenseErrorCount As Integer = (From r In result.ExpenseDataset.Expense Where Not r.IsNull("IsValid") AndAlso Not r.IsValid Select True).Count
+        Dim InventoryErrorCount As Integer = (From r In result.InventoryDataset.PurchaseDetail Where Not r.IsValid Select True).Count
 
         If invoiceErrorCount > 0 Then errorStatus.Append("Invoice Errors found | ")
         If expenseErrorCount > 0 Then errorStatus.Append("Expense Errors found | ")

@@ -447,27 +447,27 @@ Partial Public Class frmMain
     Private Sub PopulateInvoiceExportOption()
 
         cboInvoiceExportOptions.Items.Clear()
-        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ItemInvoices, "Item Sales")
-        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ServiceInvoices, "Service Sales")
+        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ItemSales, "Item Sales")
+        cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ServiceSales, "Service Sales")
         cboInvoiceExportOptions.Value = Helper.Configuration.ExportInvoiceAs
         If cboInvoiceExportOptions.Value Is Nothing Then
-            cboInvoiceExportOptions.Value = InvoiceExportOptions.ItemInvoices
+            cboInvoiceExportOptions.Value = InvoiceExportOptions.ItemSales
         End If
 
         cboExpenseExportOptions.Items.Clear()
         ' Expenses offer only one option, so the saved setting can only select Service Purchases.
-        cboExpenseExportOptions.Items.Add(ExpenseExportOptions.ServicePurchaseOrder, "Service Purchases")
+        cboExpenseExportOptions.Items.Add(ExpenseExportOptions.ServicePurchases, "Service Purchases")
         cboExpenseExportOptions.Value = Helper.Configuration.ExportExpenseAs
         If cboExpenseExportOptions.Value Is Nothing Then
-            cboExpenseExportOptions.Value = ExpenseExportOptions.ServicePurchaseOrder
+            cboExpenseExportOptions.Value = ExpenseExportOptions.ServicePurchases
         End If
 
         cboPurchaseExportOptions.Items.Clear()
-        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ItemPurchaseOrder, "Item Purchases")
-        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ServicePurchaseOrder, "Service Purchases")
+        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ItemPurchases, "Item Purchases")
+        cboPurchaseExportOptions.Items.Add(PurchaseExportOptions.ServicePurchases, "Service Purchases")
         cboPurchaseExportOptions.Value = Helper.Configuration.ExportInventoryAS
         If cboPurchaseExportOptions.Value Is Nothing Then
-            cboPurchaseExportOptions.Value = PurchaseExportOptions.ItemPurchaseOrder
+            cboPurchaseExportOptions.Value = PurchaseExportOptions.ItemPurchases
         End If
 
     End Sub

@@ -35,7 +35,7 @@ Partial Public Class frmMain
 
     Private _ClickFromConfigurationForm As Boolean = False
     Private _FormPopulating As Boolean = False
-    Private _FormMode As MainFormModeEnum = MainFormModeEnum.Normal
+    Public Property FormMode As MainFormModeEnum = MainFormModeEnum.Normal
     Private _LogPath As String = String.Empty
 
 #End Region
@@ -315,7 +315,7 @@ Partial Public Class frmMain
     End Function
 
 #Region "Program Updater"
-    Private Sub btnSoftwareUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSoftwareUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSoftwareUpdates.Click
         InvokeUpdateScreen()
     End Sub
 
@@ -354,7 +354,7 @@ Partial Public Class frmMain
         RemoveHandler programUpdater.ReadyToBeInstalled, AddressOf ReadyToBeInstalled
     End Sub
 
-    Private Sub UpdatesTimer_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdatesTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles UpdatesTimer.Tick
         ' The colour alternates on each tick, so one full flash takes two ticks.
         If _TimerState Then
             btnSoftwareUpdates.BackColor = Color.Transparent
@@ -365,7 +365,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-    Private Sub tsCboConfigurationSelection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsCboConfigurationSelection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsCboConfigurationSelection.SelectedIndexChanged
         ' While this flag is False, selection changes are ignored, so filling the combo does not
         ' save or reload anything.
         If _isnotscreenload Then

@@ -61,7 +61,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tmrAutoRun_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrAutoRun_Tick(sender As Object, e As EventArgs) Handles tmrAutoRun.Tick
         ' System.Windows.Forms.Timer ticks on the UI thread, so validation, export, batch updates
         ' and email all run there. The grids and check boxes can be read directly, and the window
         ' does not respond until the tick returns.
@@ -340,7 +340,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btnTimer_Click(sender As Object, e As EventArgs)
+    Private Sub btnTimer_Click(sender As Object, e As EventArgs) Handles btnTimer.Click
         Dim config As BLL.Configuration = BLL.Helper.LoadConfiguration(_configname, "")
         ' TimerRunInterval is in minutes and Interval is in milliseconds, so 5 becomes 300000. A
         ' Windows Forms Timer rejects an Interval below 1, so a zero or negative setting throws
@@ -360,7 +360,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tmrAutoRunFlash_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrAutoRunFlash_Tick(sender As Object, e As EventArgs) Handles tmrAutoRunFlash.Tick
         ' The colour alternates on every flash tick. When flashing stops, the button keeps
         ' whichever colour was set last.
         If _TimerStateRun Then
@@ -377,7 +377,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mnuDisplayForm_Click(sender As Object, e As EventArgs)
+    Private Sub mnuDisplayForm_Click(sender As Object, e As EventArgs) Handles mnuDisplayForm.Click
         ' The caption names what the next click will do. It reads "Show Tool" while the form is
         ' hidden.
         If Me.Visible Then
@@ -395,7 +395,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mnuLastRunDetails_Click(sender As Object, e As EventArgs)
+    Private Sub mnuLastRunDetails_Click(sender As Object, e As EventArgs) Handles mnuLastRunDetails.Click
         ' _HTMLLog is empty until a tick has completed, and then this click does nothing.
         If _HTMLLog <> "" Then
             Using frm As New frmDisplayHTMLMessage("Last Run Log", _HTMLLog)
@@ -410,7 +410,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mnuOpenLog_Click(sender As Object, e As EventArgs)
+    Private Sub mnuOpenLog_Click(sender As Object, e As EventArgs) Handles mnuOpenLog.Click
         Dim mylogfile As IO.FileInfo = GetLogfile()
         Dim info As New ProcessStartInfo(mylogfile.FullName)
         ' Shell execute opens the log file in the program associated with its extension, not as an

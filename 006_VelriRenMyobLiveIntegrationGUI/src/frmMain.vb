@@ -66,7 +66,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Licence validation result, held per entity so several serials can be checked at once.
     ''' </summary>
-    Private _MyobLicenseDetail As LicenseValidationMultiEntity(Of MyobSerialMulti)
+    Public Property MyobLicenseDetail As LicenseValidationMultiEntity(Of MyobSerialMulti)
 #End Region
 
 #Region "ControlPanel Mode"

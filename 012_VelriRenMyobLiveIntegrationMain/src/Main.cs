@@ -1,3 +1,4 @@
+using Cyvorix.Framework.DefaultExceptionHandler;
 using log4net;
 using System;
 using System.Diagnostics;
@@ -18,6 +19,8 @@ namespace VelriRen.MyobLiveIntegration.Main
         {
             ILog Log = LogManager.GetLogger("VelriRen.MyobIntegration.Core");
             Log.Debug("Setup Cyvorix Default Exception Handler");
+            Setup.SetApplicationClass(ApplicationClass.WindowsForms);
+            Setup.Register(RegisterWithEventHandler.Thread, DefaultExceptionFlags.Empty);
             Log.InfoFormat("Starting {0} {1} with valid configuration.", BLL.Constants.ApplicationName, Assembly.GetEntryAssembly().GetName().Version.ToString());
             string frmToLoad;
 
@@ -55,7 +58,7 @@ namespace VelriRen.MyobLiveIntegration.Main
                 {
                     if (CmdArgs[0].Equals("log", StringComparison.OrdinalIgnoreCase))
                     {
-                        ((GUI.frmMain)objForm).FormMode = GUI.frmMain.MainFormModeEnum.LogViewer;
+                        ((GUI.frmMain)objForm).FormMode = GUI.frmMain.MainFormModeEnum.Log;
                     }
                 }
                 
