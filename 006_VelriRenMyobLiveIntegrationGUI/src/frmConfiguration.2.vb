@@ -194,8 +194,11 @@ Partial Public Class frmConfiguration
             ' The list of configuration names is only rebound for the default load. Loading a
             ' named configuration does not reset the list and its selection back to index 0.
             If configname = "Default" Then
+                ' Rebinding raises SelectedIndexChanged, which would load "Default" again and again.
+                _changedatasource = True
                 cboConfigList.ComboBox.DataSource = Helper.GetConfigNameList()
                 cboConfigList.SelectedIndex = 0
+                _changedatasource = False
             End If
         Else
             ' With no configuration file, both connection tests count as not passed and the status

@@ -16,7 +16,7 @@ Public Class ProgramStartTests
     <Fact>
     Public Sub SplashGivesWayToTheConfigurationWindowWhenTheLicenceIsRefused()
         ' A user's saved configuration naming the sample company file, written by the program's own
-        ' save (XDG_CONFIG_HOME is where Mono's ApplicationData lies),.
+        ' save (XDG_CONFIG_HOME is where Mono's ApplicationData lies), with debug logging on.
         Directory.CreateDirectory(_Folder)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _Folder)
         Dim company As String = Path.Combine(_Folder, "Sample.myo")
@@ -28,7 +28,7 @@ Public Class ProgramStartTests
             .MYOBFileLocation = company, .MYOBUserName = "Administrator", .MYOBPassword = "",
             .ApplicationLocation = Path.Combine(_Folder, "myobp.exe"), .MYOBCountry = "AUS", .MYOBVersion = "Premier19",
             .VelriRenSite = "http://127.0.0.1:9", .VelriRenCompanyID = "velriren", .VelriRenUserName = "jsmith", .VelriRenPassword = "secret",
-            .VelriRenPublicAPIKey = "pubkey123", .VelriRenPrivateAPIKey = "privkey456", .VelriRenAPIVersion = "3.0"})
+            .VelriRenPublicAPIKey = "pubkey123", .VelriRenPrivateAPIKey = "privkey456", .VelriRenAPIVersion = "3.0", .IsLoggingEnabled = True})
         File.Move(Helper.GetConfigurationFileName(), Helper.GetConfigurationFileName("VelriRenMyobIntegrationMain"))
 
         Dim root As String = AppDomain.CurrentDomain.BaseDirectory

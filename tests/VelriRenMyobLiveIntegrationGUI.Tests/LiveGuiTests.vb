@@ -1,0 +1,291 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Infragistics.Win.UltraWinGrid
+Imports VelriRen.MyobLiveIntegration.BLL
+Imports frmMain = VelriRen.MyobLiveIntegration.GUI.frmMain
+Imports Xunit
+
+' The tests share the process's environment (configuration folder, company file data), so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Program 2's main window as the start opens it once the splash check is done, with the licence
+''' the MYOB test found (the licence stand-in refuses it). Each test has its own PSA stand-in, a
+''' copy of the AccountRight stand-in's sample company file and its own configuration folder.
+''' </summary>
+Public Class LiveGuiTests
+    Implements IDisposable
+
+    Private Const CompanyFileID As String = "3f6a2c1e-8b4d-4e2a-9c7f-1a2b3c4d5e6f"
+    Private ReadOnly _root As String = Path.Combine(Path.GetTempPath(), "live-gui-tests-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _Psa As New PsaStandIn()
+    ''' <summary>The dialogs the window raised, as what each shows, each closed.</summary>
+    Private ReadOnly _Dialogs As New List(Of String)
+    Private _Closer As Timer
+    Private _Context As WindowContext
+
+    ''' <summary>
+    ''' Runs the workers' completion handlers on the window's thread and keeps what they throw:
+    ''' Mono's Windows Forms drops it, where the program's exception handler would show it.
+    ''' </summary>
+    Private Class WindowContext
+        Inherits Threading.SynchronizationContext
+
+        Private ReadOnly _Window As New WindowsFormsSynchronizationContext()
+        Public ReadOnly Thrown As New List(Of Exception)
+
+        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
+            _Window.Post(Sub(s)
+                             Try
+                                 d(s)
+                             Catch ex As Exception
+                                 Thrown.Add(ex)
+                             End Try
+                         End Sub, state)
+        End Sub
+
+        Public Overrides Sub Send(d As Threading.SendOrPostCallback, state As Object)
+            _Window.Send(d, state)
+        End Sub
+
+        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
+            Return Me
+        End Function
+    End Class
+
+    Public Sub New()
+        CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AccountRightData"), Path.Combine(_root, "data"))
+        Environment.SetEnvironmentVariable("MYOB_ACCOUNTRIGHT_DATA", Path.Combine(_root, "data"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(_root, "config"))
+        Dim configuration = NewConfiguration()
+        configuration.VelriRenSite = _Psa.Url
+        Helper.SaveConfiguration(configuration, "Default")
+        ' As the splash check loads it.
+        Helper.Configuration = Helper.LoadConfiguration("Default", "")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Closer?.Dispose()
+        _Psa.Dispose()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
+        Environment.SetEnvironmentVariable("MYOB_ACCOUNTRIGHT_DATA", Nothing)
+        Helper.Configuration = Nothing
+        Directory.Delete(_root, True)
+    End Sub
+
+    Friend Shared Sub CopyFolder(source As String, target As String)
+        Directory.CreateDirectory(target)
+        For Each f As String In Directory.GetFiles(source)
+            File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
+        Next
+        For Each d As String In Directory.GetDirectories(source)
+            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The profile a new user fills in: PSA site and keys, the MYOB server and company file,
+    ''' sign-in. Supplier cards are not added, so a purchase with an unknown supplier fails
+    ''' validation.
+    ''' </summary>
+    Friend Shared Function NewConfiguration() As Configuration
+        Return New Configuration With {
+            .VelriRenSite = "http://127.0.0.1:8085", .VelriRenCompanyID = "velriren", .VelriRenUserName = "jsmith",
+            .VelriRenPassword = "psa-secret", .VelriRenPublicAPIKey = PsaStandIn.PublicKey, .VelriRenPrivateAPIKey = PsaStandIn.PrivateKey, .VelriRenAPIVersion = "3.0",
+            .Scheme = "http", .LibraryServer = "localhost", .LibraryServerPort = "8080",
+            .SelectedCompanyID = CompanyFileID, .AccountRightLiveCompanyFileId = CompanyFileID,
+            .CompanyName = "Clearwater Demo Pty Ltd", .MyobCompanyFilePath = "Clearwater Demo Pty Ltd",
+            .MyobLiveUsername = "Administrator", .MyobLivePassword = "demo",
+            .MYOBGSTTaxCode = "GST", .MYOBTaxExemptCode = "FRE",
+            .IsIncludeInvoice = True, .IsIncludeExpense = True, .IsIncludeInventory = True,
+            .IsAddMYOBCustomerCards = True, .IsAddMYOBSupplierCards = False, .IsAddMYOBItemCard = True}
+    End Function
+
+    Friend Shared Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60)
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition() OrElse Date.Now > deadline
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.True(condition(), "timed out")
+    End Sub
+
+    ''' <summary>Opens the main window as the start does after the splash check; its Load retrieves the PSA's documents on a worker.</summary>
+    Private Function OpenMainWindow() As frmMain
+        _Closer = CloseDialogs()
+        Dim form As New frmMain With {.MyobLicenseDetail = Helper.TestMYOBConfiguration(Helper.Configuration, False).MyobLicenseValidationEntity}
+        _Context = New WindowContext()
+        Threading.SynchronizationContext.SetSynchronizationContext(_Context)
+        form.Show()
+        WaitForWorkers(form)
+        Return form
+    End Function
+
+    ''' <summary>Pumps the message loop until the window's worker is done (it enables Search again), for at most 60 s;
+    ''' its completion handler must not have thrown.</summary>
+    Private Sub WaitForWorkers(form As frmMain)
+        For i = 1 To 600
+            Application.DoEvents()
+            If form.btnSearch.Enabled Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Application.DoEvents()
+        Assert.Empty(_Context.Thrown)
+        Assert.True(form.btnSearch.Enabled, "The window's worker did not finish.")
+    End Sub
+
+    ''' <summary>Clicks a button (or tool strip button) of the window; a worker it starts reports back through the window's context.</summary>
+    Private Sub Click(button As Object)
+        Threading.SynchronizationContext.SetSynchronizationContext(_Context)
+        button.PerformClick()
+    End Sub
+
+    ''' <summary>The cell of a row as the grid shows it (the row's line, the cell of the given kind).</summary>
+    Private Shared Function ShownCell(Of T As DataGridViewCell)(grid As UltraGrid, row As UltraGridRow) As T
+        Dim line = CType(grid, DataGridView).Rows.Cast(Of DataGridViewRow).Single(Function(l) l.Tag Is row)
+        Return line.Cells.OfType(Of T).Single()
+    End Function
+
+    Private Shared Function Row(grid As UltraGrid, documentNumber As String) As UltraGridRow
+        Return grid.Rows.Single(Function(r) Convert.ToString(r.Cells("DocumentNumber").Value) = documentNumber)
+    End Function
+
+    Private Shared Function Find(Of T As Control)(form As Form, name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>Closes each modal dialog the window raises and keeps what it shows.</summary>
+    Private Function CloseDialogs() As Timer
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick,
+            Sub()
+                For Each dialog In Application.OpenForms.Cast(Of Form).ToList()
+                    If Not dialog.Visible Then Continue For
+                    Select Case dialog.GetType().Name
+                        Case "MessageBoxForm"
+                            _Dialogs.Add(dialog.Text & ": " & CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
+                            dialog.DialogResult = DialogResult.OK
+                        Case "ErrorDialogInternal"
+                            _Dialogs.Add(Find(Of Control)(dialog, "lblHeader").Text & ": " & Find(Of Control)(dialog, "txtSummary").Text)
+                            Find(Of Button)(dialog, "btnButton1").PerformClick()
+                        Case "frmDisplayErrorMessage"
+                            Dim errors = Find(Of UltraGrid)(dialog, "grdErrors").Rows.Select(Function(r) CType(r.ListObject, ErrorHandler))
+                            _Dialogs.Add(dialog.Text & ": " & String.Join(" | ", errors.Select(Function(e) e.ERRID & " " & e.Description.Trim())))
+                            dialog.Close()
+                        Case "frmConfiguration"
+                            _Dialogs.Add(dialog.GetType().Name & ": " & dialog.Text)
+                            dialog.Close()
+                    End Select
+                Next
+            End Sub
+        closer.Start()
+        Return closer
+    End Function
+
+    ''' <summary>What the form would leave out of an export (its GetExcluded...Record), as document numbers.</summary>
+    Private Shared Function Excluded(form As frmMain, records As String) As IEnumerable(Of String)
+        Dim rows = CType(GetType(frmMain).GetMethod("GetExcluded" & records & "Record", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, Nothing), IEnumerable)
+        Return rows.Cast(Of Data.DataRow).Select(Function(r) CStr(r("DocumentNumber"))).ToList()
+    End Function
+
+    ''' <summary>Every file of the company file's records, as the AccountRight stand-in keeps them.</summary>
+    Private Function CompanyFileRecords() As String
+        Dim folder = Path.Combine(_root, "data", "Local", CompanyFileID)
+        Return String.Join(vbLf, Directory.GetFiles(folder).OrderBy(Function(f) f).Select(Function(f) Path.GetFileName(f) & File.ReadAllText(f)))
+    End Function
+
+    <Fact>
+    Public Sub SearchFillsTheGridsWithEachRowValidatedAgainstTheCompanyFile()
+        Using form = OpenMainWindow()
+            form.grdInventory.DataSource = Nothing
+            Click(form.btnSearch)
+            WaitForWorkers(form)
+
+            Dim shown = Function(grid As UltraGrid) grid.Rows.Select(Function(r) $"{r.Cells("DocumentNumber").Value} {r.Cells("IsValid").Value} {r.Cells("ExportStatus").Value}")
+            Assert.Equal({"INV1001 True Pending", "INV1002 False Pending"}, shown(form.grdInvoices))
+            Assert.Equal({"6001jsmi True Pending"}, shown(form.grdExpenses))
+            Assert.Equal({"PO2001 False Pending"}, shown(form.grdInventory))
+            ' Each invalid row holds what the company file lacks, and is shown in the error colour.
+            Assert.Contains("Job Number 'J200' does not exist in MYOB.", CStr(Row(form.grdInvoices, "INV1002").Cells("ErrorMessage").Value))
+            Assert.Contains("Supplier 'SUP001' does not exist in MYOB.", CStr(Row(form.grdInventory, "PO2001").Cells("ErrorMessage").Value))
+            Assert.Equal(Constants.GridRowColorIndictor.ErrorRow, Row(form.grdInventory, "PO2001").Appearance.BackColor)
+            Assert.Equal({"$330.00", "$55.00", "$0.00"}, {form.lblInvoiceTotalAmountForExport.Text, form.lblExpenseTotalAmountForExport.Text, form.lblPurchaseTotalAmountForExport.Text})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExcludeAllNoneAndTheIncludeBoxesChangeWhatExportSendsAndItsTotal()
+        Using form = OpenMainWindow()
+            form.utcMain.SelectedTab = form.utcMain.Tabs("UnpostedInvoices")
+
+            Click(form.btnExcludeAll)
+            Assert.Equal({"INV1001", "INV1002"}, Excluded(form, "Invoice"))
+            Assert.Equal("$0.00", form.lblInvoiceTotalAmountForExport.Text)
+
+            Click(form.btnExcludeNone)
+            Assert.Empty(Excluded(form, "Invoice"))
+            Assert.Equal("$330.00", form.lblInvoiceTotalAmountForExport.Text)
+
+            ' An unticked document type sends none of its rows, and its tab is disabled.
+            form.chkIncludeExpenses.Checked = False
+            Assert.Equal({"6001jsmi"}, Excluded(form, "Expense"))
+            Assert.False(form.utcMain.Tabs("UnpostedExpenses").Enabled)
+            Assert.Empty(Excluded(form, "Invoice"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportIsRefusedByTheLicenceCheckAndLeavesTheCompanyFile()
+        Dim before As String = CompanyFileRecords()
+        Using form = OpenMainWindow()
+            Click(form.btnExport)
+            WaitForWorkers(form)
+
+            Dim refusal = Assert.Single(_Dialogs)
+            Assert.StartsWith("License Invalid: LicenseException: ", refusal)
+            Assert.Contains("has expired", refusal)
+            Assert.Equal("Pending", Row(form.grdInvoices, "INV1001").Cells("ExportStatus").Value)
+        End Using
+        Assert.Equal(before, CompanyFileRecords())
+    End Sub
+
+    <Fact>
+    Public Sub ARowsStatusButtonOpensItsErrorDetails()
+        Using form = OpenMainWindow()
+            Dim cell = ShownCell(Of DataGridViewButtonCell)(form.grdInventory, Row(form.grdInventory, "PO2001"))
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.grdInventory, {New DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex)})
+
+            Dim details = Assert.Single(_Dialogs)
+            Assert.StartsWith("PO No.PO2001 ", details)
+            Assert.EndsWith(": ERRINVT006 Supplier 'SUP001' does not exist in MYOB.", details)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationButtonOpensTheConfigurationWindow()
+        Using form = OpenMainWindow()
+            Click(form.btnConfiguration)
+
+            Assert.Equal({"frmConfiguration: "}, _Dialogs.Select(Function(d) d.Substring(0, d.IndexOf(":") + 2)))
+            Assert.True(form.btnSearch.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentsModuleSearchListsTheCompanyFilesPayments()
+        Using form = OpenMainWindow()
+            form.cboModule.SelectedIndex = 1
+            Assert.Equal({"InvoicePayments"}, form.utcMain.Tabs.Where(Function(t) t.Visible).Select(Function(t) t.Key))
+            ' The sample company file holds a customer payment of March 2024 against invoice 00000123.
+            form.dteInvoiceDateFrom.Value = New Date(2024, 3, 1)
+            form.dteInvoiceDateTo.Value = New Date(2024, 3, 31)
+
+            Click(form.btnSearch)
+            WaitForWorkers(form)
+
+            Assert.Equal({"00000123 110 Pending"}, form.grdInvoicePayments.Rows.Select(Function(r) $"{r.Cells("InvoiceNumber").Value} {r.Cells("TotalPaid").Value} {r.Cells("ExportStatus").Value}"))
+            Assert.Empty(_Dialogs)
+        End Using
+    End Sub
+
+End Class
