@@ -294,14 +294,19 @@ Namespace Global.Infragistics.Win.UltraWinEditors
             End If
         End Sub
 
-        ' Text to value: the filter reads the text (EditorToValue) and scales it back (EditorToDisplay).
+        ' Text to value: the filter reads the text (EditorToValue, or OwnerToEditor for filters that name the
+        ' text the owner's) and scales it back (EditorToDisplay).
         Protected Overrides Sub OnValidating(e As CancelEventArgs)
             MyBase.OnValidating(e)
             Try
                 Dim parsed As Object
                 If _DataFilter IsNot Nothing Then
                     Dim args As New EditorDataFilterConvertArgs(ConversionDirection.EditorToValue, Text)
-                    parsed = _DataFilter.Convert(args)
+                    Try
+                        parsed = _DataFilter.Convert(args)
+                    Catch ex As ApplicationException
+                        parsed = _DataFilter.Convert(New EditorDataFilterConvertArgs(ConversionDirection.OwnerToEditor, Text))
+                    End Try
                     Dim back As New EditorDataFilterConvertArgs(ConversionDirection.EditorToDisplay, parsed)
                     Dim scaled = _DataFilter.Convert(back)
                     If back.Handled Then parsed = scaled
