@@ -24,35 +24,6 @@ Public Class MainWindowTests
     Private _Closer As Timer
     Private _Context As WindowContext
 
-    ''' <summary>
-    ''' Runs the workers' completion handlers on the window's thread through WindowsFormsSynchronizationContext, and
-    ''' keeps what they throw: Mono's Windows Forms drops it, where the program's exception handler would show it.
-    ''' </summary>
-    Private Class WindowContext
-        Inherits Threading.SynchronizationContext
-
-        Private ReadOnly _Window As New WindowsFormsSynchronizationContext()
-        Public ReadOnly Thrown As New List(Of Exception)
-
-        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
-            _Window.Post(Sub(s)
-                             Try
-                                 d(s)
-                             Catch ex As Exception
-                                 Thrown.Add(ex)
-                             End Try
-                         End Sub, state)
-        End Sub
-
-        Public Overrides Sub Send(d As Threading.SendOrPostCallback, state As Object)
-            _Window.Send(d, state)
-        End Sub
-
-        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
-            Return Me
-        End Function
-    End Class
-
     Public Sub New()
         Directory.CreateDirectory(_Folder)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _Folder)
@@ -78,7 +49,7 @@ Public Class MainWindowTests
 
     ''' <summary>Opens the main window as the program does after the splash check; its Load retrieves the PSA's documents on a worker.</summary>
     Private Function OpenMainWindow() As frmMain
-        _Closer = CloseDialogs()
+        _Closer = CloseDialogs(_Dialogs)
         Dim form As New frmMain With {.MyobLicenseDetail = BLL.Helper.TestMYOBConfiguration(BLL.Helper.Configuration, False).MyobLicenseValidationEntity}
         _Context = New WindowContext()
         Threading.SynchronizationContext.SetSynchronizationContext(_Context)
@@ -101,56 +72,12 @@ Public Class MainWindowTests
         Assert.Empty(_Context.Thrown)
     End Sub
 
-    Private Shared Function Find(Of T As Control)(form As Form, name As String) As T
-        Return CType(form.Controls.Find(name, True)(0), T)
-    End Function
-
     ''' <summary>Clicks a button of the window; a worker it starts reports back through the window's context (Mono
     ''' puts its own in place whenever a control is made).</summary>
     Private Sub Click(form As Form, name As String)
         Threading.SynchronizationContext.SetSynchronizationContext(_Context)
         Find(Of Button)(form, name).PerformClick()
     End Sub
-
-    ''' <summary>The cell of a row as the grid shows it (the row's line, the cell of the given kind).</summary>
-    Private Shared Function ShownCell(Of T As DataGridViewCell)(grid As UltraGrid, row As UltraGridRow) As T
-        Dim line = CType(grid, DataGridView).Rows.Cast(Of DataGridViewRow).Single(Function(l) l.Tag Is row)
-        Return line.Cells.OfType(Of T).Single()
-    End Function
-
-    ''' <summary>Clicks a row's button cell (what the grid does for a click on it).</summary>
-    Private Shared Sub ClickButtonCell(grid As UltraGrid, row As UltraGridRow)
-        Dim cell = ShownCell(Of DataGridViewButtonCell)(grid, row)
-        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex)})
-    End Sub
-
-    Private Shared Function Row(grid As UltraGrid, documentNumber As String) As UltraGridRow
-        Return grid.Rows.Single(Function(r) Convert.ToString(r.Cells("DocumentNumber").Value) = documentNumber)
-    End Function
-
-    ''' <summary>Closes each modal dialog the window raises and keeps its caption and text.</summary>
-    Private Function CloseDialogs() As Timer
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick,
-            Sub()
-                For Each dialog In Application.OpenForms.Cast(Of Form).ToList()
-                    Select Case dialog.GetType().Name
-                        Case "MessageBoxForm"
-                            _Dialogs.Add(dialog.Text & ": " & CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
-                            dialog.DialogResult = DialogResult.OK
-                        Case "ErrorDialogInternal"
-                            _Dialogs.Add(Find(Of Control)(dialog, "lblHeader").Text & ": " & Find(Of Control)(dialog, "txtSummary").Text)
-                            Find(Of Button)(dialog, "btnButton1").PerformClick()
-                        Case "frmDisplayErrorMessage"
-                            Dim errors = Find(Of UltraGrid)(dialog, "grdErrors").Rows.Select(Function(r) CType(r.ListObject, BLL.ErrorHandler))
-                            _Dialogs.Add(dialog.Text & ": " & String.Join(" | ", errors.Select(Function(e) e.ERRID & " " & e.Description.Trim())))
-                            dialog.Close()
-                    End Select
-                Next
-            End Sub
-        closer.Start()
-        Return closer
-    End Function
 
     Private Function Count(table As String) As Integer
         Using odbc As New Data.Odbc.OdbcConnection($"Driver={{MYOAU1001}};DATABASE={_Company}")

@@ -25,35 +25,6 @@ Public Class LiveGuiTests
     Private _Closer As Timer
     Private _Context As WindowContext
 
-    ''' <summary>
-    ''' Runs the workers' completion handlers on the window's thread and keeps what they throw:
-    ''' Mono's Windows Forms drops it, where the program's exception handler would show it.
-    ''' </summary>
-    Private Class WindowContext
-        Inherits Threading.SynchronizationContext
-
-        Private ReadOnly _Window As New WindowsFormsSynchronizationContext()
-        Public ReadOnly Thrown As New List(Of Exception)
-
-        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
-            _Window.Post(Sub(s)
-                             Try
-                                 d(s)
-                             Catch ex As Exception
-                                 Thrown.Add(ex)
-                             End Try
-                         End Sub, state)
-        End Sub
-
-        Public Overrides Sub Send(d As Threading.SendOrPostCallback, state As Object)
-            _Window.Send(d, state)
-        End Sub
-
-        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
-            Return Me
-        End Function
-    End Class
-
     Public Sub New()
         CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AccountRightData"), Path.Combine(_root, "data"))
         Environment.SetEnvironmentVariable("MYOB_ACCOUNTRIGHT_DATA", Path.Combine(_root, "data"))
@@ -112,7 +83,7 @@ Public Class LiveGuiTests
 
     ''' <summary>Opens the main window as the start does after the splash check; its Load retrieves the PSA's documents on a worker.</summary>
     Private Function OpenMainWindow() As frmMain
-        _Closer = CloseDialogs()
+        _Closer = CloseDialogs(_Dialogs)
         Dim form As New frmMain With {.MyobLicenseDetail = Helper.TestMYOBConfiguration(Helper.Configuration, False).MyobLicenseValidationEntity}
         _Context = New WindowContext()
         Threading.SynchronizationContext.SetSynchronizationContext(_Context)
@@ -139,48 +110,6 @@ Public Class LiveGuiTests
         Threading.SynchronizationContext.SetSynchronizationContext(_Context)
         button.PerformClick()
     End Sub
-
-    ''' <summary>The cell of a row as the grid shows it (the row's line, the cell of the given kind).</summary>
-    Private Shared Function ShownCell(Of T As DataGridViewCell)(grid As UltraGrid, row As UltraGridRow) As T
-        Dim line = CType(grid, DataGridView).Rows.Cast(Of DataGridViewRow).Single(Function(l) l.Tag Is row)
-        Return line.Cells.OfType(Of T).Single()
-    End Function
-
-    Private Shared Function Row(grid As UltraGrid, documentNumber As String) As UltraGridRow
-        Return grid.Rows.Single(Function(r) Convert.ToString(r.Cells("DocumentNumber").Value) = documentNumber)
-    End Function
-
-    Private Shared Function Find(Of T As Control)(form As Form, name As String) As T
-        Return CType(form.Controls.Find(name, True)(0), T)
-    End Function
-
-    ''' <summary>Closes each modal dialog the window raises and keeps what it shows.</summary>
-    Private Function CloseDialogs() As Timer
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick,
-            Sub()
-                For Each dialog In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not dialog.Visible Then Continue For
-                    Select Case dialog.GetType().Name
-                        Case "MessageBoxForm"
-                            _Dialogs.Add(dialog.Text & ": " & CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
-                            dialog.DialogResult = DialogResult.OK
-                        Case "ErrorDialogInternal"
-                            _Dialogs.Add(Find(Of Control)(dialog, "lblHeader").Text & ": " & Find(Of Control)(dialog, "txtSummary").Text)
-                            Find(Of Button)(dialog, "btnButton1").PerformClick()
-                        Case "frmDisplayErrorMessage"
-                            Dim errors = Find(Of UltraGrid)(dialog, "grdErrors").Rows.Select(Function(r) CType(r.ListObject, ErrorHandler))
-                            _Dialogs.Add(dialog.Text & ": " & String.Join(" | ", errors.Select(Function(e) e.ERRID & " " & e.Description.Trim())))
-                            dialog.Close()
-                        Case "frmConfiguration"
-                            _Dialogs.Add(dialog.GetType().Name & ": " & dialog.Text)
-                            dialog.Close()
-                    End Select
-                Next
-            End Sub
-        closer.Start()
-        Return closer
-    End Function
 
     ''' <summary>What the form would leave out of an export (its GetExcluded...Record), as document numbers.</summary>
     Private Shared Function Excluded(form As frmMain, records As String) As IEnumerable(Of String)
@@ -252,8 +181,7 @@ Public Class LiveGuiTests
     <Fact>
     Public Sub ARowsStatusButtonOpensItsErrorDetails()
         Using form = OpenMainWindow()
-            Dim cell = ShownCell(Of DataGridViewButtonCell)(form.grdInventory, Row(form.grdInventory, "PO2001"))
-            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.grdInventory, {New DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex)})
+            ClickButtonCell(form.grdInventory, Row(form.grdInventory, "PO2001"))
 
             Dim details = Assert.Single(_Dialogs)
             Assert.StartsWith("PO No.PO2001 ", details)
