@@ -32,16 +32,6 @@ Public Class LiveBllTests
         Directory.Delete(_root, True)
     End Sub
 
-    Private Shared Sub CopyFolder(source As String, target As String)
-        Directory.CreateDirectory(target)
-        For Each f As String In Directory.GetFiles(source)
-            File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(source)
-            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
-        Next
-    End Sub
-
     ''' <summary>
     ''' The profile a user sets: PSA site and keys, the MYOB server and company file, sign-in.
     ''' </summary>

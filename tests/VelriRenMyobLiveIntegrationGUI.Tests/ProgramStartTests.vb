@@ -16,7 +16,7 @@ Public Class ProgramStartTests
         Dim repository As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../.."))
         Dim start As New ProcessStartInfo("mono", "012_VelriRenMyobLiveIntegrationMain/src/bin/Debug/net48/VelriRenMyobLiveIntegrationMain.exe") With {.WorkingDirectory = repository, .UseShellExecute = False}
         Try
-            LiveGuiTests.CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AccountRightData"), Path.Combine(root, "data"))
+            CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AccountRightData"), Path.Combine(root, "data"))
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(root, "config"))
             Dim configuration = LiveGuiTests.NewConfiguration()
             configuration.IsLoggingEnabled = True

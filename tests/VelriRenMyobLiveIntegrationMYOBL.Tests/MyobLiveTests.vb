@@ -28,16 +28,6 @@ Public Class MyobLiveTests
         Directory.Delete(_data, True)
     End Sub
 
-    Private Shared Sub CopyFolder(source As String, target As String)
-        Directory.CreateDirectory(target)
-        For Each f As String In Directory.GetFiles(source)
-            File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(source)
-            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
-        Next
-    End Sub
-
     Private Shared Function OpenRepository() As MyobNetRepository
         Dim service As New MyobNetConnectionService()
         Dim companyFile As New MyobCompanyFile With {.MyobUsername = "Administrator", .MyobPassword = "demo"}
