@@ -504,7 +504,7 @@ Public Class Helper
                 For Each oChild As Xml.XmlNode In oChildNodes
                     ' Every child of the node must carry a "key" attribute. A child without one
                     ' fails here with a NullReferenceException.
-                    If oChild.Attributes.Item("key").Value.Trim = sKey.Trim Then
+                    If oChild.Attributes("key").Value.Trim = sKey.Trim Then
                         oNode.RemoveChild(oChild)
                     End If
                 Next

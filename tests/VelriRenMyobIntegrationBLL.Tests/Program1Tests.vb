@@ -103,6 +103,21 @@ Public Class Program1Tests
         Assert.True(loaded.IsAddMYOBCustomerCards)
     End Sub
 
+    ''' <summary>Payment-term rows saved as the mapping window saves them, payment terms off: the splash's load and save.</summary>
+    <Fact>
+    Public Sub SavingWithPaymentTermsOffRemovesThePaymentTermRows()
+        Helper.SaveConfiguration(Helper.Configuration)
+        Dim doc As New Xml.XmlDocument
+        doc.Load(Helper.GetConfigurationFileName())
+        Helper.UpdateElement(doc.SelectSingleNode("//appSettings"), doc, "PaymentTerm_1", "Net 30,3", False)
+        Helper.UpdateElement(doc.SelectSingleNode("//appSettings"), doc, "PaymentTerm_2", "Cash,1", False)
+        doc.Save(Helper.GetConfigurationFileName())
+
+        Helper.SaveConfiguration(Helper.LoadConfiguration(""))
+
+        Assert.DoesNotContain("PaymentTerm_", IO.File.ReadAllText(Helper.GetConfigurationFileName()))
+    End Sub
+
     <Fact>
     Public Sub TestMYOBConfigurationOpensTheCompanyFileAndTheLicenceIsRefused()
         Dim result = Helper.TestMYOBConfiguration(Helper.Configuration, True)

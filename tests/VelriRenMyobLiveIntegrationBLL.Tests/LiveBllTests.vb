@@ -64,6 +64,21 @@ Public Class LiveBllTests
         Assert.Equal({"Default", "Office"}, Helper.GetConfigNameList())
     End Sub
 
+    ''' <summary>Payment-term rows saved as the mapping window saves them, payment terms off: the splash's load and save.</summary>
+    <Fact>
+    Public Sub SavingWithPaymentTermsOffRemovesThePaymentTermRows()
+        Helper.SaveConfiguration(NewConfiguration(), "Default")
+        Dim doc As New Xml.XmlDocument
+        doc.Load(Helper.GetConfigurationFileName())
+        Helper.UpdateElement(doc.SelectSingleNode("//appSettings"), doc, "PaymentTerm_1", "Net 30,3", False)
+        Helper.UpdateElement(doc.SelectSingleNode("//appSettings"), doc, "PaymentTerm_2", "Cash,1", False)
+        doc.Save(Helper.GetConfigurationFileName())
+
+        Helper.SaveConfiguration(Helper.LoadConfiguration("Default"), "Default")
+
+        Assert.DoesNotContain("PaymentTerm_", File.ReadAllText(Helper.GetConfigurationFileName()))
+    End Sub
+
     <Fact>
     Public Sub TestMYOBConfigurationReportsLicenceRefused()
         Dim result = Helper.TestMYOBConfiguration(NewConfiguration(), True)
