@@ -2,6 +2,8 @@ Imports Cyvorix.Framework.Crypto
 Imports Cyvorix.Framework.ProgressProxy
 Imports Cyvorix.Framework.ObjectVisualiser
 Imports Cyvorix.Framework.DefaultExceptionHandler
+Imports System.IO
+Imports System.Windows.Forms
 Imports Xunit
 
 Public Class FrameworkTests
@@ -37,20 +39,26 @@ Public Class FrameworkTests
         Assert.Contains("inner cause", text)
     End Sub
 
+    ''' <summary>
+    ''' The handler as both programs set it up at start, with program 1's App.config (the dialog shown, Continue
+    ''' clicked): an exception on the window thread is logged by 014's own log4net settings under ApplicationData.
+    ''' </summary>
     <Fact>
-    Public Sub SetupHandlesThrownExceptionThroughConfiguredHandler()
-        Dim appender As New log4net.Appender.MemoryAppender
-        log4net.Config.BasicConfigurator.Configure(appender)
-        log4net.LogManager.GetLogger("Cyvorix.Framework.DefaultExceptionHandler")
-        Setup.Register(RegisterWithEventHandler.AppDomain, DefaultExceptionFlags.Empty)
-        Try
-            Throw New InvalidOperationException("unhandled in test")
-        Catch ex As Exception
-            Setup.Handle(ex)
-        Finally
-            Setup.Unregister(RegisterWithEventHandler.AppDomain)
-        End Try
-        Dim events = appender.GetEvents()
-        Assert.Contains(events, Function(e) e.Level Is log4net.Core.Level.Fatal AndAlso e.RenderedMessage.Contains("unhandled in test"))
+    Public Sub UnhandledThreadExceptionIsLoggedUnderApplicationData()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "FrameworkTests-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", folder)
+        Setup.SetApplicationClass(ApplicationClass.WindowsForms)
+        Setup.Register(RegisterWithEventHandler.Thread, DefaultExceptionFlags.Empty)
+        Using closer As New Timer With {.Interval = 200, .Enabled = True}
+            AddHandler closer.Tick, Sub()
+                                        For Each dialog In Application.OpenForms.OfType(Of UnhandledExceptionDialog)().ToList()
+                                            CType(dialog.Controls.Find("btnContinue", True)(0), Button).PerformClick()
+                                        Next
+                                    End Sub
+            Application.OnThreadException(New InvalidOperationException("unhandled in test"))
+        End Using
+        Setup.Unregister(RegisterWithEventHandler.Thread)
+        log4net.LogManager.Shutdown()
+        Assert.Contains("unhandled in test", File.ReadAllText(Path.Combine(folder, "Cyvorix", "UnhandledExceptions.log")))
     End Sub
 End Class
