@@ -119,12 +119,20 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Each mode starts its own worker only when it is idle, so a click during a running export
-    ''' does nothing.
+    ''' As program 1's Export, nothing starts while no row is to be sent or a row to be sent is
+    ''' invalid. Each mode starts its own worker only when it is idle, so a click during a running
+    ''' export does nothing.
     ''' </summary>
     Private Sub btnExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExport.Click
         Dim worker As System.ComponentModel.BackgroundWorker = If(_ScreenMode = ScreenModeEnum.VelrirenToMYOB, bgwExportToMYOB, bgwExportToCW)
-        If Not worker.IsBusy Then
+        Dim grids = If(_ScreenMode = ScreenModeEnum.VelrirenToMYOB, {If(chkIncludeInvoices.Checked, grdInvoices, Nothing), If(chkIncludeExpenses.Checked, grdExpenses, Nothing), If(chkIncludeInventory.Checked, grdInventory, Nothing)}, {grdInvoicePayments})
+        ' The rows sent: those not excluded of the ticked document types, or of the payments.
+        Dim rows As List(Of Infragistics.Win.UltraWinGrid.UltraGridRow) = grids.Where(Function(g) g IsNot Nothing).SelectMany(Function(g) g.Rows).Where(Function(r) Not Convert.ToBoolean(r.Cells("Exclude").Value)).ToList()
+        If Not rows.Any(Function(r) r.Cells("Exclude").Activation <> Infragistics.Win.UltraWinGrid.Activation.NoEdit) Then
+            MessageBox.Show("Please select at least one VelriRen transaction to export to MYOB.", "Export To MYOB", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        ElseIf rows.Any(Function(r) Not Convert.ToBoolean(r.Cells("IsValid").Value)) Then
+            MessageBox.Show("Unable to export to MYOB because the VelriRen data being exported is not valid." & Environment.NewLine & Environment.NewLine & "Please review any transactions highlighted in red before proceeding.", "Export To MYOB", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        ElseIf Not worker.IsBusy Then
             Me.UseWaitCursor = True
             EnableExportControls(False)
             _ProgressProxy = New ProgressProxy()

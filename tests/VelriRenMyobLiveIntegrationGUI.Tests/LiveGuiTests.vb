@@ -154,18 +154,31 @@ Public Class LiveGuiTests
     End Sub
 
     <Fact>
-    Public Sub ExportIsRefusedByTheLicenceCheckAndLeavesTheCompanyFile()
+    Public Sub ExportRefusesInvalidRowsAndNoRowsAndIsOtherwiseRefusedByTheLicenceCheck()
         Dim before As String = CompanyFileRecords()
+        Dim unposted As String = _Psa.GetJson("finance/accounting/unpostedinvoices")
         Using form = OpenMainWindow()
+            ' INV1002 and PO2001 are invalid and sent.
+            Click(form.btnExport)
+            Assert.Equal({"Export To MYOB: Unable to export to MYOB because the VelriRen data being exported is not valid." & Environment.NewLine & Environment.NewLine & "Please review any transactions highlighted in red before proceeding."}, _Dialogs)
+
+            Row(form.grdInvoices, "INV1002").Cells("Exclude").Value = True
+            Row(form.grdInventory, "PO2001").Cells("Exclude").Value = True
             Click(form.btnExport)
             WaitForWorkers(form)
-
-            Dim refusal = Assert.Single(_Dialogs)
+            Dim refusal = Assert.Single(_Dialogs.Skip(1))
             Assert.StartsWith("License Invalid: LicenseException: ", refusal)
             Assert.Contains("has expired", refusal)
             Assert.Equal("Pending", Row(form.grdInvoices, "INV1001").Cells("ExportStatus").Value)
+
+            ' With the valid rows' types unticked nothing is left to send.
+            form.chkIncludeInvoices.Checked = False
+            form.chkIncludeExpenses.Checked = False
+            Click(form.btnExport)
+            Assert.Equal("Export To MYOB: Please select at least one VelriRen transaction to export to MYOB.", _Dialogs.Last())
         End Using
         Assert.Equal(before, CompanyFileRecords())
+        Assert.Equal(unposted, _Psa.GetJson("finance/accounting/unpostedinvoices"))
     End Sub
 
     <Fact>
