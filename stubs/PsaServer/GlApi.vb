@@ -20,7 +20,7 @@ Public Module GlApi
                     {"batchIdentifier", Param(params, "GLBatchID")}, {"thruDate", Param(params, "ThruDate")},
                     {"exportInvoicesFlag", Param(params, "InvoiceOption") = "True"}, {"exportExpensesFlag", Param(params, "ExpenseOption") = "True"},
                     {"exportProductsFlag", Param(params, "ExportInventory") = "True"}})
-                Return "<?xml version=""1.0"" encoding=""utf-8""?>" & GLExport(batch).ToString(SaveOptions.DisableFormatting)
+                Return "<?xml version=""1.0"" encoding=""utf-8""?>" & GLExport(store, batch).ToString(SaveOptions.DisableFormatting)
             Case "UpdateBatch"
                 Dim ids = Param(params, "GLEntryRecIDList").Split({","c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(i) i.Trim()).ToList()
                 If ids.Count = 0 Then Throw New PsaException(400, "InvalidObject", "GLEntryRecIDList must not be empty.")
@@ -48,7 +48,7 @@ Public Module GlApi
     End Function
 
     ''' <summary>The batch as the GLExport document the 2.5 CreateBatch returns.</summary>
-    Private Function GLExport(batch As JObject) As XElement
+    Private Function GLExport(store As PsaStore, batch As JObject) As XElement
         Dim s = CType(batch("exportSettings"), JObject)
         Dim root As New XElement("GLExport",
             New XAttribute("CogsOption", CStr(s("cogsFlag"))), New XAttribute("SalesTaxOption", CStr(s("salesTaxFlag"))),
@@ -67,6 +67,12 @@ Public Module GlApi
             Dim supplier = batch("vendors").FirstOrDefault(Function(v) CStr(v("accountNumber")) = CStr(purchase.Attribute("VendorAccountNumber")))
             purchase.SetAttributeValue("VendorName", If(supplier Is Nothing OrElse Not supplier("vendor").HasValues, "", CStr(supplier("vendor")("identifier"))))
         Next
+        ' A vendor's contact names, from the contact it refers to (empty without one), as the 3.0 conversion looks them up.
+        For Each pair In root.Element("Vendors").Elements().Zip(batch("vendors"), Function(e, v) New With {e, v})
+            Dim contact = If(pair.v("contact").HasValues, store.List("contacts").FirstOrDefault(Function(c) CStr(c("id")) = CStr(pair.v("contact")("id"))), Nothing)
+            pair.e.SetAttributeValue("LastName", If(contact Is Nothing, "", CStr(contact("lastName"))))
+            pair.e.SetAttributeValue("FirstName", If(contact Is Nothing, "", CStr(contact("firstName"))))
+        Next
         Return root
     End Function
 
@@ -84,12 +90,32 @@ Public Module GlApi
         Return sectionElement
     End Function
 
+    ''' <summary>
+    ''' The names that the 3.0 path's conversion into this document (WebRequestEngine_Class in the CW library) gives
+    ''' a record's own values beside its properties' names, by element: name=path of the value in the record.
+    ''' </summary>
+    Private ReadOnly ConversionNames As New Dictionary(Of String, String()) From {
+        {"Vendor", {"BillingTermsRecID=billingTerms.id"}},
+        {"Customer", {"ContactName=contact.name", "ContactRecID=contact.id", "SiteName=site.name", "SiteRecID=site.id",
+                      "BillingTermsRecID=billingTerms.id", "TaxCodeRecID=taxCode.id", "CurrencyRecID=currency.id"}},
+        {"Transaction", {"BillingTermsRecID=billingTerms.id", "InvoiceRecID=id", "CurrencyRecID=currency.id"}},
+        {"Detail", {"CurrencyRecID=currency.id", "TaxGroup=taxCode.name", "IsTaxable=taxableFlag", "Class=glClass",
+                    "ItemRecID=item.id", "ProductRecID=product.id"}},
+        {"Expense", {"CurrencyID=currency.symbol", "CurrencyRecID=currency.id", "ExpenseTypeRecID=expenseType.id"}},
+        {"ExpenseTransaction", {"CurrencyID=currency.symbol", "CurrencyRecID=currency.id"}},
+        {"ExpenseBillDetail", {"CurrencyID=currency.symbol", "CurrencyRecID=currency.id"}},
+        {"PurchaseTransaction", {"CurrencyRecID=currency.id", "BillingTermsRecID=billingTerms.id"}},
+        {"PurchaseDetail", {"CurrencyRecID=currency.id"}}}
+
     ''' <summary>One element whose attributes are the record's values: references give their name or identifier.</summary>
     Private Function Element(name As String, record As JObject) As XElement
         Dim result As New XElement(name)
         Dim add = Sub(attribute As String, value As String)
                       If result.Attribute(attribute) Is Nothing Then result.Add(New XAttribute(attribute, If(value, "")))
                   End Sub
+        For Each pair In If(ConversionNames.ContainsKey(name), ConversionNames(name), New String() {})
+            add(pair.Split("="c)(0), CStr(record.SelectToken(pair.Split("="c)(1))))
+        Next
         For Each prop In record.Properties()
             Dim key = Char.ToUpper(prop.Name(0)) & prop.Name.Substring(1).Replace("Flag", "")
             Select Case prop.Value.Type
@@ -107,6 +133,15 @@ Public Module GlApi
                     End Select
                 Case JTokenType.Array
                     If prop.Name = "id" Then add("GLEntryRecID", String.Join(",", prop.Value.Select(Function(v) CStr(v))))
+                    ' Tax levels as the 3.0 conversion names them: a line's, and a header's past level 1, carry the level number.
+                    If prop.Name = "taxLevels" AndAlso {"Customer", "Transaction", "Detail"}.Contains(name) Then
+                        If name <> "Customer" Then add("TaxLevels", CStr(prop.Value.Count()))
+                        For Each level In prop.Value
+                            Dim n = If(name = "Detail" OrElse CStr(level("taxLevel")) <> "1", CStr(level("taxLevel")), "")
+                            add("TaxRate" & n, CStr(level("taxRate"))) : add("TaxCodeXref" & n, CStr(level("taxCodeXref")))
+                            add("AgencyXref" & n, CStr(level("agencyXref"))) : add("TaxLevel" & n, CStr(level("taxLevel")))
+                        Next
+                    End If
                 Case JTokenType.Null
                     Select Case prop.Name
                         Case "item" : add("ItemID", "")

@@ -151,6 +151,7 @@ Public Class Program1Tests
     <Fact>
     Public Sub ExportWritesTheBatchsSalesAndPurchasesIntoTheCompanyFile()
         StartPsa()
+        Helper.Configuration.VelriRenAPIVersion = "2.5" ' as program 1's configuration window saves it
         Dim mapping As New Xml.XmlDocument
         mapping.Load(Helper.GetMyboMappingFileName(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelriRenMyobIntegration.exe")))
         Helper.SetMyobMapping(mapping)
@@ -169,7 +170,10 @@ Public Class Program1Tests
             Assert.Empty(conn.LastWriteErrors)
 
             Dim sales = conn.ReadDataTable("SELECT InvoiceNumber, TotalLines, TotalTax FROM Sales WHERE InvoiceNumber LIKE 'INV%' ORDER BY InvoiceNumber")
-            Assert.Equal({"INV1001", "INV1002"}, sales.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("InvoiceNumber"))))
+            Assert.Equal({"INV1001 300 30", "INV1002 100 10"}, sales.Rows.Cast(Of DataRow).Select(Function(r) $"{r("InvoiceNumber")} {r("TotalLines")} {r("TotalTax")}"))
+            ' INV1001's lines are positive, its labour line on the PSA's job J100.
+            Dim lines = conn.ReadDataTable("SELECT s.InvoiceNumber, l.Description, l.TaxExclusiveTotal, l.JobNumber FROM SaleLines l JOIN Sales s ON s.SaleID = l.SaleID ORDER BY l.SaleLineID")
+            Assert.Equal({"Router 200 ", "Installation labour 100 J100"}, lines.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("InvoiceNumber")) = "INV1001").Select(Function(r) $"{r("Description")} {r("TaxExclusiveTotal")} {r("JobNumber")}"))
             Assert.Equal(1, conn.ReadDataTable("SELECT * FROM Customers WHERE CardIdentification = 'CUST001'").Rows.Count)
             Assert.Equal(2, conn.ReadDataTable("SELECT * FROM Purchases WHERE CardRecordID IN (SELECT CardRecordID FROM Suppliers WHERE CardIdentification <> 'OFFSUP')").Rows.Count)
         End Using
@@ -217,6 +221,7 @@ Public Class Program1Tests
     <Fact>
     Public Sub GetCreateBatchValidatesTheBatchAgainstTheCompanyFile()
         StartPsa()
+        Helper.Configuration.VelriRenAPIVersion = "2.5" ' as program 1's configuration window saves it
         Dim settings = Helper.GetWebRequestSettingsFromConfiguration()
         Dim psa = Engine()
         Dim batch As Batch
@@ -230,6 +235,7 @@ Public Class Program1Tests
         Assert.False(invoice.IsValid)
         Assert.Contains("Item Number 'RT-200' does not exist in MYOB.", invoice.ErrorMessage)
         Assert.DoesNotContain("J100", invoice.ErrorMessage)
+        Assert.Contains("Job Number 'J200' does not exist in MYOB.", batch.InvoiceDataset.Transaction.Single(Function(t) t.DocumentNumber = "INV1002").ErrorMessage)
         Dim purchase = batch.InventoryDataset.PurchaseTransaction.Single(Function(t) t.DocumentNumber = "PO2001")
         Assert.Contains("Item Number 'RT-200' does not exist in MYOB.", purchase.ErrorMessage)
     End Sub

@@ -36,7 +36,7 @@ Public Class WebRequestEngineTests
             Dim acme = invoices.Transaction(0)
             Assert.Equal("CUST001", acme.CustomerRow.AccountNumber)
             Dim router = acme.GetTransactionDetailRows().First(Function(d) d.ItemID = "RT-200")
-            Assert.Equal({2D, 100D, 200D}, {router.Quantity * -1, router.ItemPrice, router.Total * -1})
+            Assert.Equal({2D, 100D, 200D}, {router.Quantity, router.ItemPrice, router.Total})
             Dim invoiceValidator As New PSAInvoiceValidator()
             For Each transaction In invoices.Transaction
                 invoiceValidator.TransactionValidation(transaction, repository, False)
