@@ -74,7 +74,11 @@ Public Class LiveGuiTests
     ''' <summary>Opens the main window as the start does after the splash check; its Load retrieves the PSA's documents on a worker.</summary>
     Private Function OpenMainWindow() As frmMain
         _Closer = CloseDialogs(_Dialogs)
-        Dim form As New frmMain With {.MyobLicenseDetail = Helper.TestMYOBConfiguration(Helper.Configuration, False).MyobLicenseValidationEntity}
+        ' The splash makes this check on a worker. Here a window's context from an earlier test would take the WCF
+        ' call's completion, which Mono then leaves unrun until the call times out.
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+        Dim licence = Helper.TestMYOBConfiguration(Helper.Configuration, False).MyobLicenseValidationEntity
+        Dim form As New frmMain With {.MyobLicenseDetail = licence}
         _Context = New WindowContext()
         Threading.SynchronizationContext.SetSynchronizationContext(_Context)
         form.Show()
