@@ -235,10 +235,11 @@ Public Class ExceptionVisualiser : Inherits VisualiserBase
       objMethodBase = objStackFrame.GetMethod()
 
       ' An empty strSkipClassName keeps every frame. Otherwise any frame whose declaring type
-      ' name contains the text, case-sensitively, is dropped.
-      If strSkipClassName = "" OrElse _
+      ' name contains the text, case-sensitively, is dropped. A frame with no method (Mono's
+      ' wrapper frames, which .NET's own trace never lists) is left out.
+      If objMethodBase IsNot Nothing AndAlso (strSkipClassName = "" OrElse _
           objMethodBase.DeclaringType.Name.IndexOf(strSkipClassName) _
-          <= -1 Then
+          <= -1) Then
 
         objStringBuilder.Append(StackFrameToString(objStackFrame))
       End If

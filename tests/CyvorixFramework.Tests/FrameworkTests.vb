@@ -40,6 +40,32 @@ Public Class FrameworkTests
     End Sub
 
     ''' <summary>
+    ''' 014's report of an exception thrown by one of an event's two handlers: Mono lists a delegate-invoke frame
+    ''' with no method in that trace, and the report still names the exception.
+    ''' </summary>
+    <Fact>
+    Public Sub ExceptionVisualiserReportsTraceHoldingFrameWithoutMethod()
+        Dim source As New EventSource
+        AddHandler source.Raised, Sub(sender, e)
+                                  End Sub
+        AddHandler source.Raised, Sub(sender, e) Throw New FormatException("thrown by a handler")
+        Dim ex As Exception = Assert.Throws(Of FormatException)(Sub() source.Raise())
+        Assert.Contains(New StackTrace(ex, True).GetFrames(), Function(frame) frame.GetMethod() Is Nothing)
+        Dim visualiser As New ExceptionVisualiser(ex, 3) With {.IncludeStackTrace = True}
+        Dim text As String = visualiser.ToString()
+        Assert.Contains("System.FormatException", text)
+        Assert.Contains("thrown by a handler", text)
+    End Sub
+
+    Private Class EventSource
+        Public Event Raised As EventHandler
+
+        Public Sub Raise()
+            RaiseEvent Raised(Me, EventArgs.Empty)
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' The handler as both programs set it up at start, with program 1's App.config (the dialog shown, Continue
     ''' clicked): an exception on the window thread is logged by 014's own log4net settings under ApplicationData.
     ''' </summary>
