@@ -302,7 +302,7 @@ Public Class Constants
         ''' Custom date format giving 14 digits: a four-digit year, then month, day, hour, minutes
         ''' and seconds at two digits each.
         ''' </summary>
-        Public Const GLBatchFormat As String = "yyyyMMddhhmmss"
+        Public Const GLBatchFormat As String = "yyyyMMddHHmmss"
         Public Const GLInterfactID As String = "Other"
         Public Const OwernerLevel As String = ""
         Private Shared _GLBatchID As String = String.Empty
