@@ -73,8 +73,8 @@ Public Class MyobImport
         End If
 
         Dim dt As DataTable = oConn.ReadDataTable(strSQL)
-        ' VB array bounds are upper bounds, so this holds 2n+1 rows for n sales. Each sale adds at
-        ' most two entries, e.g. 3 sales give indices 0 to 6 with at most 6 used.
+        ' VB array bounds are upper bounds, so this holds 2n+1 rows for n sales. Each settlement
+        ' line adds two entries, and the array is grown below when more room is needed.
         Dim arrSettleCredit(dt.Rows.Count * 2, 1) As Double
 
         Dim intX As Integer = 0
@@ -82,13 +82,14 @@ Public Class MyobImport
         For Each oDataRow As DataRow In dt.Rows
             invoiceID = CType(oDataRow.Item("SaleID"), Integer)
             strSQL = String.Empty
-            ' Looks up the current sale as a credit note. Results are ordered newest first, so
-            ' only its most recent settlement is used below.
-            strSQL = String.Format("Select sc.CreditNoteID,sc.SettledCreditID,sc.AmountSettled,scl.SaleID from SettledCredits sc Inner Join SettledCreditLines scl on scl.SettledCreditID = sc.SettledCreditID where sc.CreditNoteID = {0} order by sc.TransactionDate desc", invoiceID)
+            ' Looks up the current sale as a credit note. Results are ordered newest first, and
+            ' every settlement line is used below with the amount settled on that line.
+            strSQL = String.Format("Select sc.CreditNoteID,sc.SettledCreditID,scl.AmountSettled,scl.SaleID from SettledCredits sc Inner Join SettledCreditLines scl on scl.SettledCreditID = sc.SettledCreditID where sc.CreditNoteID = {0} order by sc.TransactionDate desc", invoiceID)
             Dim dtSettledCredit As DataTable = oConn.ReadDataTable(strSQL)
 
             If dtSettledCredit.Rows IsNot Nothing AndAlso dtSettledCredit.Rows.Count > 0 Then
-                Dim drSettledCredit As DataRow = dtSettledCredit.Rows(0)
+                For Each drSettledCredit As DataRow In dtSettledCredit.Rows
+                If intX + 1 > arrSettleCredit.GetUpperBound(0) Then arrSettleCredit = GrowSettleCredit(arrSettleCredit, (intX + 1) * 2)
                 ' Each settlement adds two entries: the credited sale gains the settled amount and
                 ' the credit note loses it. For example, credit note 12 settling 50 on sale 7
                 ' stores (7, 50) and (12, -50).
@@ -100,6 +101,7 @@ Public Class MyobImport
                 arrSettleCredit(intX, 0) = CType(drSettledCredit("CreditNoteID"), Double)
                 arrSettleCredit(intX, 1) = CType(drSettledCredit("AmountSettled"), Double) * -1
                 intX += 1
+                Next
             End If
         Next
 
@@ -111,15 +113,14 @@ Public Class MyobImport
             Dim tempSaleID As Integer
 
             tempSaleID = CType(oDataRow.Item("SaleID"), Integer)
-            ' Only the first matching entry applies, so a sale that appears in several entries
-            ' gets only the one written earliest.
+            ' Every matching entry applies, so a sale that appears in several entries gets their
+            ' sum.
             For creditRecordCount As Integer = 0 To intX - 1
                 Dim SaleID As Double = Convert.ToInt32(arrSettleCredit(creditRecordCount, 0))
                 Dim Amount As Double = arrSettleCredit(creditRecordCount, 1)
 
                 If Convert.ToInt32(SaleID) = tempSaleID Then
-                    AmountSettled = Amount
-                    Exit For
+                    AmountSettled += Amount
                 End If
             Next
 
@@ -145,6 +146,15 @@ Public Class MyobImport
         Next
 
         Return oRetInvoice
+    End Function
+
+    Private Shared Function GrowSettleCredit(ByVal arr(,) As Double, ByVal newUpper As Integer) As Double(,)
+        Dim arrNew(newUpper, 1) As Double
+        For i As Integer = 0 To arr.GetUpperBound(0)
+            arrNew(i, 0) = arr(i, 0)
+            arrNew(i, 1) = arr(i, 1)
+        Next
+        Return arrNew
     End Function
 
     ''' <summary>
