@@ -48,7 +48,9 @@ Partial Public Class frmConfiguration
     Private Function IsValidProjectDelimiter(ByVal oValue As String) As Boolean
         Dim returnValid As Boolean = True
 
-        If oValue.Length > 0 Then
+        If oValue.Length > 1 Then
+            returnValid = False
+        ElseIf oValue.Length > 0 Then
             Dim value As Char = Convert.ToChar(oValue)
 
             If Char.IsLetter(value) Then
@@ -234,25 +236,37 @@ Partial Public Class frmConfiguration
         bgwCWTesting.ReportProgress(10, "Connecting to VelriRen Server.")
 
         Try
-            If rdoAPIVersion1_0.Checked Then
+            ' The controls are read on the UI thread; the test itself runs on this worker thread.
+            Dim username As String = Nothing, password As String = Nothing, site As String = Nothing, companyID As String = Nothing
+            Dim publicKey As String = Nothing, privateKey As String = Nothing, isVersion1_0 As Boolean = False
+            Me.Invoke(New MethodInvoker(Sub()
+                                            username = Me.txtCWUsername.Text
+                                            password = Me.txtCWPassword.Text
+                                            site = Me.txtCWSite.Text
+                                            companyID = Me.txtCWCompanyID.Text
+                                            publicKey = Me.txtCWPublicKey.Text
+                                            privateKey = Me.txtCWPrivateKey.Text
+                                            isVersion1_0 = rdoAPIVersion1_0.Checked
+                                        End Sub))
+            If isVersion1_0 Then
                 e.Result = BLL.Helper.TestVelriRenConnection(
-                                        Me.txtCWUsername.Text,
-                                        Me.txtCWPassword.Text,
-                                        Me.txtCWSite.Text,
-                                        Me.txtCWCompanyID.Text,
+                                        username,
+                                        password,
+                                        site,
+                                        companyID,
                                         "1",
-                                        Me.txtCWPublicKey.Text,
-                                        Me.txtCWPrivateKey.Text,
+                                        publicKey,
+                                        privateKey,
                                         "1.0")
             Else
                 e.Result = BLL.Helper.TestVelriRenConnection(
-                                        Me.txtCWUsername.Text,
-                                        Me.txtCWPassword.Text,
-                                        Me.txtCWSite.Text,
-                                        Me.txtCWCompanyID.Text,
+                                        username,
+                                        password,
+                                        site,
+                                        companyID,
                                         "1",
-                                        Me.txtCWPublicKey.Text,
-                                        Me.txtCWPrivateKey.Text,
+                                        publicKey,
+                                        privateKey,
                                         "2.5")
             End If
 
@@ -273,9 +287,10 @@ Partial Public Class frmConfiguration
     End Sub
 
     Private Sub bgwCWTesting_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles bgwCWTesting.ProgressChanged
-        ' Progress 10 is the first report, and it starts the dot animation. RunWorkerCompleted
-        ' stops it.
+        ' Progress 10 is the first report, and it starts the dot animation. Progress 100 and
+        ' RunWorkerCompleted stop it.
         If e.ProgressPercentage = 10 Then tmeCWTesting.Enabled = True
+        If e.ProgressPercentage = 100 Then tmeCWTesting.Enabled = False
         Dim oState As String
         oState = CType(e.UserState, String)
         Me.lblCWConnectionStatus.Text = oState
@@ -319,6 +334,16 @@ Partial Public Class frmConfiguration
     End Sub
 
     Private Sub bgwMYOBTest_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwMYOBTest.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            _TestConnectionPassed = False
+            Me.lblMYOBConnectionStatus.Text = "Connection Failed."
+            Me.lblMYOBConnectionStatus.Appearance.ForeColor = Color.Red
+            Me.txtMYOBConnectionResult.Appearance.ForeColor = Color.Red
+            Me.txtMYOBConnectionResult.Text = e.Error.Message
+            Me.Cursor = Cursors.Arrow
+            DisableMYOBTestConnectionControl(True)
+            Exit Sub
+        End If
         Dim oResult As BLL.Helper.MYOBTestResult = CType(e.Result, BLL.Helper.MYOBTestResult)
 
         ' Success needs both an empty error and a valid licence. A connection that works but has
@@ -538,10 +563,10 @@ Partial Public Class frmConfiguration
         ' instead of waiting for an event.
         Select Case programUpdater.UpdateStepOn
             Case wyDay.Controls.UpdateStepOn.UpdateAvailable
-                UpdateAvailable(Me, New EventArgs)
+                Me.Invoke(New EventHandler(AddressOf UpdateAvailable), Me, New EventArgs)
 
             Case wyDay.Controls.UpdateStepOn.UpdateDownloaded, wyDay.Controls.UpdateStepOn.UpdateReadyToInstall
-                ReadyToBeInstalled(Me, New EventArgs())
+                Me.Invoke(New EventHandler(AddressOf ReadyToBeInstalled), Me, New EventArgs())
 
             Case Else
                 programUpdater.ForceCheckForUpdate()
