@@ -48,12 +48,13 @@ Public Class frmDisplayErrorMessage
         For Each ex As ErrorHandler In Me._ImportExceptions
             t = t & ex.ERRID.Replace(Environment.NewLine, "") & Environment.NewLine & "+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++" & Environment.NewLine & ex.Title & Environment.NewLine & ex.Description & Environment.NewLine
         Next
-        ' With no rows the clipboard is cleared rather than left holding older text.
+        ' With no rows the shown message text is copied instead.
         If t <> String.Empty Then
             Clipboard.SetText(t)
             MessageBox.Show("Copied to clipboard")
-        Else
-            Clipboard.Clear()
+        ElseIf Me.txtErrorMessage.Text <> String.Empty Then
+            Clipboard.SetText(Me.txtErrorMessage.Text)
+            MessageBox.Show("Copied to clipboard")
         End If
     End Sub
     Private Sub grdErrors_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grdErrors.InitializeLayout
