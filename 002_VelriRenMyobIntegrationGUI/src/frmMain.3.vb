@@ -64,17 +64,17 @@ Partial Public Class frmMain
         'Set License Warning
         SetMyobLicenseWarning()
 
+        ' Initialize data values
+        chkIncludeInvoices.Checked = Helper.Configuration.IsIncludeInvoice
+        chkIncludeExpenses.Checked = Helper.Configuration.IsIncludeExpense
+        chkIncludeInventory.Checked = Helper.Configuration.IsIncludeInventory
+
         'MIN-523: Populate Payment Terms
         If chkIncludeInvoices.Checked AndAlso Helper.Configuration.IsUsePaymentTerm Then
             Helper.Configuration.PaymentTermLists = Helper.ReadPaymentTermsFromConfig()
         Else
             Helper.Configuration.PaymentTermLists = Nothing
         End If
-
-        ' Initialize data values
-        chkIncludeInvoices.Checked = Helper.Configuration.IsIncludeInvoice
-        chkIncludeExpenses.Checked = Helper.Configuration.IsIncludeExpense
-        chkIncludeInventory.Checked = Helper.Configuration.IsIncludeInventory
 
         ' MIN-924: From date must be one day after the last export
         If Helper.Configuration.InvoiceUpdateDateTo = DateTime.MinValue Then
@@ -257,9 +257,9 @@ Partial Public Class frmMain
             Try
                 em.Open()
 
-                ' Missing configuration values abort here. The exception is caught below and
-                ' e.Result stays Nothing, so the completion handler shows no summary and updates
-                ' no batch.
+                ' Missing configuration values abort here. The exception is passed on to the
+                ' completion handler, which shows it instead of a summary, and no batch is
+                ' updated.
                 If Not CheckExistConfigurationVariables(em) Then
                     Throw New ConfigurationException
                 End If
@@ -342,7 +342,9 @@ Partial Public Class frmMain
                 e.Result = r
 
             Catch ex As ConfigurationException
+                Throw
             Catch ex As MyobDataException
+                Throw
             Finally
                 ' Closing here runs on success and on caught exceptions alike. The Using block
                 ' then disposes the connection.
@@ -378,6 +380,7 @@ Partial Public Class frmMain
         ' An exception thrown in DoWork ends here with a dialog. Summary, batch warning and grid
         ' updates are all skipped.
         If e.Error IsNot Nothing Then
+            Me.UseWaitCursor = False
             If TypeOf e.Error Is LicenseException Then
                 ErrorDialog.Show(Me, e.Error, "License Invalid", ErrorDialogButtons.OKOnly, True)
             Else
@@ -563,6 +566,7 @@ Partial Public Class frmMain
         _ProgressProxy = Nothing
 
         If e.Error IsNot Nothing Then
+            Me.UseWaitCursor = False
             If TypeOf e.Error Is LicenseException Then
                 ErrorDialog.Show(Me, e.Error, "License Invalid", ErrorDialogButtons.OKOnly, True)
             Else
@@ -603,10 +607,13 @@ Partial Public Class frmMain
         EnableExportControls(True)
         log.InfoFormat("Export Data to VelriRen finish.")
 
-        ' Set only after a payment export completes without error. An error returns earlier, so a
+        ' Set only after a payment export completes without error and with no failed invoice. An
+        ' error returns earlier, so a
         ' failed run leaves the saved date unchanged. On close this value is saved, and the next
         ' load starts the From date one day after it.
-        _LastInvoiceUpdateDateTo = dteInvoiceDateTo.DateTime
+        If e.Result Is Nothing OrElse Not CType(e.Result, List(Of MyobImport.InvoiceExportItem)).Any(Function(i) i.FailedExport) Then
+            _LastInvoiceUpdateDateTo = dteInvoiceDateTo.DateTime
+        End If
     End Sub
 
 #End Region
