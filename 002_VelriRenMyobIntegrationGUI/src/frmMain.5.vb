@@ -373,7 +373,9 @@ Partial Public Class frmMain
         ' as "<namespace>.Failed.png". If no resource has that name the stream is Nothing, and
         ' Image.FromStream then throws.
         Using manifestResourceStream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(GetType(frmMain).Namespace & "." & iconName)
-            oResultImage = Image.FromStream(manifestResourceStream)
+            Using oStreamImage As Image = Image.FromStream(manifestResourceStream)
+                oResultImage = New Bitmap(oStreamImage)
+            End Using
         End Using
 
         Return oResultImage
