@@ -423,7 +423,7 @@ Partial Public Class frmMain
         If amountVal < 0 Then
             neg = True
         End If
-        amountStr = amountVal.ToString("C", oNumberFormatInfo)
+        amountStr = Math.Abs(amountVal).ToString("C", oNumberFormatInfo)
         If neg Then
             amountStr = "-" + amountStr
         End If
@@ -438,6 +438,7 @@ Partial Public Class frmMain
     Private Sub InvokeUpdateScreen()
         Dim tempForm As frmSoftwareUpdates = New frmSoftwareUpdates(Me.programUpdater)
         tempForm.ShowDialog(Me)
+        tempForm.Dispose()
     End Sub
 
     ''' <summary>
