@@ -64,7 +64,7 @@ Public Class frmPaymentTermMapping
                 keyText = "PaymentTerm_" & countNumber
                 Dim paymentTermNode As XmlNode
                 For Each paymentTermNode In paymentTermNodes
-                    If paymentTermNode.Attributes("key").Value.Trim() = keyText.Trim() Then
+                    If paymentTermNode.Attributes IsNot Nothing AndAlso paymentTermNode.Attributes("key") IsNot Nothing AndAlso paymentTermNode.Attributes("key").Value.Trim() = keyText.Trim() Then
                         pathConfig.RemoveChild(paymentTermNode)
                     End If
                 Next
