@@ -146,8 +146,10 @@ Public Class frmSoftwareUpdates
 
             'force-close the app to allow the installer to continue
             Process.GetCurrentProcess().Kill()
-        Catch ex As Exception
+        Catch ex As System.Threading.ThreadAbortException
             'this throws a threadAbortException, not sure why, but we ignore it
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Install Updates", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
