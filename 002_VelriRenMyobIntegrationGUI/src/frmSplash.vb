@@ -120,7 +120,7 @@ Public Class frmSplash
     Private Sub bgwTestConfiguration_RunWorkerCompleted(ByVal sender As Object, _
                                                         ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwTestConfiguration.RunWorkerCompleted
         ' The result is False if either test failed, and True only if both passed.
-        Dim boolValidConfiguration As Boolean = Convert.ToBoolean(e.Result)
+        Dim boolValidConfiguration As Boolean = e.Error Is Nothing AndAlso Convert.ToBoolean(e.Result)
         tmeTestConfiguration.Enabled = False
 
         'Decides what to do with the application
