@@ -108,9 +108,9 @@ Public Class MainHandler
 
         oWebRequestEngine.LoggerCore.Info("GetCreateBatch starts.")
 
-        ' The batch ID is stored in a shared member before the request that uses it. "hh" is the
-        ' 12-hour clock, so 14:05:09 ends the ID in "020509".
-        Constants.VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString("yyyyMMddhhmmss")
+        ' The batch ID is stored in a shared member before the request that uses it. "HH" is the
+        ' 24-hour clock, so 14:05:09 ends the ID in "140509".
+        Constants.VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString("yyyyMMddHHmmss")
         Dim oBatchWebRequestResult As BatchWebRequestResult = oWebRequestEngine.GetCreateBatch(ThruDate, "Other", Constants.VelriRenWebRequestParameter.GLBatchID, IncludeInvoices, IncludeExpenses, IncludeInventory, "")
 
         oBatch = oBatchWebRequestResult.Batch
@@ -365,7 +365,7 @@ Public Class MainHandler
             ' Any failure during validation reaches the caller as an ApplicationException, with
             ' the original message in its text. Rows validated before the failure keep their
             ' IsValid and ErrorMessage changes.
-            Throw New ApplicationException(String.Format("A error has occured while gathering MYOB validation data: {0}", ex.Message), ex.InnerException)
+            Throw New ApplicationException(String.Format("A error has occured while gathering MYOB validation data: {0}", ex.Message), ex)
         End Try
 
     End Sub
