@@ -601,8 +601,8 @@ Public Class Helper
 
     ''' <summary>
     ''' "Default" is always first, followed by named profiles in document order. Any failure, such
-    ''' as a missing file, is swallowed and the function then returns Nothing rather than an empty
-    ''' list.
+    ''' as a missing file, is swallowed and the function then returns a list holding only
+    ''' "Default".
     ''' </summary>
     Public Shared Function GetConfigNameList() As List(Of String)
         Try
@@ -624,6 +624,7 @@ Public Class Helper
             Return list
 
         Catch ex As Exception
+            Return New List(Of String) From {"Default"}
         End Try
     End Function
 
@@ -1352,7 +1353,7 @@ Public Class Helper
         Dim oResult As IWebRequestResult
 
         ' Sets a shared value that later requests in the process also see.
-        Constants.VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString("yyyyMMddhhmmss")
+        Constants.VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString("yyyyMMddHHmmss")
 
 
         oResult = oEngine.TestConnection(Today, "")
@@ -1406,8 +1407,8 @@ Public Class Helper
                 iLastIndex = sPaymentTerm.LastIndexOf(",")
                 Dim sKeyWord As String = sPaymentTerm.Substring(iLastIndex + 1)
                 ' A value with no comma gives LastIndexOf of -1. The keyword is then the whole
-                ' string and this Substring throws ArgumentOutOfRangeException.
-                Dim sTerm As String = sPaymentTerm.Substring(0, iLastIndex)
+                ' string and the term is empty.
+                Dim sTerm As String = sPaymentTerm.Substring(0, Math.Max(iLastIndex, 0))
                 ' Has four slots (0 to 3), but only the first two are filled.
                 Dim sPaymentTermItem(3) As String
                 sPaymentTermItem(0) = sTerm
@@ -1695,7 +1696,7 @@ Public Class Helper
             ' dd/MMM/yyyy form. The month abbreviation follows the current culture.
             eEmailSubject = Replace(eEmailSubject, "$$CurrentDate$$", oCurrentDateTime.ToString("dd/MMM/yyyy"), Compare:=CompareMethod.Text)
 
-            Dim smtp As New Net.Mail.SmtpClient(sSMTP, iPort)
+            Using smtp As New Net.Mail.SmtpClient(sSMTP, iPort)
             ' SSL is always on, so the server must accept TLS on the given port.
             smtp.EnableSsl = True
             smtp.DeliveryMethod = Net.Mail.SmtpDeliveryMethod.Network
@@ -1708,7 +1709,7 @@ Public Class Helper
             End If
 
             Dim toAddress = New Net.Mail.MailAddress(EmailToEmail, EmailToName)
-            Dim mail = New Net.Mail.MailMessage(fromAddress, toAddress)
+            Using mail = New Net.Mail.MailMessage(fromAddress, toAddress)
             ' The body is sent as HTML.
             mail.IsBodyHtml = True
             mail.Subject = eEmailSubject
@@ -1716,7 +1717,8 @@ Public Class Helper
             mail.Body = EmailBody
 
             smtp.Send(mail)
-            mail.Dispose()
+            End Using
+            End Using
 
             sResult = "Email sent"
         Catch ex As Exception
