@@ -256,7 +256,7 @@ Partial Public Class WebRequestEngine
         Public Property state As String
         Public Property title As String
         Public Property twitterUrl As String
-        Public Propertytype As _basereference
+        Public Property type As _basereference
         Public Property unsubscribeFlag As Boolean
         Public Property zip As String
 
