@@ -913,11 +913,12 @@ Public Class BatchWebRequestResult
     End Sub
 
     ''' <summary>
-    ''' Neither constructor here passes arguments to a base constructor, so the parameterless one
-    ''' runs. XmlDoc, JsonDoc, ErrorMessage, ClientToken and Exception start as Nothing, and IsError
+    ''' This constructor passes only the document to a base constructor. JsonDoc, ErrorMessage,
+    ''' ClientToken and Exception start as Nothing, and IsError
     ''' reads False until ErrorMessage is assigned.
     ''' </summary>
     Public Sub New(ByVal oXmlDoc As XmlDocument, ByVal oInvoiceDataset As PSAInvoice, ByVal oExpenseDataset As PSAExpense, ByVal oInventoryDataset As PSAInventory, ByVal oGLExportInfo As GLExportInfo)
+        MyBase.New(oXmlDoc, Nothing)
 
         ' A new Batch is created for each result, so results never share one Batch instance.
         _batch = New Batch()
