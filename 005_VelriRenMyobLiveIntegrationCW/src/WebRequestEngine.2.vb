@@ -72,7 +72,7 @@ Partial Public Class WebRequestEngine
             ' The password is encrypted with the token's ClientGuid. It can only be built once a
             ' token exists, so the credential parameters are added only in this branch.
             Dim encryptedPassword As String = Helper.EncryptPassword(_ClientToken.ClientGuid.ToString(), Me._WebRequestSettings.Password)
-            URI = URI & "&d=" & _ClientToken.RandomInt.ToString() & "&company=" & Me._WebRequestSettings.CompanyName & "&ptpass=" & Me._WebRequestSettings.PtPass & "&username=" & Me._WebRequestSettings.Username & "&password=" & encryptedPassword & "&guid=" & _ClientToken.ClientGuid.ToString()
+            URI = URI & "&d=" & _ClientToken.RandomInt.ToString() & "&company=" & WebUtility.UrlEncode(Me._WebRequestSettings.CompanyName) & "&ptpass=" & WebUtility.UrlEncode(Me._WebRequestSettings.PtPass) & "&username=" & WebUtility.UrlEncode(Me._WebRequestSettings.Username) & "&password=" & WebUtility.UrlEncode(encryptedPassword) & "&guid=" & _ClientToken.ClientGuid.ToString()
         End If
 
         'URI with the credentials masked, for logging
@@ -133,8 +133,8 @@ Partial Public Class WebRequestEngine
             'convert to POST data
             Using requestStream As Stream = req.GetRequestStream()
                 Try
-                    ' ASCII encoding replaces any non-ASCII character in a key or value with "?".
-                    Dim asciiBytes As Byte() = Encoding.ASCII.GetBytes(params)
+                    ' The body is sent as UTF-8, so non-ASCII characters are kept.
+                    Dim asciiBytes As Byte() = Encoding.UTF8.GetBytes(params)
                     requestStream.Write(asciiBytes, 0, asciiBytes.Length)
                 Finally
                     If Not IsNothing(requestStream) Then
@@ -156,6 +156,7 @@ Partial Public Class WebRequestEngine
                 Throw
             Catch ex As System.Net.WebException
                 LoggerWriteXMLData.Error(String.Format("CallMessage - Get Response: Web Exception. Error Message: {0}.", ex.Message))
+                If ex.Response IsNot Nothing Then ex.Response.Close()
                 Throw
             Catch ex As System.InvalidOperationException
                 LoggerWriteXMLData.Error(String.Format("CallMessage - Get Response: Invalid Operation. Error Message: {0}.", ex.Message))
@@ -326,7 +327,7 @@ Partial Public Class WebRequestEngine
             'convert to POST data
             Using requestStream As Stream = req.GetRequestStream()
                 Try
-                    Dim asciiBytes As Byte() = Encoding.ASCII.GetBytes(params)
+                    Dim asciiBytes As Byte() = Encoding.UTF8.GetBytes(params)
                     requestStream.Write(asciiBytes, 0, asciiBytes.Length)
                 Finally
                     If Not IsNothing(requestStream) Then
@@ -347,6 +348,7 @@ Partial Public Class WebRequestEngine
                 Throw
             Catch ex As System.Net.WebException
                 LoggerWriteXMLData.Error(String.Format("CallMessage - Get Response: Web Exception. Error Message: {0}.", ex.Message))
+                If ex.Response IsNot Nothing Then ex.Response.Close()
                 Throw
             Catch ex As System.InvalidOperationException
                 LoggerWriteXMLData.Error(String.Format("CallMessage - Get Response: Invalid Operation. Error Message: {0}.", ex.Message))
