@@ -45,7 +45,7 @@ Partial Public Class WebRequestEngine
 
             myString &= "&paramlist="
             For Each item As DictionaryEntry In parameters
-                myString &= Convert.ToString(item.Key) & "_" & Convert.ToString(item.Value)
+                myString &= Convert.ToString(item.Key) & "_" & System.Uri.EscapeDataString(Convert.ToString(item.Value))
                 counter += 1
                 ' Entries are written as key_value with "|" between them and none after the last.
                 ' For example, {a:1, b:2} gives "&paramlist=a_1|b_2".
@@ -114,8 +114,8 @@ Partial Public Class WebRequestEngine
                 Using reqStream = req.GetRequestStream
                     Try
 
-                        ' ASCII encoding turns any non-ASCII character in the body into "?".
-                        Dim payload As Byte() = System.Text.Encoding.ASCII.GetBytes(jsonbody)
+                        ' The body is sent as UTF-8, so non-ASCII characters are kept.
+                        Dim payload As Byte() = System.Text.Encoding.UTF8.GetBytes(jsonbody)
                         reqStream.Write(payload, 0, payload.Length)
 
                     Finally
@@ -138,8 +138,10 @@ Partial Public Class WebRequestEngine
                 ' The server's error body is appended to the message, so the reply text is kept.
                 Dim AllStatusMessage As String = exWebException.Message
                 If exWebException.Response IsNot Nothing Then
-                    Dim sr As System.IO.StreamReader = New System.IO.StreamReader(exWebException.Response.GetResponseStream)
-                    AllStatusMessage &= sr.ReadToEnd
+                    Using sr As System.IO.StreamReader = New System.IO.StreamReader(exWebException.Response.GetResponseStream)
+                        AllStatusMessage &= sr.ReadToEnd
+                    End Using
+                    exWebException.Response.Close()
                 End If
                 ' The Authorization header is left out, so credentials stay out of both the log
                 ' and the exception text.
