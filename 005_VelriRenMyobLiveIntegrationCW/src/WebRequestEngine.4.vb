@@ -145,10 +145,14 @@ Partial Public Class WebRequestEngine
                         Dim myQueryResult1 As New WebRequestResultBase
 
 
-                        myQueryResult1 = CallMessage_REST("finance/invoices", "GET", Nothing, "", "conditions=invoiceNumber=""" & parameters("InvoiceNumber") & """&")
+                        myQueryResult1 = CallMessage_REST("finance/invoices", "GET", Nothing, "", "conditions=invoiceNumber=""" & System.Uri.EscapeDataString(parameters("InvoiceNumber")) & """&")
 
                         Dim myInvoiceDetails As List(Of WebRequestEngine._invoice) = Nothing
                         myInvoiceDetails = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Global.System.Collections.Generic.List(Of WebRequestEngine._invoice))(myQueryResult1.JsonDoc)
+                        If myInvoiceDetails Is Nothing Then
+                            myQueryResult1.ErrorMessage = "Unable to look up invoice '" & parameters("InvoiceNumber") & "' in VelriRen: no invoice data was returned."
+                            Return myQueryResult1
+                        End If
 
                         ' With no invoice matching the number, an empty result with no error is
                         ' returned, so the caller sees no failure. When there are several matches,
