@@ -108,10 +108,10 @@ Partial Public Class WebRequestEngine
                 Dim reserveItemNumberValue As String = obj.ItemNumber
                 If reserveItemNumberValue.Length > 30 AndAlso _IsTruncateCardId Then
                     oPSATransactionDetailRow.ItemNumber = reserveItemNumberValue.Substring(0, 30)
-                    oPSATransactionRow.IsCardIDTrancated = True
+                    oPSATransactionRow.IsCardIDTrancated = (reservedValueCardId.Length > 15 AndAlso _IsTruncateCardId)
                 Else
                     oPSATransactionDetailRow.ItemNumber = obj.ItemNumber
-                    oPSATransactionRow.IsCardIDTrancated = False
+                    oPSATransactionRow.IsCardIDTrancated = (reservedValueCardId.Length > 15 AndAlso _IsTruncateCardId)
                 End If
 
                 ' An empty description from the item display keeps the description read from the
