@@ -46,7 +46,7 @@ Partial Public Class WebRequestEngine
                             .WriteStartElement("GL_Account") : .WriteString("") : .WriteEndElement()
                             .WriteStartElement("IsoCurrencyCode") : .WriteString(dataentity.currency.isoCode) : .WriteEndElement()
 
-                            .WriteStartElement("IsoCurrencyCode") : .WriteString(dataentity.currency.symbol) : .WriteEndElement()
+                            .WriteStartElement("CurrencySymbol") : .WriteString(dataentity.currency.symbol) : .WriteEndElement()
 
 
                             .WriteStartElement("Company_Name") : .WriteString(dataentity.company.name) : .WriteEndElement()
