@@ -49,17 +49,17 @@ Partial Public Class WebRequestEngine
 
 			End While
 
-			' If no batch was fetched, members is Nothing and this throws, so the method returns
-			' Nothing. Callers cannot tell "no members" from a failed request.
-			If members.Count = 0 Then
+			' If no batch was fetched or none matched, the method returns Nothing. A failed
+			' request is raised to the caller instead.
+			If members Is Nothing OrElse members.Count = 0 Then
 				Return Nothing
 			Else
 				Return members
 			End If
 		Catch webEx As WebException
-			Return Nothing
+			Throw New Exception("BuildMembers:" & webEx.Message, webEx)
 		Catch ex As Exception
-			Return Nothing
+			Throw New Exception("BuildMembers:" & ex.Message, ex)
 		End Try
 	End Function
 
