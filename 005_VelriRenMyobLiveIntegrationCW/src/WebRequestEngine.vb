@@ -688,9 +688,9 @@ Partial Public Class WebRequestEngine
     End Function
 
     Private Function EncodeParameter(ByVal value As Decimal) As String
-        ' Uses the current culture and keeps the decimal's scale. For example, 12.50D gives
-        ' "12.50" where the separator is a point and "12,50" where it is a comma.
-        Return value.ToString()
+        ' Uses the invariant culture and keeps the decimal's scale. For example, 12.50D gives
+        ' "12.50" whatever the regional decimal separator is.
+        Return value.ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
     Private Function EncodeParameter(ByVal value As Date) As String
