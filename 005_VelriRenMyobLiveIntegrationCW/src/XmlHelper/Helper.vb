@@ -140,9 +140,9 @@ Namespace XmlHelper
                             Else
                                 ' A percentage is stored as a fraction, so "15%" becomes 0.15.
                                 If oAttrib.Value.Contains("%") Then
-                                    oValRow = Convert.ToDecimal(oAttrib.Value.Replace("%", String.Empty)) / 100D
+                                    oValRow = Convert.ToDecimal(oAttrib.Value.Replace("%", String.Empty), invariantCultureInfo) / 100D
                                 Else
-                                    oValRow = Convert.ToDecimal(oAttrib.Value)
+                                    oValRow = Convert.ToDecimal(oAttrib.Value, invariantCultureInfo)
                                 End If
                             End If
                         Case GetType(Boolean).Name
@@ -242,6 +242,17 @@ Namespace XmlHelper
             Return errorMsg.ToString()
 
         End Function
+
+        ''' <summary>
+        ''' Builds an XPath string literal for the given value.
+        ''' </summary>
+        ''' <param name="value">The text to express as an XPath literal.</param>
+        ''' <returns>An XPath expression that evaluates to the value.</returns>
+        Private Shared Function XPathLiteral(value As String) As String
+            If Not value.Contains("'") Then Return "'" & value & "'"
+            If Not value.Contains("""") Then Return """" & value & """"
+            Return "concat('" & value.Replace("'", "',""'"",'") & "')"
+        End Function
 #End Region
 
         ''' <summary>
@@ -285,7 +296,7 @@ Namespace XmlHelper
 
                             'Match given value against element defined in filter XML
                             strFilter =
-                                String.Join("and", attributeFilters.Value.Select(Function(x) $"@{x.Key}='{x.Value}'"))
+                                String.Join("and", attributeFilters.Value.Select(Function(x) $"@{x.Key}={XPathLiteral(x.Value)}"))
 
                             ' The leading "//" searches the whole document, so same-named sections
                             ' anywhere in it also supply matches.
@@ -293,12 +304,12 @@ Namespace XmlHelper
                                     child.SelectNodes(
                                         $"//{child.Name}/{attributeFilters.Key}[{strFilter}]")
 
-                            ' AppendChild moves each match out of the source document and into the
-                            ' clone.
+                            ' A copy of each match is appended to the clone, leaving the source
+                            ' document as it is.
                             For Each element As XmlNode In nodes
 
                                 'Add all matches to new collection of nodes
-                                cleanNode.AppendChild(element)
+                                cleanNode.AppendChild(element.Clone())
 
                             Next
 
