@@ -62,7 +62,7 @@ Public Class Helper
 
                 ' The P2 format multiplies by 100 and applies the current culture's percent
                 ' pattern with two decimals, so 0.15 becomes "15.00 %" or similar.
-                Dim str As String = String.Format("{0:P2}", num)
+                Dim str As String = String.Format("{0:P2}", num / 100)
 
                 ' Set the conversion as complete so it doesn't try to do the default conversion.
                 conversionArgs.Handled = True
