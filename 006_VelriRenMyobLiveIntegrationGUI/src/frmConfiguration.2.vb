@@ -558,14 +558,25 @@ Partial Public Class frmConfiguration
         Me.bgwCWTesting.ReportProgress(10, "Connecting to VelriRen Server.")
         Try
             Me.bgwCWTesting.ReportProgress(10, "Ping VelriRen Server.")
-            _ServerStatusBy = ServerStatusBy(txtCWSite.Text)
+            Dim site As String = Nothing, companyID As String = Nothing, publicKey As String = Nothing, privateKey As String = Nothing
+            Dim isVersion1_0 As Boolean = False, isVersion2_5 As Boolean = False
+            Me.Invoke(New MethodInvoker(Sub()
+                                            site = txtCWSite.Text
+                                            companyID = txtCWCompanyID.Text
+                                            publicKey = txtCWPublicKey.Text
+                                            privateKey = txtCWPrivateKey.Text
+                                            isVersion1_0 = rdoAPIVersion1_0.Checked
+                                            isVersion2_5 = rdoAPIVersion2_5.Checked
+                                        End Sub))
+            _ServerStatusBy = ServerStatusBy(site)
             Me.bgwCWTesting.ReportProgress(10, "HTTP Request VelriRen Server.")
 
-            If rdoAPIVersion1_0.Checked Then
-            ElseIf rdoAPIVersion2_5.Checked Then
-                e.Result = Helper.TestVelriRenConnection(txtCWSite.Text, txtCWCompanyID.Text, "1", txtCWPublicKey.Text, txtCWPrivateKey.Text, "2.5")
+            If isVersion1_0 Then
+                e.Result = Helper.TestVelriRenConnection(site, companyID, "1", publicKey, privateKey, "1.0")
+            ElseIf isVersion2_5 Then
+                e.Result = Helper.TestVelriRenConnection(site, companyID, "1", publicKey, privateKey, "2.5")
             Else
-                e.Result = Helper.TestVelriRenConnection(txtCWSite.Text, txtCWCompanyID.Text, "1", txtCWPublicKey.Text, txtCWPrivateKey.Text, "3.0")
+                e.Result = Helper.TestVelriRenConnection(site, companyID, "1", publicKey, privateKey, "3.0")
             End If
 
         Catch ex As Exception
