@@ -196,10 +196,14 @@ Partial Public Class frmConfiguration
             errorString.Append("Unable to save configuration until you have selected a Tax Expense option (Tax preferences tab)." & Environment.NewLine)
         End If
 
-        ' Empty text skips this check. Non-numeric text makes Integer.Parse throw instead of
-        ' adding a message.
-        If Not String.IsNullOrEmpty(txtTimerRunInterval.Text) AndAlso Integer.Parse(txtTimerRunInterval.Text) > 1440 Then
-            errorString.Append("Timer interval should not exceed 1440" & Environment.NewLine)
+        ' Empty text skips this check. Non-numeric text adds its own message.
+        If Not String.IsNullOrEmpty(txtTimerRunInterval.Text) Then
+            Dim timerInterval As Integer
+            If Not Integer.TryParse(txtTimerRunInterval.Text, timerInterval) Then
+                errorString.Append("Timer interval is not a valid number." & Environment.NewLine)
+            ElseIf timerInterval > 1440 Then
+                errorString.Append("Timer interval should not exceed 1440" & Environment.NewLine)
+            End If
         End If
 
         ' A file counts as chosen only when its Id is not Guid.Empty.
@@ -321,7 +325,7 @@ Partial Public Class frmConfiguration
                 ' This matches by reference against the combo's bound object. Any exception is
                 ' swallowed and the new empty CompanyFile is returned, which validation then
                 ' reports as a missing company file.
-                selectedCompanyFile = _allLibraryFiles.Find(Function(f) f Is companyFileCombobox.SelectedItem.ListObject)
+                selectedCompanyFile = If(_allLibraryFiles.Find(Function(f) f Is companyFileCombobox.SelectedItem.ListObject), selectedCompanyFile)
             Catch ex As Exception
 
             End Try
@@ -480,8 +484,9 @@ Partial Public Class frmConfiguration
     End Sub
 
     Private Sub portNoTextbox_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles portNoTextbox.Validating
-        ' An empty or zero port falls back to 8080. Convert.ToInt32 throws on non-numeric text.
-        If String.IsNullOrEmpty(portNoTextbox.Text) OrElse Convert.ToInt32(portNoTextbox.Text) = 0 Then
+        ' An empty, zero or non-numeric port falls back to 8080.
+        Dim portNo As Integer
+        If String.IsNullOrEmpty(portNoTextbox.Text) OrElse Not Integer.TryParse(portNoTextbox.Text, portNo) OrElse portNo = 0 Then
             CompanyFile.LibraryServerPort = 8080
         End If
     End Sub
