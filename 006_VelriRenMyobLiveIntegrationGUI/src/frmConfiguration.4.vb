@@ -104,12 +104,12 @@ Partial Public Class frmConfiguration
     Private Sub btnCWError_Click(sender As Object, e As EventArgs) Handles btnCWError.Click
         ' Tag holds the search term from the last connection attempt. It must be set before the
         ' button can be clicked, because ToString on Nothing throws.
-        Dim sInfo As String = "http://support.helpdesk.example/support/search/solutions?term=" + btnCWError.Tag.ToString
+        Dim sInfo As String = "http://support.helpdesk.example/support/search/solutions?term=" + Uri.EscapeDataString(btnCWError.Tag.ToString)
         Process.Start(sInfo)
     End Sub
 
     Private Sub btnMYOBError_Click(sender As Object, e As EventArgs) Handles btnMYOBError.Click
-        Dim sInfo As String = "http://support.helpdesk.example/support/search/solutions?term=" + btnMYOBError.Tag.ToString
+        Dim sInfo As String = "http://support.helpdesk.example/support/search/solutions?term=" + Uri.EscapeDataString(btnMYOBError.Tag.ToString)
         Process.Start(sInfo)
 
     End Sub
@@ -282,8 +282,10 @@ Partial Public Class frmConfiguration
                 If oReply.Status = IPStatus.Success Then
                     result = result + Environment.NewLine + String.Format("IP Address: {0}", oReply.Address.ToString())
                     result = result + Environment.NewLine + String.Format("RoundTrip time: {0}", oReply.RoundtripTime)
-                    result = result + Environment.NewLine + String.Format("Time to live: {0}", oReply.Options.Ttl)
-                    result = result + Environment.NewLine + String.Format("Don't fragment: {0}", oReply.Options.DontFragment)
+                    If oReply.Options IsNot Nothing Then
+                        result = result + Environment.NewLine + String.Format("Time to live: {0}", oReply.Options.Ttl)
+                        result = result + Environment.NewLine + String.Format("Don't fragment: {0}", oReply.Options.DontFragment)
+                    End If
                     result = result + Environment.NewLine + String.Format("Buffer size: {0}", oReply.Buffer.Length)
                 Else
                     result = result + Environment.NewLine + "ERROR Server Status =" + oReply.Status.ToString
