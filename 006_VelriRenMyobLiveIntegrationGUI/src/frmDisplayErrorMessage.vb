@@ -105,10 +105,10 @@ Public Class frmDisplayErrorMessage
             Dim RowErrorHandler As ErrorHandler = grdErrors.ActiveRow.ListObject
             ' With no ERRID, the search uses the description alone.
             If RowErrorHandler.ERRID <> String.Empty Then
-                Dim sWebSite As String = "http://support.example/support/search/solutions?term=" & RowErrorHandler.ERRID.ToString & "+" & RowErrorHandler.Description.ToString
+                Dim sWebSite As String = "http://support.example/support/search/solutions?term=" & Uri.EscapeDataString(RowErrorHandler.ERRID.ToString) & "+" & Uri.EscapeDataString(RowErrorHandler.Description.ToString)
                 Process.Start(sWebSite)
             Else
-                Dim sWebSite As String = "http://support.example/support/search/solutions?term=" & RowErrorHandler.Description.ToString
+                Dim sWebSite As String = "http://support.example/support/search/solutions?term=" & Uri.EscapeDataString(RowErrorHandler.Description.ToString)
                 Process.Start(sWebSite)
             End If
         End If
