@@ -52,8 +52,8 @@ Partial Public Class frmMain
 
         Dim _configurationError As ConfigurationException
 
-        ' Only ConfigurationException is caught, and it leaves e.Result as Nothing, so the
-        ' completed handler shows nothing. Any other exception ends DoWork and arrives as e.Error.
+        ' Only ConfigurationException is caught, and it is rethrown so that it arrives as e.Error.
+        ' Any other exception ends DoWork and arrives as e.Error.
         Try
             'Export to MYOB
             Dim _ExportExclusions As New BLL.ExportExclusions
@@ -162,6 +162,7 @@ Partial Public Class frmMain
             e.Result = _ExportToMYOBResult
         Catch ex As ConfigurationException
             _configurationError = ex
+            Throw
         Finally
         End Try
 
@@ -182,8 +183,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Runs on the UI thread after DoWork ends, whether it finished, caught a
-    ''' ConfigurationException or threw.
+    ''' Runs on the UI thread after DoWork ends, whether it finished or threw.
     ''' </summary>
     Private Sub bgwExportToMYOB_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles bgwExportToMYOB.RunWorkerCompleted
 
@@ -195,8 +195,8 @@ Partial Public Class frmMain
         RemoveHandler _ProgressProxy.ProgressUpdate, AddressOf ProgressHandler
         _ProgressProxy = Nothing
 
-        ' Reading e.Result while e.Error is set throws, so the error branch returns first. That
-        ' return also skips resetting the wait cursor and the totals update at the end. The
+        ' Reading e.Result while e.Error is set throws, so the error branch returns first. It
+        ' resets the wait cursor and updates the totals before returning. The
         ' controls were already re-enabled above.
         If e.Error IsNot Nothing Then
             If TypeOf (e.Error) Is Cyvorix.Framework.LicenseValidator.LicenseException Then
@@ -204,9 +204,11 @@ Partial Public Class frmMain
             Else
                 ErrorDialog.Show(Me, e.Error, "An Error Has Occurred", ErrorDialogButtons.OKOnly, True)
             End If
+            UseWaitCursor = False
+            UpdateTotalAmountExport()
             Return
         Else
-            ' Nothing here means DoWork caught a ConfigurationException.
+            ' Nothing here means DoWork returned no result.
             If e.Result IsNot Nothing Then
 
                 Dim _ExportToMyobResult As ExportToMYOBResult = DirectCast(e.Result, ExportToMYOBResult)
@@ -406,6 +408,7 @@ Partial Public Class frmMain
             Else
                 ErrorDialog.Show(Me, e.Error, "An Error Has Occurred", ErrorDialogButtons.OKOnly, True)
             End If
+            UseWaitCursor = False
             Return
         Else
             If e.Result IsNot Nothing Then
