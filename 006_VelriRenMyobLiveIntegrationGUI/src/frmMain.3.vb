@@ -134,11 +134,7 @@ Partial Public Class frmMain
             Dim result As Batch = Me.RetrieveDataFromCW()
             e.Result = result
         Catch ex As Exception
-            Using dlg As frmDisplayConnectionErrorMessage = New frmDisplayConnectionErrorMessage("Velriren Data/Connection Error has occured", ex.Message)
-
-                dlg.ShowDialog()
-                _logger.InfoFormat("Retrieve Data finished with an error: {0}", ex.Message)
-            End Using
+            e.Result = ex
         End Try
 
     End Sub
@@ -210,18 +206,21 @@ Partial Public Class frmMain
             Me._MYOBInvoices = invoices
             e.Result = invoices
         Catch ex As BLL.ConfigurationException
-
+            Throw
         Finally
 
         End Try
     End Sub
 
     Private Sub bgwRetrieveDataFromMYOB_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwRetrieveDataFromMYOB.RunWorkerCompleted
-        ' Error is set only when an exception escapes DoWork; a swallowed ConfigurationException
-        ' instead arrives here as a Nothing result.
+        ' Error is set when an exception escapes DoWork, including a ConfigurationException.
         If Not IsNothing(e.Error) Then
             Me.UseWaitCursor = False
             Me.EnableRetrieveDataControls(True)
+            System.Windows.Forms.MessageBox.Show( _
+            String.Format("Error retrieving data from MYOB. See details below.{0}{0}{1}" _
+                          , Environment.NewLine _
+                          , e.Error.Message), "Error", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         Dim result As BLL.Invoice = Nothing
@@ -258,7 +257,11 @@ Partial Public Class frmMain
         Me.pgbProgress.Text = String.Empty
         Me.UseWaitCursor = False
         Me.EnableRetrieveDataControls(True)
-        _logger.Info("Retrieve Data finish.")
+        If IsNothing(e.Error) Then
+            _logger.Info("Retrieve Data finish.")
+        Else
+            _logger.InfoFormat("Retrieve Data finished with an error: {0}", e.Error.Message)
+        End If
     End Sub
     ''' <summary>
     ''' Shows or hides detail-band columns according to the selected export option; the band names
