@@ -165,11 +165,16 @@ Partial Public Class frmMain
                         HasExportedItemInvoiceTransaction = True
                     End If
                 End If
-                ' Dictionary.Add throws on a repeated document number. The exception is swallowed,
-                ' so the first row's list is kept and the later row's IDs are dropped.
+                ' A repeated document number adds the later row's IDs to the list already stored
+                ' for that number.
                 Try
                     If ListGLEntryRecordId.Count > 0 Then
-                        invDictionary.Add(invRow.Cells("DocumentNumber").Value.ToString(), ListGLEntryRecordId)
+                        Dim docKey As String = invRow.Cells("DocumentNumber").Value.ToString()
+                        If invDictionary.ContainsKey(docKey) Then
+                            invDictionary(docKey).AddRange(ListGLEntryRecordId)
+                        Else
+                            invDictionary.Add(docKey, ListGLEntryRecordId)
+                        End If
                     End If
                 Catch ex As Exception
 
@@ -201,7 +206,12 @@ Partial Public Class frmMain
 
                 Try
                     If ListGLEntryRecordId.Count > 0 Then
-                        expDictionary.Add(expRow.Cells("DocumentNumber").Value.ToString(), ListGLEntryRecordId)
+                        Dim docKey As String = expRow.Cells("DocumentNumber").Value.ToString()
+                        If expDictionary.ContainsKey(docKey) Then
+                            expDictionary(docKey).AddRange(ListGLEntryRecordId)
+                        Else
+                            expDictionary.Add(docKey, ListGLEntryRecordId)
+                        End If
                     End If
                 Catch ex As Exception
 
@@ -234,9 +244,14 @@ Partial Public Class frmMain
                 Try
                     If ListGLEntryRecordId.Count > 0 Then
                         ' Purchases are keyed by document number and packing slip, for example
-                        ' "1001" and "A" give "1001&A". Two rows sharing both values still
-                        ' collide. As with the other grids, the first one wins.
-                        purDictionary.Add(purRow.Cells("DocumentNumber").Value.ToString() & "&" & purRow.Cells("PackingSlip").Value.ToString(), ListGLEntryRecordId)
+                        ' "1001" and "A" give "1001&A". Two rows sharing both values share
+                        ' one entry holding both rows' IDs, as with the other grids.
+                        Dim docKey As String = purRow.Cells("DocumentNumber").Value.ToString() & "&" & purRow.Cells("PackingSlip").Value.ToString()
+                        If purDictionary.ContainsKey(docKey) Then
+                            purDictionary(docKey).AddRange(ListGLEntryRecordId)
+                        Else
+                            purDictionary.Add(docKey, ListGLEntryRecordId)
+                        End If
                     End If
                 Catch ex As Exception
 
