@@ -308,6 +308,8 @@ Partial Public Class frmMain
                         sb.Append(String.Format("Your MYOB file was updated, HOWEVER there was an error creating batch #{1} in VelriRen.{0}{0}VelriRen returned the following error: {2}{0}{0}Please be advised that as a result of this some transactions may still appear as not exported when they actually have. Please review if these transactions appear in your MYOB file to avoid duplication of information.", Environment.NewLine, _CurrentBatch.GLExportInfo.GLBatchID.ToString(), batchUpdateResult.ErrorMessage))
                     End If
                 Catch configEx As BLL.ConfigurationException
+                    logger.Error("Export to MYOB failed.", configEx)
+                    sb.Append("<br /><font color=""red"">Export to MYOB failed: " & configEx.Message & "</font><br />")
                 End Try
             Else
                 sb.Append("<br/><br/><font color=""red"">Unable to export to MYOB because there is no VelriRen data being exported or Errors.</font> <br />" & Environment.NewLine)
@@ -326,6 +328,8 @@ Partial Public Class frmMain
             End If
             _IsExportRunning = False
         Catch ex As Exception
+            logger.Error("AUTO Import failed.", ex)
+            pgbProgress.Text = "Auto run failed: " & ex.Message
             _IsExportRunning = False
         End Try
         ' These lines run after success, after the Catch, and after the early exit when a run is
