@@ -741,7 +741,7 @@ Partial Class frmMain
         UltraGridColumn28.Hidden = True
         UltraGridColumn28.Width = 45
         UltraGridColumn29.CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
-        UltraGridColumn29.Formula = "dd/MM/yyyy"
+        UltraGridColumn29.Format = "dd/MM/yyyy"
         UltraGridColumn29.Header.VisiblePosition = 6
         UltraGridColumn29.Hidden = True
         UltraGridColumn29.Width = 88
