@@ -97,7 +97,7 @@ Public Class frmSplash
     Private Sub bgwTestConfiguration_RunWorkerCompleted(sender As Object,
                                                         e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwTestConfiguration.RunWorkerCompleted
 
-        Dim checkConfigSuccess As Boolean = Convert.ToBoolean(e.Result)
+        Dim checkConfigSuccess As Boolean = e.Error Is Nothing AndAlso Convert.ToBoolean(e.Result)
         tmeTestConfiguration.Enabled = False
         If checkConfigSuccess Then
             ' The caller reads OK or Cancel from this to decide whether startup may go on.
