@@ -88,7 +88,7 @@ Public Class MyobCompanyFile
     End Sub
     ''' <summary>
     ''' Fields are set directly, so a reset raises no PropertyChanged. Strings start empty rather
-    ''' than Nothing because the setters call Equals on the stored value.
+    ''' than Nothing.
     ''' </summary>
     Public Sub ResetValues()
         m_CompanyFileId = 0
@@ -118,9 +118,8 @@ Public Class MyobCompanyFile
         End Get
         Set(ByVal value As String)
             ' The comparison ignores case, so a change only in letter case is not stored and
-            ' raises no event. Assigning Nothing stores it, and the next set then calls Equals on
-            ' Nothing and throws.
-            If Not _companyName.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            ' raises no event. Nothing is stored and compared like any other value.
+            If Not String.Equals(_companyName, value, StringComparison.OrdinalIgnoreCase) Then
                 _companyName = value
                 NotifyPropertyChanged(Properties.CompanyName)
             End If
@@ -132,7 +131,7 @@ Public Class MyobCompanyFile
             Return _myobApplicationPath
         End Get
         Set(ByVal value As String)
-            If Not _myobApplicationPath.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            If Not String.Equals(_myobApplicationPath, value, StringComparison.OrdinalIgnoreCase) Then
                 _myobApplicationPath = value
                 NotifyPropertyChanged(Properties.MyobApplicationPath)
             End If
@@ -156,7 +155,7 @@ Public Class MyobCompanyFile
             Return _myobCompanyFilePath
         End Get
         Set(ByVal value As String)
-            If Not _myobCompanyFilePath.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            If Not String.Equals(_myobCompanyFilePath, value, StringComparison.OrdinalIgnoreCase) Then
                 _myobCompanyFilePath = value
                 NotifyPropertyChanged(Properties.MyobCompanyFilePath)
             End If
@@ -168,7 +167,7 @@ Public Class MyobCompanyFile
             Return _myobUsername
         End Get
         Set(ByVal value As String)
-            If Not _myobUsername.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            If Not String.Equals(_myobUsername, value, StringComparison.OrdinalIgnoreCase) Then
                 _myobUsername = value
                 NotifyPropertyChanged(Properties.MyobUsername)
             End If
@@ -180,9 +179,9 @@ Public Class MyobCompanyFile
             Return _myobPassword
         End Get
         Set(ByVal value As String)
-            ' As with the other text properties, a new password that differs only in letter case
-            ' is not stored.
-            If Not _myobPassword.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            ' Unlike the other text properties, a new password that differs only in letter case
+            ' is stored.
+            If Not String.Equals(_myobPassword, value, StringComparison.Ordinal) Then
                 _myobPassword = value
                 NotifyPropertyChanged(Properties.MyobPassword)
             End If
@@ -194,7 +193,7 @@ Public Class MyobCompanyFile
             Return _scheme
         End Get
         Set(ByVal value As String)
-            If Not _scheme.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            If Not String.Equals(_scheme, value, StringComparison.OrdinalIgnoreCase) Then
                 _scheme = value
                 NotifyPropertyChanged(Properties.Scheme)
             End If
@@ -206,7 +205,7 @@ Public Class MyobCompanyFile
             Return _libraryServer
         End Get
         Set(ByVal value As String)
-            If Not _libraryServer.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            If Not String.Equals(_libraryServer, value, StringComparison.OrdinalIgnoreCase) Then
                 _libraryServer = value
                 NotifyPropertyChanged(Properties.LibraryServer)
             End If
