@@ -9,7 +9,7 @@ Public Class SystemSetting
     Private _enableAdvancedLogging As Boolean
     Private _synchronisationIntervalId As Integer
     ''' <summary>
-    ''' Starts empty rather than Nothing so the setter can call Equals on a new object.
+    ''' Starts empty rather than Nothing.
     ''' </summary>
     Private _defaultSupplierCurrencyCode As String = String.Empty
     Private m_IsNew As Boolean
@@ -50,7 +50,7 @@ Public Class SystemSetting
         End Get
         Set(ByVal value As String)
             ' Codes differing only in letter case count as equal, so that change is not stored.
-            If Not _defaultSupplierCurrencyCode.Equals(value, StringComparison.OrdinalIgnoreCase) Then
+            If Not String.Equals(_defaultSupplierCurrencyCode, value, StringComparison.OrdinalIgnoreCase) Then
                 _defaultSupplierCurrencyCode = value
                 NotifyPropertyChanged(Properties.DefaultSupplierCurrencyCode)
             End If
