@@ -117,9 +117,8 @@ Public Class MyobNetRepository
                 lst = service.GetRange(ConnectionProperties.CompanyFile, _odataLimit, ConnectionProperties.CompanyFileCredentials).Items.ToList()
             End If
         Catch ex As Exception
-            ' Only ex.Message and ex.InnerException are carried over, so the stack trace of ex
-            ' itself is not kept on the new exception.
-            Throw New ApplicationException(String.Format("Unable to fetch the list of Invoices from MYOB: {0},  This is usually caused by a connection issue with MYOB,  Please try again in 5 minutes,  if error continues contact Contoso support.", ex.Message), ex.InnerException)
+            ' ex is kept as the inner exception, with its stack trace.
+            Throw New ApplicationException(String.Format("Unable to fetch the list of Invoices from MYOB: {0},  This is usually caused by a connection issue with MYOB,  Please try again in 5 minutes,  if error continues contact Contoso support.", ex.Message), ex)
         End Try
 
         Return lst
@@ -168,7 +167,7 @@ Public Class MyobNetRepository
                 lst = service.GetRange(ConnectionProperties.CompanyFile, _odataLimit, ConnectionProperties.CompanyFileCredentials).Items.ToList()
             End If
         Catch ex As Exception
-            Throw New ApplicationException(String.Format("Unable to fetch the list of Invoices from MYOB: {0}", ex.Message), ex.InnerException)
+            Throw New ApplicationException(String.Format("Unable to fetch the list of Invoices from MYOB: {0}", ex.Message), ex)
         End Try
 
         Return lst
@@ -211,7 +210,7 @@ Public Class MyobNetRepository
                 lst = service.GetRange(ConnectionProperties.CompanyFile, _odataLimit, ConnectionProperties.CompanyFileCredentials).Items.ToList()
             End If
         Catch ex As Exception
-            Throw New ApplicationException(String.Format("Unable to fetch the list of Invoices from MYOB: {0}", ex.Message), ex.InnerException)
+            Throw New ApplicationException(String.Format("Unable to fetch the list of Invoices from MYOB: {0}", ex.Message), ex)
         End Try
 
         Return lst
@@ -263,16 +262,15 @@ Public Class MyobNetRepository
             End If
 
         Catch ex As Exception
-            Throw New ApplicationException(String.Format("Unable to fetch the list of Customer Payment Lines from MYOB: {0}", ex.Message), ex.InnerException)
+            Throw New ApplicationException(String.Format("Unable to fetch the list of Customer Payment Lines from MYOB: {0}", ex.Message), ex)
         End Try
 
         Return lines
     End Function
 
     ''' <summary>
-    ''' Returns credit settlements dated between the two dates, both ends inclusive. This is a
-    ''' single request without $top or $skip, so it gets whatever the service returns for one
-    ''' call.
+    ''' Returns credit settlements dated between the two dates, both ends inclusive. Settlements
+    ''' are read in pages of 1000 using $skip.
     ''' </summary>
     Public Function LoadMYOBCreditSettlement(ByVal _transactionDateFrom As Date, ByVal _transactionDateTo As Date) As List(Of CreditSettlement)
         Dim result As List(Of CreditSettlement) = Nothing
@@ -280,18 +278,26 @@ Public Class MyobNetRepository
         Dim _logger As ILog
         _logger = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
         Try
-            Dim odataQuery = String.Format("$filter=Date ge DateTime'{0}' and Date le DateTime'{1}'", _transactionDateFrom.ToString("yyyy-MM-dd"), _transactionDateTo.ToString("yyyy-MM-dd"))
             Dim service As New CreditSettlementService(ConnectionProperties.Configuration, Nothing, ConnectionProperties.OAuthKeyService)
-            result = service.GetRange(ConnectionProperties.CompanyFile, odataQuery, ConnectionProperties.CompanyFileCredentials).Items.ToList()
+            Dim numOfExisting As Integer = 0
+            Dim chunk As Integer = 1000
+            result = New List(Of CreditSettlement)
+            Do While chunk = 1000
+                Dim odataQuery = String.Format("$filter=Date ge DateTime'{0}' and Date le DateTime'{1}'&$top=1000&$skip=" & numOfExisting, _transactionDateFrom.ToString("yyyy-MM-dd"), _transactionDateTo.ToString("yyyy-MM-dd"))
+                Dim page As List(Of CreditSettlement) = service.GetRange(ConnectionProperties.CompanyFile, odataQuery, ConnectionProperties.CompanyFileCredentials).Items.ToList()
+                numOfExisting = numOfExisting + page.Count
+                chunk = page.Count
+                result.AddRange(page)
+            Loop
             If result IsNot Nothing Then
                 For Each lines As CreditSettlement In result
                     If lines.Lines IsNot Nothing Then
                         For Each item As CreditSettlementLine In lines.Lines
-                            ' A settlement is added once for each Invoice-type line it has. A
-                            ' settlement with two invoice lines is therefore in the result
-                            ' twice, and one with none is left out.
+                            ' A settlement is added once if it has any Invoice-type line, and
+                            ' one with none is left out.
                             If (item.Type = CreditSettlementLineType.Invoice) Then
                                 creditsettlements.Add(lines)
+                                Exit For
                             End If
                         Next
                     End If
@@ -300,7 +306,7 @@ Public Class MyobNetRepository
             ' This is logged only after a successful fetch and filter, despite the wording.
             _logger.Info("Fetching Credits...")
         Catch ex As Exception
-            Throw New ApplicationException(String.Format("Unable to fetch the list of Credit Settlements from MYOB: {0}", ex.Message), ex.InnerException)
+            Throw New ApplicationException(String.Format("Unable to fetch the list of Credit Settlements from MYOB: {0}", ex.Message), ex)
         End Try
 
         Return creditsettlements
@@ -326,7 +332,7 @@ Public Class MyobNetRepository
                 _managerLink.URI = mgr.URI
             End If
         Catch ex As Exception
-            Throw New ApplicationException(String.Format("Unable to fetch the list of Employees from MYOB: {0}", ex.Message), ex.InnerException)
+            Throw New ApplicationException(String.Format("Unable to fetch the list of Employees from MYOB: {0}", ex.Message), ex)
         End Try
 
         Return _managerLink
