@@ -85,7 +85,7 @@ Public Class NetCompanyFilePresenter
     ''' <remarks></remarks>
     Public Sub LoadFilesInLibraryAsync()
 
-        LoadFilesInLibrary(False)
+        LoadFilesInLibrary(True)
     End Sub
 
     ''' <summary>
