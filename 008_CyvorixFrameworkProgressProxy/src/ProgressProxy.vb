@@ -374,9 +374,9 @@ Public Class ProgressProxy
         If (_ProgressStack.Peek Is CObj(status)) Then
             ' The status is popped before the event is raised. Handlers therefore already see
             ' the reduced ProgressStatusCount, and IsRegistered returns False for this status.
-            ' The event carries CurrentEventArgs, not FinalEventArgs.
+            ' The event carries FinalEventArgs, not CurrentEventArgs.
             _ProgressStack.Pop()
-            RaiseEvent ProgressUpdate(Me, status.CurrentEventArgs)
+            RaiseEvent ProgressUpdate(Me, status.FinalEventArgs)
         Else
             If (_ProgressStack.Contains(CObj(status))) Then
                 Throw New InvalidOperationException( _

@@ -27,7 +27,7 @@ Public Class FrameworkTests
         status.Step()
         status.Step()
         proxy.Complete(status)
-        Assert.Equal(New Integer() {0, 1, 2, 2}, seen.ToArray())
+        Assert.Equal(New Integer() {0, 1, 2, 3}, seen.ToArray())
         Assert.Throws(Of InvalidOperationException)(Sub() status.StepMany(5))
     End Sub
 
