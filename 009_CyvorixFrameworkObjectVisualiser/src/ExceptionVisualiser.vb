@@ -337,8 +337,17 @@ Public Class ExceptionVisualiser : Inherits VisualiserBase
 
     If asmRoot Is Nothing Then
       ' GetEntryAssembly returns Nothing when the process has no managed entry point, such as
-      ' under an unmanaged host.
-      asmRoot = Assembly.GetCallingAssembly()
+      ' under an unmanaged host. The nearest frame outside this library stands in for it.
+      Dim asmSelf As Assembly = GetType(ExceptionVisualiser).Assembly
+      Dim objTrace As New StackTrace()
+      asmRoot = asmSelf
+      For intFrame As Integer = 0 To objTrace.FrameCount - 1
+        Dim objMethod As MethodBase = objTrace.GetFrame(intFrame).GetMethod()
+        If objMethod IsNot Nothing AndAlso objMethod.Module.Assembly IsNot asmSelf Then
+          asmRoot = objMethod.Module.Assembly
+          Exit For
+        End If
+      Next
     End If
 
     Return asmRoot
