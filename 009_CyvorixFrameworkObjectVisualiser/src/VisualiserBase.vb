@@ -242,7 +242,7 @@ Public MustInherit Class VisualiserBase
     toReturn.Add(GetType(Long), New BasicTypeVisualiser(GetType(Long), AddressOf VisualiseInt64))
     toReturn.Add(GetType(Int16), New BasicTypeVisualiser(GetType(Int16), AddressOf VisualiseInt16))
     toReturn.Add(GetType(Byte), New BasicTypeVisualiser(GetType(Byte), AddressOf VisualiseByte))
-    toReturn.Add(GetType(Char), New BasicTypeVisualiser(GetType(Int16), AddressOf VisualiseChar))
+    toReturn.Add(GetType(Char), New BasicTypeVisualiser(GetType(Char), AddressOf VisualiseChar))
 
     Return toReturn
   End Function
