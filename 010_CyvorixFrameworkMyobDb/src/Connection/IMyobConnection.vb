@@ -89,7 +89,7 @@ Namespace Connection
     ''' <remarks>Returns an ArrayList of MyobRecords that have 
     '''be successfully committed. Note, usualy the return list will
     ''' be scanned backwards to ensure record independance.</remarks>
-    <ComVisible(False)> _
+    <ComVisible(True)> _
     ReadOnly Property LastWriteSuccessfulCOM() As ArrayList
     Sub WriteRecord(ByVal record As MyobRecord)
 
