@@ -601,12 +601,11 @@ Namespace Connection
             Dim AccountBudgetIDsFound As New Hashtable
 
             For Each dr As DataRow In dt.Rows
-               If AccountBudgetIDsFound.Contains(dr("AccountBudgetID")) Then
-                  'Collision
+               'Collision
+               Do While AccountBudgetIDsFound.Contains(dr("AccountBudgetID"))
                   dr("AccountBudgetID") = CInt(dr("AccountBudgetID")) + (dt.Rows.Count * 2)
-               Else
-                  AccountBudgetIDsFound.Add(dr("AccountBudgetID"), Nothing)
-               End If
+               Loop
+               AccountBudgetIDsFound.Add(dr("AccountBudgetID"), Nothing)
 
             Next
             dt.Columns("AccountBudgetID").ReadOnly = True
