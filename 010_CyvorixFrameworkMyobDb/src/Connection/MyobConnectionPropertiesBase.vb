@@ -123,10 +123,10 @@ Namespace Connection
          For Each pi As PropertyInfo In pis
             Dim attrs() As Object
             attrs = pi.GetCustomAttributes(GetType(BrowsableAttribute), True)
-            ' Properties without a Browsable attribute are always listed. Properties with one must
-            ' be browsable and not named WriteLogFileName. Each value goes through CStr, so a
+            ' WriteLogFileName is never listed. Other properties without a Browsable attribute are
+            ' always listed, and those with one must be browsable. Each value goes through CStr, so a
             ' value CStr cannot convert throws.
-            If (attrs.Length = 0) OrElse (DirectCast(attrs.GetValue(0), BrowsableAttribute).Browsable AndAlso pi.Name <> "WriteLogFileName") Then
+            If pi.Name <> "WriteLogFileName" AndAlso ((attrs.Length = 0) OrElse DirectCast(attrs.GetValue(0), BrowsableAttribute).Browsable) Then
                sb.Append(pi.Name)
                sb.Append(": '")
                sb.Append(CStr(pi.GetValue(Me, Nothing)))
