@@ -56,7 +56,7 @@ Namespace Connection
                 Dim driverVersion As FileVersionInfo = FileVersionInfo.GetVersionInfo(myDriver.GetDriverDLL)
                 ' Only drivers whose file reports a company name containing "MYOB", in any case,
                 ' are listed; the rest are skipped.
-                If driverVersion.CompanyName.ToUpper.Contains("MYOB") Then
+                If driverVersion.CompanyName IsNot Nothing AndAlso driverVersion.CompanyName.ToUpper.Contains("MYOB") Then
 
                     Dim v As New Version(driverVersion.FileMajorPart, driverVersion.FileMinorPart, driverVersion.FileBuildPart, driverVersion.FilePrivatePart)
                     ' File versions not listed below keep None, so unknown driver builds are still
@@ -143,7 +143,7 @@ Namespace Connection
         Public Overloads Function Equals(ByVal other As MyobDriver) As Boolean Implements IEquatable(Of MyobDriver).Equals
             ' Equality depends only on the name, ignoring case; file, file version and release are
             ' not compared.
-            Return String.Equals(Me.Name, other.Name, StringComparison.CurrentCultureIgnoreCase)
+            Return other IsNot Nothing AndAlso String.Equals(Me.Name, other.Name, StringComparison.CurrentCultureIgnoreCase)
         End Function
 
         Public Overloads Function Equals(ByVal x As MyobDriver, ByVal y As MyobDriver) As Boolean Implements System.Collections.Generic.IEqualityComparer(Of MyobDriver).Equals
