@@ -379,9 +379,12 @@ Namespace Connection
         ''' <remarks>Used to open MYOB to reserve resources while other startup functionality occurs.
         ''' A later call to Open() waits for the background opening to complete.</remarks>
         Public Shared Sub OpenInBackground(ByVal connProp As MyobFileConnectionProperties, ByVal timeout As TimeSpan)
-            ' The background state is shared. A second call replaces the connection, timeout and
-            ' thread, and Open() only waits for the newest thread. A separate MyobFileConnection
-            ' is opened, never the caller's instance.
+            ' The background state is shared. A second call waits for the earlier thread to finish,
+            ' then replaces the connection, timeout and thread, and Open() only waits for the newest
+            ' thread. A separate MyobFileConnection is opened, never the caller's instance.
+            If Not _BackgroundThread Is Nothing Then
+                _BackgroundThread.Join()
+            End If
             _BackgroundConnection = New MyobFileConnection(connProp)
             _BackgroundTimeout = timeout
             _BackgroundThread = New Thread(AddressOf BackgroundThread)
@@ -404,8 +407,8 @@ Namespace Connection
                 oLoggerNormal.Info("Beginning opening of Myob in background.")
                 _BackgroundConnection.OpenInternal(_BackgroundTimeout)
                 oLoggerNormal.Info("Opening of Myob in background succeeded.")
-            Catch ex As OdbcException
-                ' Odbc failures are only logged at debug level. The later Open() makes its own
+            Catch ex As Exception
+                ' Failures are only logged at debug level. The later Open() makes its own
                 ' attempt and reports its own error.
                 oLoggerDebug.Debug("Opening of Myob in background failed: " & ex.Message)
             Finally
@@ -930,7 +933,9 @@ Namespace Connection
                 Next
             Next
             ' Leaves the cursor on the first record for the caller.
-            oRecordSet.MoveFirst()
+            If oDT.Rows.Count > 0 Then
+                oRecordSet.MoveFirst()
+            End If
 
             _loggerDebug.DebugFormat("Read {0} rows from Myob.", oRecordSet.RecordCount)
             Return oRecordSet
@@ -958,6 +963,7 @@ Namespace Connection
                 Dim re As OdbcCommand = record.Table.Refetcher.GetRefetchQuery(record)
                 If re Is Nothing Then
                     _loggerNormal.WarnFormat("Unable to refetch Id for record '{0}': refetcher did not return a query.", record.ToString)
+                    Return Nothing
                 End If
 
                 Dim id As Integer = ReadScalarInt32(re)
@@ -1270,11 +1276,12 @@ Namespace Connection
                 For Each rec As MyobRecord In sb
                     ' A failed record does not stop the loop; each remaining record is still tried
                     ' in its own transaction.
+                    Dim iErrorCountBeforeWrite As Integer = Me.LastWriteErrors.Count
                     Me.WriteRecordInternal(rec)
                     oProgress.Step()
 
                     ' Attach an Odbc error thrown by the Myob odbc driver to the record being written
-                    If Me.LastWriteErrors.MostSeriousErrorType = MyobErrorType.OdbcError Then
+                    If Me.LastWriteErrors.Count > iErrorCountBeforeWrite AndAlso Me.LastWriteErrors.LastError.Type = MyobErrorType.OdbcError Then
                         _loggerDebug.Debug("An Odbc error was returned from Myob. Aborting further writes.")
                         _loggerDebug.DebugFormat("Odbc error: {0}", Me.LastWriteErrors.LastError.ToString)
                         Dim oError As MyobError = Me.LastWriteErrors.LastError
@@ -1578,6 +1585,12 @@ Namespace Connection
                 End If
 
             Finally
+                If _Trans IsNot Nothing Then
+                    If Not IsNothing(_Trans.Connection) Then
+                        _Trans.Rollback()
+                    End If
+                    _Trans = Nothing
+                End If
                 If Not Me._ProgressProxy Is Nothing Then
                     _loggerDebug.Debug("Finished using progress proxy for writing.")
                     Me._ProgressProxy.Complete(writeProgressStatus)
@@ -1751,6 +1764,9 @@ Namespace Connection
             Finally
                 ' Cleared in every case so that reads issued after the write do not join the
                 ' finished transaction.
+                If (_Trans IsNot Nothing AndAlso Not IsNothing(_Trans.Connection)) Then
+                    _Trans.Rollback()
+                End If
                 _Trans = Nothing
             End Try
 
@@ -2386,7 +2402,7 @@ Namespace Connection
             Dim oCmd As New OdbcCommand("CALL " & procedureName & "()", _MyobConn, _Trans)
             Try
                 Dim oResult As Object = oCmd.ExecuteScalar()
-                _loggerVerbose.DebugFormat("Result: '{0}'", oResult.ToString)
+                _loggerVerbose.DebugFormat("Result: '{0}'", oResult)
 
                 If (TypeOf oResult Is System.DBNull) Then
                     Return Nothing
