@@ -58,6 +58,8 @@ Public Class MyobFileConnectionProperties
 		connProp.Password = _Password
 		connProp.SuppressWarnings = _SuppressWarnings
 		connProp.Username = _Username
+		connProp.SqlLoginTimeout = _SqlLoginTimeout
+		connProp.ExpectedApplicationType = _ExpectedApplicationType
 
 		Return connProp
 	End Function
@@ -386,7 +388,7 @@ Public Class MyobFileConnectionProperties
 
 			attributes = propertyInfo.GetCustomAttributes(GetType(MyobConnectionStringKeyAttribute), _
 			 False)
-			If (attributes.Length <> 0) Then
+			If (attributes.Length <> 0) AndAlso propertyInfo.Name <> "SqlLoginTimeout" Then
 
 				'----- If the attribute is not empty, then translate and output it
 				If Not Me.IsEmpty(propertyInfo) OrElse propertyInfo.Name = "Password" Then
