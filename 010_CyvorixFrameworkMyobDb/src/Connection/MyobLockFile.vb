@@ -54,7 +54,7 @@ Public Class MyobLockFile
 			Throw New ArgumentNullException("myobConn")
 		End If
 
-		_MyobDatafilePathAndFilename = myobConn.ConnectionPropertiesStronglyTyped.DatafilePathAndFilename
+		Me.MyobDatafilePathAndFilename = myobConn.ConnectionPropertiesStronglyTyped.DatafilePathAndFilename
 	End Sub
 
 	Public Sub Initialise(ByVal myobConnProperties As MyobFileConnectionProperties)
@@ -62,7 +62,7 @@ Public Class MyobLockFile
 			Throw New ArgumentNullException("myobConnProperties")
 		End If
 
-		_MyobDatafilePathAndFilename = myobConnProperties.DatafilePathAndFilename
+		Me.MyobDatafilePathAndFilename = myobConnProperties.DatafilePathAndFilename
 	End Sub
 
 	Public Sub Initialise(ByVal folderName As String, ByVal myobFileName As String)
@@ -74,7 +74,7 @@ Public Class MyobLockFile
 			Throw New ArgumentNullException("myobFileName")
 		End If
 
-		_MyobDatafilePathAndFilename = Path.Combine(folderName, myobFileName)
+		Me.MyobDatafilePathAndFilename = Path.Combine(folderName, myobFileName)
 	End Sub
 #End Region
 
