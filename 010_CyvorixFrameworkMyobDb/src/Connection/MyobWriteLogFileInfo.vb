@@ -9,14 +9,14 @@ Namespace Connection
         End Sub
 
         Public Sub New(ByVal oSuccessfulRecordsCount As Integer, ByVal oSkippedRecordsCount As Integer, ByVal oWarningsCount As Integer, ByVal oErrorCollection As WriteModel.MyobErrorCollection, ByVal oWarningCollection As WriteModel.MyobErrorCollection)
-            ' Only the error collection is rejected when Nothing; the warning collection is stored
-            ' as passed.
+            ' Only the error collection is rejected when Nothing; a warning collection of Nothing
+            ' keeps the initial empty collection.
             If IsNothing(oErrorCollection) Then Throw New ArgumentNullException("oErrorCollection")
             _SuccessfulRecordsCount = oSuccessfulRecordsCount
             _SkippedRecordsCount = oSkippedRecordsCount
             _WarningsCount = oWarningsCount
             _ErrorCollection = oErrorCollection
-            _WarningCollection = oWarningCollection
+            If Not IsNothing(oWarningCollection) Then _WarningCollection = oWarningCollection
         End Sub
 
         Private _SuccessfulRecordsCount As Integer = 0
