@@ -302,7 +302,7 @@ Public Class MyobWriteLogFileReader
             '-------------------------------------------------------------
             'Error Message could be blank or it may not have any number.
             '-------------------------------------------------------------
-            If strLine.Substring(oGetNumberResult.EndIndex, 1) = ":" Then
+            If (oGetNumberResult.EndIndex < strLine.Length) AndAlso strLine.Substring(oGetNumberResult.EndIndex, 1) = ":" Then
               '-------------------------------------------------------------
               'Plus one skips the ":" char, the following space is
               'trimmed.
@@ -753,8 +753,8 @@ Public Class MyobWriteLogFileReader
       'any other number means true
       'If value is blank then false
       '--------------------------------------------------------
-      If Not (oStringValue = String.Empty) Then
-        ' Any non-empty text, "0" included, gives Yes. Only an empty string gives No.
+      If Not (oStringValue = String.Empty) AndAlso Not (oStringValue = "0") Then
+        ' Any non-empty text other than "0" gives Yes. An empty string or "0" gives No.
         objReturn = Common.MyobBooleanNonZeroEnum.Yes
       Else
         objReturn = Common.MyobBooleanNonZeroEnum.No
@@ -934,7 +934,7 @@ Public Class MyobWriteLogFileReader
         Case "0" : objReturn = Common.MyobEmploymentBasis.Individual
         Case "1" : objReturn = Common.MyobEmploymentBasis.LabourHire
         Case "2" : objReturn = Common.MyobEmploymentBasis.Others
-        Case "" : objReturn = Common.MyobGender.Null
+        Case "" : objReturn = Nothing
         Case Else
           Throw New InvalidOperationException( _
           String.Format("Cannot convert value '{0}' to  MyobEmploymentBasis.", _
@@ -1042,7 +1042,7 @@ Public Class MyobWriteLogFileReader
     'Range to go = char - x + 1  <=> range to go = char - n.
     'use range to go because end point it has been evaluated True and we need only x<char not x<=char
     '-------------------------------------------------------------------
-    Do While (oString.Length > (intEndIndex + 1)) AndAlso _
+    Do While (oString.Length > (oStartIndex + intEndIndex)) AndAlso _
              ((IsNumeric(oString.Substring(oStartIndex, intEndIndex + 1)) _
              OrElse (oString.Substring(oStartIndex, intEndIndex + 1) = "-")) AndAlso _
              Not (oString.Substring(intEndIndex, 1) = vbTab))
