@@ -474,7 +474,7 @@ Namespace Import
 
             ' This ensures the LastSynchronised row exists first. Otherwise the UPDATE below would
             ' affect no rows and store nothing.
-            If Not Me.CheckLastSynchronisedDateExists Then
+            If Not Me.CheckLastSynchronisedDateExists(trans) Then
                 Me.CreateLastSynchronisedDateRow(trans)
             End If
 
@@ -532,6 +532,10 @@ Namespace Import
         End Function
 
         Private Function CheckLastSynchronisedDateExists() As Boolean
+            Return Me.CheckLastSynchronisedDateExists(Nothing)
+        End Function
+
+        Private Function CheckLastSynchronisedDateExists(ByVal trans As SqlTransaction) As Boolean
             Dim bReturn As Boolean = False
 
             Dim iNumRows As Integer = 0
@@ -546,6 +550,7 @@ Namespace Import
                 Cmd.CommandType = CommandType.Text
                 Cmd.CommandText = String.Format("SELECT COUNT(SettingName) FROM {0} WHERE SettingName = @pSettingName", Helper.CreateTableString(ConsolidationSystemSettingsTableName, Me._TableSchema, Me._TablePrefix))
                 Cmd.Parameters.AddWithValue("@pSettingName", SystemSettingNameLastSynchronised)
+                Cmd.Transaction = trans
                 iNumRows = Convert.ToInt32(Cmd.ExecuteScalar())
             Finally
                 If Not bConnIsOpen Then
@@ -603,19 +608,19 @@ Namespace Import
                 Me._SqlConn.Open()
             End If
 
-            myobAppPath = Me.FetchMyobApplicationPath(Me._SqlConn)
-            ' The MYOB executable path from the settings table must point to an existing file
-            ' before any company file is loaded.
-            If Not System.IO.File.Exists(myobAppPath) Then
-                Throw New InvalidOperationException(String.Format("The specified MYOB Application EXE file path '{0}' does not exist.", myobAppPath))
-            End If
-
             ' Fetch a list of Company Files, and create a Synchronisation object from these.
             Dim sync As Synchronisation
             Dim masterCompanyFile As ConsolidationCompanyFile
             Dim childrenCompanyFiles As ConsolidationCompanyFileCollection
             Dim syncTables As SynchronisationTable()
             Try
+                myobAppPath = Me.FetchMyobApplicationPath(Me._SqlConn)
+                ' The MYOB executable path from the settings table must point to an existing file
+                ' before any company file is loaded.
+                If Not System.IO.File.Exists(myobAppPath) Then
+                    Throw New InvalidOperationException(String.Format("The specified MYOB Application EXE file path '{0}' does not exist.", myobAppPath))
+                End If
+
                 masterCompanyFile = Me.CreateSynchronisationMasterFile(myobAppPath)
                 childrenCompanyFiles = Me.CreateSynchronisationChildrenFileList(myobAppPath)
                 syncTables = Me.CreateSynchronisationTableList
@@ -1055,7 +1060,7 @@ Namespace Import
 
             ' This ensures the LastCompleteRun row exists first. Otherwise the UPDATE below would
             ' affect no rows.
-            If Not Me.CheckLastCompleteRunDateExists Then
+            If Not Me.CheckLastCompleteRunDateExists(trans) Then
                 Me.CreateLastCompleteRunDateRow(trans)
             End If
 
@@ -1108,6 +1113,10 @@ Namespace Import
         End Function
 
         Private Function CheckLastCompleteRunDateExists() As Boolean
+            Return Me.CheckLastCompleteRunDateExists(Nothing)
+        End Function
+
+        Private Function CheckLastCompleteRunDateExists(ByVal trans As SqlTransaction) As Boolean
             Dim bReturn As Boolean = False
 
             Dim iNumRows As Integer = 0
@@ -1122,6 +1131,7 @@ Namespace Import
                 Cmd.CommandType = CommandType.Text
                 Cmd.CommandText = String.Format("SELECT COUNT(SettingName) FROM {0} WHERE SettingName = @pSettingName", Helper.CreateTableString(ConsolidationSystemSettingsTableName, Me._TableSchema, Me._TablePrefix))
                 Cmd.Parameters.AddWithValue("@pSettingName", SystemSettingNameLastCompleteRun)
+                Cmd.Transaction = trans
                 iNumRows = Convert.ToInt32(Cmd.ExecuteScalar())
             Finally
                 If Not bConnIsOpen Then
