@@ -30,6 +30,7 @@ Public Class ConsolidationSqlHistoricalRollover
         End Get
         Set(ByVal value As Integer)
             _CommandTimeoutBulkInsert = value
+            _Consolidation.CommandTimeoutBulkInsert = value
         End Set
     End Property
 
@@ -44,6 +45,7 @@ Public Class ConsolidationSqlHistoricalRollover
         End Get
         Set(ByVal value As Integer)
             _CommandTimeoutInsert = value
+            _Consolidation.CommandTimeoutInsert = value
         End Set
     End Property
 
@@ -58,6 +60,7 @@ Public Class ConsolidationSqlHistoricalRollover
         End Get
         Set(ByVal value As Integer)
             _CommandTimeoutDelete = value
+            _Consolidation.CommandTimeoutDelete = value
         End Set
     End Property
 
@@ -146,10 +149,10 @@ Public Class ConsolidationSqlHistoricalRollover
         Dim priorYearWasOpened As Boolean = (priorYearFile.MyobCompanyFileConnection.State = ConnectionState.Open)
         Dim targetWasOpened As Boolean = (_Consolidation.Target.State = ConnectionState.Open)
 
-        If Not newYearWasOpened Then newFinancialYearFile.MyobCompanyFileConnection.Open()
-        If Not priorYearWasOpened Then priorYearFile.MyobCompanyFileConnection.Open()
-        If Not targetWasOpened Then _Consolidation.Target.Open()
         Try
+            If Not newYearWasOpened Then newFinancialYearFile.MyobCompanyFileConnection.Open()
+            If Not priorYearWasOpened Then priorYearFile.MyobCompanyFileConnection.Open()
+            If Not targetWasOpened Then _Consolidation.Target.Open()
             ' Both files must share a schema because one mapping, built from the new file's
             ' schema, is used for every table of both files.
             If Not newFinancialYearFile.MyobCompanyFileConnection.SchemaVersion = priorYearFile.MyobCompanyFileConnection.SchemaVersion Then _
@@ -227,9 +230,9 @@ Public Class ConsolidationSqlHistoricalRollover
 
             _Logger.Info("Successfully completed end of financial year rollover.")
         Finally
-            If Not newYearWasOpened Then newFinancialYearFile.MyobCompanyFileConnection.Close()
-            If Not priorYearWasOpened Then priorYearFile.MyobCompanyFileConnection.Close()
-            If Not targetWasOpened Then _Consolidation.Target.Close()
+            If Not newYearWasOpened AndAlso newFinancialYearFile.MyobCompanyFileConnection.State = ConnectionState.Open Then newFinancialYearFile.MyobCompanyFileConnection.Close()
+            If Not priorYearWasOpened AndAlso priorYearFile.MyobCompanyFileConnection.State = ConnectionState.Open Then priorYearFile.MyobCompanyFileConnection.Close()
+            If Not targetWasOpened AndAlso _Consolidation.Target.State = ConnectionState.Open Then _Consolidation.Target.Close()
         End Try
     End Sub
 
