@@ -236,7 +236,7 @@ Public Class Helper
             Case SqlDbType.BigInt
                Return True
             Case SqlDbType.Binary
-               Return True
+               Return False
             Case SqlDbType.Bit
                Return True
             Case SqlDbType.Char
