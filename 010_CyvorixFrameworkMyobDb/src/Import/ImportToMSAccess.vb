@@ -221,8 +221,8 @@ Namespace Import
 							_Logger.Debug("Closing connection to Access.")
 							TargetStronglyTyped.Close()
 						End If
+						If ConditionalIndexesActive Then SourceStronglyTyped.EnableConditionalIndexes()
 					End Try
-					If ConditionalIndexesActive Then SourceStronglyTyped.EnableConditionalIndexes()
 				Finally
 					' Close the Myob connection if the initial status was closed.
 					If Not sourceConnectionInitiallyOpen AndAlso Not SourceStronglyTyped Is Nothing Then
