@@ -477,7 +477,7 @@ Namespace Import
                     End If
                     If Not exclusions.Contains("IsInactive") AndAlso CStr(readrow.Item("IsInactive")) = "Y" Then
                         wRecord.Item("CardStatus").Value = MyobBooleanYesNoEnum.Yes
-                    Else
+                    ElseIf Not exclusions.Contains("IsInactive") Then
                         wRecord.Item("CardStatus").Value = MyobBooleanYesNoEnum.No
                     End If
                     ' The identifier ID is copied as it is, without a lookup.
