@@ -70,6 +70,10 @@ Namespace Import
             List.Remove(syncError)
         End Sub
 
+        Public Sub Remove(ByVal syncError As SynchronisationError)
+            List.Remove(syncError)
+        End Sub
+
         ''' <summary>
         ''' Inserts the user at the specified index.
         ''' </summary>
