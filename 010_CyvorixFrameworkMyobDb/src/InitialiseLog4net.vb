@@ -16,10 +16,11 @@ Public Class InitialiseLog4net
             LogManager.Exists("Cyvorix.Framework.MyobDb.Debug") Is Nothing Then
 
             'configure from defualtc configuration file if calling app hasn't configured logging
-            Dim defaultLoggingConfig As Stream = Me.GetType.Assembly.GetManifestResourceStream("Cyvorix.Framework.MyobDb.DefaultLog4netConfiguration.xml")
-            XmlConfigurator.Configure(defaultLoggingConfig)
+            Using defaultLoggingConfig As Stream = Me.GetType.Assembly.GetManifestResourceStream("Cyvorix.Framework.MyobDb.DefaultLog4netConfiguration.xml")
+                XmlConfigurator.Configure(defaultLoggingConfig)
+            End Using
 
-            Dim logger As ILog = log4net.LogManager.GetLogger("Common.Constants.LogNameDebug")
+            Dim logger As ILog = log4net.LogManager.GetLogger("Cyvorix.Framework.MyobDb.Debug")
             logger.Debug("Created MyobDb loggers based on default configuration file.")
         End If
     End Sub
