@@ -835,7 +835,7 @@ Namespace WriteModel
 
         Public Overrides Function GetHashCode() As Integer
             Return _ColumnIndex.GetHashCode Xor _
-                   _Table.TableSchema.GetHashCode Xor _
+                   _Table.TableName.GetHashCode Xor _
                    _Table.SchemaVersion.GetHashCode
         End Function
 
