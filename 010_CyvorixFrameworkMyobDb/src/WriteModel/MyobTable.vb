@@ -382,6 +382,8 @@ Namespace WriteModel
             Dim mc As String = CType(GetType(MyobCountryEnum).GetField(System.Enum.GetName(GetType(MyobCountryEnum), country)).GetCustomAttributes(GetType(MyobCountryCodeAttribute), False).GetValue(0), MyobCountryCodeAttribute).CountryCode
 
             Dim validators As New ArrayList
+            _Refetcher = Nothing
+            _UniqueReadId = Nothing
 
             'Load the stream from within the dll
             Using st As IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(SchemaFileEmbedded)
@@ -566,6 +568,7 @@ Namespace WriteModel
             _Fields = newFields
 
             'Load all the record validators into the local Validators class
+            _Validators = Nothing
             If validators.Count > 0 Then
                 ' When the table has no record validators, _Validators stays Nothing rather than
                 ' an empty array, and the Validators property returns Nothing.
