@@ -156,10 +156,12 @@ Namespace WriteModel
                     Return False
                 Else
                     'Counts are the same - make sure that all records are the same
-                    For Each comparisonRecord As MyobRecord In comparisonQueue.Records
-                        If Not _Records.Contains(comparisonRecord) Then
+                    Dim remaining As ArrayList = CType(_Records.Clone(), ArrayList)
+                    For Each comparisonRecord As MyobRecord In comparisonQueue._Records
+                        If Not remaining.Contains(comparisonRecord) Then
                             Return False
                         End If
+                        remaining.Remove(comparisonRecord)
                     Next
                     'If the code gets this far then all objects must be equal
                     Return True
