@@ -191,7 +191,9 @@ Namespace WriteModel
     Public ReadOnly Property ValueAsEnumString() As String
             Get
                 If Type.IsEnum AndAlso _Value IsNot Nothing Then
-                    Dim val As FieldInfo = Type.GetField([Enum].GetName(Type, _Value))
+                    Dim name As String = [Enum].GetName(Type, _Value)
+                    Dim val As FieldInfo = Nothing
+                    If name IsNot Nothing Then val = Type.GetField(name)
                     If val Is Nothing Then
                         Return CStr(_Value)
                     Else
@@ -491,10 +493,10 @@ Namespace WriteModel
                 Return _FirstMultiLine
             End Get
             Set(ByVal Value As MyobRecord)
-                _FirstMultiLine = Value
-                If _FirstMultiLine.LineItems Is Nothing Then
+                If Value Is Nothing OrElse Value.LineItems Is Nothing Then
                     Throw New InvalidOperationException("You cannot set the FirstMultiLineRecord property with a record that has not been designated as the first line (using the IsFirstMultiLineRecord property).")
                 Else
+                    _FirstMultiLine = Value
                     _FirstMultiLine.LineItemDotAdd(Me)
                 End If
             End Set
@@ -592,9 +594,9 @@ Namespace WriteModel
             Next i
             ' This drops the last two characters, which are the trailing ", " whenever at least
             ' one column was written.
-            If str.Length > 2 Then str.Remove(str.Length - 2, 2)
+            If str.Length > 2 AndAlso str.Chars(str.Length - 2) = ","c Then str.Remove(str.Length - 2, 2)
             If showAllColumnData Then
-                If Table.TableInfo.MultiLine AndAlso _IsFirstMultiLine = False Then
+                If Table.TableInfo.MultiLine AndAlso _IsFirstMultiLine = False AndAlso _FirstMultiLine IsNot Nothing Then
                     ' Only the identifying fields of the header are shown, which keeps the line
                     ' short and avoids printing the header's own extra details.
                     str.AppendFormat(" (line item of: {0}), ", _FirstMultiLine.ToString(False))
@@ -610,7 +612,7 @@ Namespace WriteModel
                 End If
                 ' Each optional part above ends in ", ". The last one is trimmed only when such a
                 ' part was appended.
-                If str.Chars(str.Length - 2) = ","c Then
+                If str.Chars(str.Length - 1) = " "c AndAlso str.Chars(str.Length - 2) = ","c Then
                     str.Remove(str.Length - 2, 2)
                 End If
             End If
