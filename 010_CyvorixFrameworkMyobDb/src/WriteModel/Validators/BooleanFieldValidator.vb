@@ -32,7 +32,7 @@ Namespace WriteModel.Validators
         Function IsValidField(ByVal field As MyobFieldInfo, ByVal value As Object) As Boolean Implements IMyobFieldValidator.IsValidField
             If field.Length <> 1 OrElse field.Type IsNot GetType(String) Then
                 Throw New ArgumentException("BooleanFieldValidator must be applied against a single character string field. Field '" & field.Table.TableName & "." & field.ColumnName & "' does not meet this criteria.")
-            ElseIf CStr(value).ToUpper <> "Y" AndAlso CStr(value).ToUpper <> "N" Then
+            ElseIf value Is Nothing OrElse IsDBNull(value) OrElse (CStr(value).ToUpper <> "Y" AndAlso CStr(value).ToUpper <> "N") Then
                 ' Only set on failure, so a later passing call leaves the earlier message in
                 ' place.
                 _ErrorDescription = "Field '" & field.Table.TableName & "." & field.ColumnName & "' is not set to a valid boolean value of 'Y' or 'N'."
