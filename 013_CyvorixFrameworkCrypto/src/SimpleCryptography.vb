@@ -255,12 +255,18 @@ Public Class SimpleCryptography
 
 		' read the decrypted bytes from the decrypting stream
 		' and place them in a byte array
+		Dim totalRead As Integer = 0
+		Dim bytesRead As Integer
 		Try
-			cryptStream.Read(resultBytes, 0, resultBytes.Length)
+			Do
+				bytesRead = cryptStream.Read(resultBytes, totalRead, resultBytes.Length - totalRead)
+				totalRead += bytesRead
+			Loop While bytesRead > 0 AndAlso totalRead < resultBytes.Length
 		Catch ex As CryptographicException
 			Throw New CryptographicException("Unable to decrypt message. You may have used the incorrect passphrase.", ex)
 		End Try
 
+		ReDim Preserve resultBytes(totalRead - 1)
 		Return resultBytes
 	End Function
 
@@ -279,6 +285,8 @@ Public Class SimpleCryptography
 
 		If startAt = -1 Then
 			startAt = 0
+		Else
+			startAt += 2
 		End If
 
 		Dim buffer As New ArrayList()
