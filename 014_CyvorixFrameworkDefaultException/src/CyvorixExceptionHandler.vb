@@ -59,7 +59,7 @@ Public Class CyvorixExceptionHandler
 			reportText.Append(state.ToString)
 
 			Dim log As ILog = GetLogger()
-			log.FatalFormat(reportText.ToString)
+			log.Fatal(reportText.ToString)
 		Finally
 			Cursor.Current = Cursors.Default
 		End Try
@@ -81,6 +81,7 @@ Public Class CyvorixExceptionHandler
 			defaultQuit = (ueDialog.UserAction = UnhandledExceptionDialog.ErrorResult.Quit)
 			defaultPublish = ueDialog.PublishException
 			defaultScreenshot = ueDialog.IncludeScreenshot
+			ueDialog.Dispose()
 
 		ElseIf applicationType = applicationType.Console Then
 			Console.WriteLine()
@@ -143,8 +144,9 @@ Public Class CyvorixExceptionHandler
 		' log4net is configured from the embedded XML only when the host has not already
 		' defined this logger.
 		If LogManager.Exists(LoggerName) Is Nothing Then
-			Dim inputStream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(LoggerResourceStreamName)
-			log4net.Config.XmlConfigurator.Configure(inputStream)
+			Using inputStream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(LoggerResourceStreamName)
+				log4net.Config.XmlConfigurator.Configure(inputStream)
+			End Using
 		End If
 		Return LogManager.GetLogger(LoggerName)
 	End Function
