@@ -4,7 +4,7 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' Modal dialog behind ErrorDialog.Show. It keeps the form at a fixed simple size or a resizable
-''' detail size, places up to four buttons evenly, and refuses to close until one of them is
+''' detail size, places up to three buttons evenly, and refuses to close until one of them is
 ''' pressed.
 ''' </summary>
 Friend Class ErrorDialogInternal
@@ -252,6 +252,7 @@ Friend Class ErrorDialogInternal
         Me.btnButton1.Visible = _Buttons.Button1Visible
         Me.btnButton2.Visible = _Buttons.Button2Visible
         Me.btnButton3.Visible = _Buttons.Button3Visible
+        Me.btnButton4.Visible = False
 
         Me.btnButton1.Text = _Buttons.Button1Text
         Me.btnButton2.Text = _Buttons.Button2Text
@@ -276,7 +277,7 @@ Friend Class ErrorDialogInternal
         End If
 
         ' Select(0, 0) clears the selection that focusing the text box would otherwise leave
-        ' behind. A DefaultButton outside 1 to 4 leaves focus on the summary.
+        ' behind. A DefaultButton outside 1 to 3 leaves focus on the summary.
         Me.txtSummary.Focus()
         Me.txtSummary.Select(0, 0)
         If _Buttons.DefaultButton = 1 Then Me.btnButton1.Focus()
