@@ -79,9 +79,16 @@ Public Class ExceptionHandlerHelper
     ''' caller.
     ''' </summary>
     Protected Sub PublishException(ByVal ex As Exception, ByVal appState As ApplicationStateLog, ByVal data As Object)
-        For Each Publisher As IExceptionPublisher In GetPublisherInstances(GetPublishersRootNode)
+        Dim publishers As IList = GetPublisherInstances(GetPublishersRootNode)
+        For i As Integer = 0 To publishers.Count - 1
+            Dim Publisher As IExceptionPublisher = CType(publishers(i), IExceptionPublisher)
             Try
                 Publisher.Publish(ex, appState, data)
+            Catch
+                For j As Integer = i + 1 To publishers.Count - 1
+                    CType(publishers(j), IExceptionPublisher).Dispose()
+                Next
+                Throw
             Finally
                 Publisher.Dispose()
             End Try
@@ -90,10 +97,12 @@ Public Class ExceptionHandlerHelper
 
     ''' <summary>
     ''' Builds every configured publisher only so that configuration errors surface early. The
-    ''' instances are then discarded.
+    ''' instances are then disposed.
     ''' </summary>
     Protected Sub TestPublisherConfiguration()
-        GetPublisherInstances(GetPublishersRootNode)
+        For Each Publisher As IExceptionPublisher In GetPublisherInstances(GetPublishersRootNode)
+            Publisher.Dispose()
+        Next
     End Sub
 
     ''' <summary>
@@ -102,6 +111,7 @@ Public Class ExceptionHandlerHelper
     ''' </summary>
     Protected Function GetPublishersRootNode() As XmlNode
         Dim d As XmlDocument = New XmlDocument
+        If Not System.IO.File.Exists(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile) Then Return Nothing
         d.Load(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
 
         Dim root As XmlNode = d.GetElementsByTagName("configuration").Item(0)
