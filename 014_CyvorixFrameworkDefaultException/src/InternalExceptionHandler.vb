@@ -29,8 +29,8 @@ Public Class InternalExceptionHandler
 			Console.WriteLine()
 
 			Dim currentException As System.Exception = ex
-			Do Until currentException.InnerException Is Nothing
-				Console.Write(ex.ToString)
+			Do Until currentException Is Nothing
+				Console.Write(currentException.ToString)
 				Console.WriteLine()
 				Console.WriteLine()
 				currentException = currentException.InnerException
@@ -59,7 +59,7 @@ Public Class InternalExceptionHandler
 
 			Dim currentException As System.Exception = ex
 			Do
-				sb.Append(ex.ToString)
+				sb.Append(currentException.ToString)
 				sb.Append(Environment.NewLine)
 				sb.Append(Environment.NewLine)
 				currentException = currentException.InnerException
@@ -82,8 +82,8 @@ Public Class InternalExceptionHandler
 			sb.Append(Environment.NewLine)
 
 			Dim currentException As System.Exception = ex
-			Do Until currentException.InnerException Is Nothing
-				sb.Append(ex.ToString)
+			Do Until currentException Is Nothing
+				sb.Append(currentException.ToString)
 				sb.Append(Environment.NewLine)
 				sb.Append(Environment.NewLine)
 				currentException = currentException.InnerException
