@@ -163,14 +163,18 @@ Public Class Setup
         Thread.MemoryBarrier()
 
         Dim currentThread As Thread = Thread.CurrentThread
+        Dim handlerInfo As HandlerInfo = Nothing
+        Dim found As Boolean
+        SyncLock _ThreadHandlerInfo
+            found = _ThreadHandlerInfo.TryGetValue(currentThread, handlerInfo)
+        End SyncLock
         ' Reached only if the event fires on a thread that never registered. The original
         ' exception is kept as the inner exception.
-        If Not _ThreadHandlerInfo.ContainsKey(currentThread) Then
+        If Not found Then
             Throw New ApplicationException("Unexpected state in ThreadExceptionHandler: handler type for thread named '" & currentThread.Name & "' has not been set.", eventArgs.Exception)
         End If
 
         Try
-            Dim handlerInfo As HandlerInfo = _ThreadHandlerInfo(currentThread)
             Handle(eventArgs.Exception, handlerInfo.HandlerType, _AppClass, handlerInfo.Flags, RegisterWithEventHandler.Thread)
         Catch ex As Exception
             MessageBox.Show(ex.ToString, "Unhandled Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -233,12 +237,14 @@ Public Class Setup
             'Only register once per thread.  Also, created the HandlerInfo just once because we store it
             'in a dictionary by thread, so it will be immutable through the life of the thread (we may
             'change that if we start to allow changing flags on the fly).
-            If Not _ThreadHandlerInfo.ContainsKey(targetThread) Then
-                AddHandler Application.ThreadException, AddressOf ThreadExceptionHandler
-                ' Keyed by the Thread object. ThreadExceptionHandler looks the entry up with
-                ' Thread.CurrentThread, so it must run on the same thread.
-                _ThreadHandlerInfo(targetThread) = New HandlerInfo(customHandlerType, flags)
-            End If
+            SyncLock _ThreadHandlerInfo
+                If Not _ThreadHandlerInfo.ContainsKey(targetThread) Then
+                    AddHandler Application.ThreadException, AddressOf ThreadExceptionHandler
+                    ' Keyed by the Thread object. ThreadExceptionHandler looks the entry up with
+                    ' Thread.CurrentThread, so it must run on the same thread.
+                    _ThreadHandlerInfo(targetThread) = New HandlerInfo(customHandlerType, flags)
+                End If
+            End SyncLock
         End If
     End Sub
 
@@ -283,10 +289,12 @@ Public Class Setup
 
     Private Shared Sub UnregisterThreadHandler(ByVal targetThread As Thread)
         ' Unregistering a thread that never registered does nothing.
-        If _ThreadHandlerInfo.ContainsKey(targetThread) Then
-            RemoveHandler Application.ThreadException, AddressOf ThreadExceptionHandler
-            _ThreadHandlerInfo.Remove(targetThread)
-        End If
+        SyncLock _ThreadHandlerInfo
+            If _ThreadHandlerInfo.ContainsKey(targetThread) Then
+                RemoveHandler Application.ThreadException, AddressOf ThreadExceptionHandler
+                _ThreadHandlerInfo.Remove(targetThread)
+            End If
+        End SyncLock
     End Sub
 
     Private Shared Function GetConfigurationHandlerType() As Type
