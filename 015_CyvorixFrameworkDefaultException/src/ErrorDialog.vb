@@ -67,7 +67,7 @@ Public NotInheritable Class ErrorDialog
                                           ByVal detail As String, _
                                           ByVal caption As String) As ButtonClicked
 
-        Dim errorDlg As New ErrorDialogInternal()
+        Using errorDlg As New ErrorDialogInternal()
         errorDlg.Header = header
         errorDlg.Summary = summary
         errorDlg.Buttons = buttons
@@ -94,6 +94,7 @@ Public NotInheritable Class ErrorDialog
         ' The DialogResult that ShowDialog returns is ignored; the caller gets UserAction,
         ' which is read only after the modal dialog has closed.
         Return errorDlg.UserAction
+        End Using
     End Function
 
     ''' <summary>
@@ -141,7 +142,7 @@ Public NotInheritable Class ErrorDialog
         ' Unlike the summary version, Summary and Detail are not set here. The dialog gets the
         ' exception itself, and AllowDetail is taken as passed rather than worked out from a
         ' detail string.
-        Dim errorDlg As New ErrorDialogInternal()
+        Using errorDlg As New ErrorDialogInternal()
         errorDlg.Header = header
         errorDlg.Exception = exception
         errorDlg.Buttons = buttons
@@ -154,5 +155,6 @@ Public NotInheritable Class ErrorDialog
             errorDlg.ShowDialog(owner)
         End If
         Return errorDlg.UserAction
+        End Using
     End Function
 End Class
