@@ -42,7 +42,7 @@ Public Class InternalExceptionHandler
             ' InnerException chain.
             Dim i As System.Exception = ex
             Do
-                Console.Write(ex.ToString())
+                Console.Write(i.ToString())
                 Console.WriteLine()
                 Console.WriteLine()
                 i = i.InnerException
@@ -67,7 +67,7 @@ Public Class InternalExceptionHandler
             mess.Append(System.Environment.NewLine)
             Dim i As System.Exception = ex
             Do
-                mess.Append(ex.ToString())
+                mess.Append(i.ToString())
                 mess.Append(System.Environment.NewLine)
                 mess.Append(System.Environment.NewLine)
                 i = i.InnerException
@@ -91,7 +91,7 @@ Public Class InternalExceptionHandler
             mess.Append(System.Environment.NewLine)
             Dim i As System.Exception = ex
             Do
-                mess.Append(ex.ToString())
+                mess.Append(i.ToString())
                 mess.Append(System.Environment.NewLine)
                 mess.Append(System.Environment.NewLine)
                 i = i.InnerException
