@@ -55,7 +55,7 @@ Public NotInheritable Class ErrorDialog
     ''' All string overloads end here.
     ''' </summary>
     Public Overloads Shared Function Show(ByVal owner As IWin32Window, ByVal header As String, ByVal summary As String, ByVal buttons As ErrorDialogButtons, ByVal detail As String, ByVal caption As String) As ErrorDialog.ButtonClicked
-        Dim Dialog As New ErrorDialogInternal()
+        Using Dialog As New ErrorDialogInternal()
 
         Dialog.Header = header
         Dialog.Summary = summary
@@ -78,8 +78,9 @@ Public NotInheritable Class ErrorDialog
         End If
 
         ' Closing is refused until a button sets the result, so after ShowDialog returns this is
-        ' normally Button1 to Button4.
+        ' normally Button1 to Button3.
         Return Dialog.UserAction
+        End Using
     End Function
 
 #End Region
@@ -124,7 +125,7 @@ Public NotInheritable Class ErrorDialog
     ''' exception leaves both empty.
     ''' </summary>
     Public Overloads Shared Function Show(ByVal owner As IWin32Window, ByVal exception As Exception, ByVal header As String, ByVal buttons As ErrorDialogButtons, ByVal allowDetail As Boolean, ByVal caption As String) As ErrorDialog.ButtonClicked
-        Dim Dialog As New ErrorDialogInternal()
+        Using Dialog As New ErrorDialogInternal()
 
         Dialog.Header = header
         Dialog.Exception = exception
@@ -139,6 +140,7 @@ Public NotInheritable Class ErrorDialog
         End If
 
         Return Dialog.UserAction
+        End Using
     End Function
 
 #End Region
