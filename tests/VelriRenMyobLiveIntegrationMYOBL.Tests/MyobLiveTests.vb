@@ -94,6 +94,15 @@ Public Class MyobLiveTests
     End Sub
 
     <Fact>
+    Public Sub PasswordCorrectedOnlyInLetterCaseSignsIn()
+        Dim service As New MyobNetConnectionService()
+        Dim companyFile As New MyobCompanyFile With {.MyobUsername = "Administrator", .MyobPassword = "DEMO"}
+        companyFile.MyobPassword = "demo"
+        Dim library As CompanyFile = New MyobNetLibraryLoader().GetLocalFiles(service.GetFullLocalNetworkPath("http", "localhost", 8080)).Single()
+        Assert.True(service.ConnectToMyob(companyFile, library).Successful)
+    End Sub
+
+    <Fact>
     Public Sub RepositoryFindsExistingRecordsAndReportsMissingOnes()
         Dim repository As MyobNetRepository = OpenRepository()
 
@@ -142,6 +151,17 @@ Public Class MyobLiveTests
         Assert.Equal("00000123", lines.Single().Number)
         Assert.Equal(110D, lines.Single().AmountApplied)
         Assert.Empty(repository.LoadMyobCustomerPaymentLines(New Date(2024, 4, 1), New Date(2024, 4, 30)))
+    End Sub
+
+    ''' <summary>
+    ''' 401 settlements, more than the service's default page, each applied to two invoices.
+    ''' </summary>
+    <Fact>
+    Public Sub CreditSettlementsAreReadPastOnePageAndOnceEach()
+        Dim settlement As String = "{""UID"":""#"",""Date"":""2024-05-02T00:00:00"",""Lines"":[{""Type"":""Invoice""},{""Type"":""Invoice""}]}"
+        File.WriteAllText(Path.Combine(_data, "Local", "3f6a2c1e-8b4d-4e2a-9c7f-1a2b3c4d5e6f", "CreditSettlement.json"),
+                          "[" & String.Join(",", Enumerable.Range(0, 401).Select(Function(i) settlement.Replace("#", Guid.NewGuid().ToString()))) & "]")
+        Assert.Equal(401, OpenRepository().LoadMYOBCreditSettlement(New Date(2024, 5, 1), New Date(2024, 5, 31)).Count)
     End Sub
 
 End Class
