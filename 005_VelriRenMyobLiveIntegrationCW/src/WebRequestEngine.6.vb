@@ -98,14 +98,12 @@ Partial Public Class WebRequestEngine
                 ' and job chosen above.
                 Dim itemDisplay As New RecordItemDisplay(ItemID, oPurchaseDetailRow.ItemID, oPurchaseDetailRow.GLTypeID, oPurchaseDetailRow.Memo, AccountPackage, "0")
                 Dim sItemNumber As String = itemDisplay.ItemNumber
-                ' The card-ID option also caps item numbers at 30 characters. It sets the header's
-                ' truncation flag on every line.
+                ' The card-ID option also caps item numbers at 30 characters. The header's
+                ' truncation flag keeps the supplier account's state.
                 If sItemNumber.Length > 30 AndAlso _IsTruncateCardId Then
                     oPurchaseDetailRow.ItemNumber = sItemNumber.Substring(0, 30)
-                    oPurchaseRow.IsCardIDTrancated = True
                 Else
                     oPurchaseDetailRow.ItemNumber = itemDisplay.ItemNumber
-                    oPurchaseRow.IsCardIDTrancated = False
                 End If
                 If itemDisplay.Description <> String.Empty Then
                     oPurchaseDetailRow.Description = itemDisplay.Description
