@@ -68,6 +68,16 @@ Public Class WebRequestEngineTests
     End Sub
 
     <Fact>
+    Public Sub GetCreateBatch_WhereTheDecimalSeparatorIsAComma_ReadsTheAmounts()
+        Using psa As New PsaStandIn()
+            Dim batch As Batch = Nothing
+            InCommaCulture(Sub() batch = psa.Engine().GetCreateBatch(ThruDate, "Other", "B1", True, True, True, "").Batch)
+            Dim router = batch.InvoiceDataset.TransactionDetail.First(Function(d) d.ItemID = "RT-200")
+            Assert.Equal({2D, 100D, 200D}, {router.Quantity, router.ItemPrice, router.Total})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UpdateBatch_PostsTheDocumentsSoTheyAreNotFetchedAgain()
         Using psa As New PsaStandIn()
             Dim engine = psa.Engine()
@@ -122,6 +132,27 @@ Public Class WebRequestEngineTests
             Dim invoice = Newtonsoft.Json.Linq.JArray.Parse(psa.GetJson("finance/invoices?conditions=invoiceNumber=""INV1001""&"))(0)
             Assert.Equal({330D, 0D}, {CDec(invoice("payments")), CDec(invoice("balance"))})
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdateInvoicePaidAmount_WhereTheDecimalSeparatorIsAComma_SendsTheAmount()
+        Using psa As New PsaStandIn()
+            InCommaCulture(Sub() psa.Engine().UpdateInvoicePaidAmount("INV1001", 100.5D, New Date(2024, 6, 1)))
+
+            Dim invoice = Newtonsoft.Json.Linq.JArray.Parse(psa.GetJson("finance/invoices?conditions=invoiceNumber=""INV1001""&"))(0)
+            Assert.Equal(100.5D, CDec(invoice("payments")))
+        End Using
+    End Sub
+
+    ''' <summary>Runs the action where the decimal separator is a comma.</summary>
+    Private Shared Sub InCommaCulture(action As Action)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            action()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
 End Class
