@@ -62,6 +62,14 @@ Public Class MyobDbTests
     End Sub
 
     <Fact>
+    Public Sub ReadsAnEmptyRecordSet()
+        Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Read))
+            conn.Open()
+            Assert.Equal(0, conn.ReadRecordSet("SELECT CardIdentification FROM Customers WHERE CardIdentification = 'NONE'").RecordCount)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WritesASaleWithItsDetailLineAndReadsItBack()
         Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Write))
             conn.Open()
@@ -107,6 +115,31 @@ Public Class MyobDbTests
             Assert.Contains("All card record fields were empty", conn.LastWriteErrors(0).Description)
             Assert.Equal(0, conn.ReadScalarInt32("SELECT count(*) FROM Sales WHERE InvoiceNumber = '00000200'"))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub WritesASaleAfterALineItemWasRefusedOnItsOwn()
+        Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Write))
+            conn.Open()
+            Dim table As New MyobTable(MyobSchemaVersionEnum2.Version135, MyobTableEnum.ServiceSales)
+            Assert.Throws(Of ArgumentException)(Sub() conn.WriteRecord(NewSaleRow(table, "Call-out fee", 50.0)))
+
+            Dim sale As MyobRecord = NewSaleRow(table, "Installation", 200.0)
+            sale.IsFirstMultiLineRecord = True
+            conn.WriteRecord(sale)
+
+            Assert.Equal(1, conn.ReadScalarInt32("SELECT count(*) FROM Sales WHERE InvoiceNumber = '00000200'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReadsAWriteLogWhoseErrorLineHasNoMessage()
+        Dim log As String = Path.GetTempFileName()
+        File.WriteAllText(log, "Error 28" & vbCrLf & "0 records imported without errors." & vbCrLf & "1 records skipped." & vbCrLf)
+        Dim logger As log4net.ILog = log4net.LogManager.GetLogger("MyobDbTests")
+        Dim reader As New MyobWriteLogFileReader(log, New MyobTable(MyobSchemaVersionEnum2.Version135, MyobTableEnum.ServiceSales), logger, logger, logger)
+
+        Assert.Equal(1, reader.Read().SkippedRecordsCount)
     End Sub
 
     <Fact>
