@@ -1103,7 +1103,7 @@ Public Class Helper
 
         ' This changes a shared value that later web requests in the same process also read.
         ' It is a 14-character timestamp built from the current time.
-        Constants.VelriRenWebRequestParameter.GLBatchID = Date.Now.ToString("yyyyMMddhhmmss")
+        Constants.VelriRenWebRequestParameter.GLBatchID = Date.Now.ToString("yyyyMMddHHmmss")
 
         ' The result's ErrorMessage is returned as it is, so the caller gets whatever text the
         ' engine reports.
