@@ -98,11 +98,10 @@ Partial Public Class frmMain
 
                     currentWebRequestEngine.LoggerCore.Info("GetCreateBatch starts.")
 
-                    ' Time-based batch id, unique only to the second. "hh" is the 12-hour clock
-                    ' with no AM/PM marker, so 14:05:09 and 02:05:09 on the same day both give the
-                    ' date followed by 020509. The value goes into the shared parameter class, so
-                    ' later requests in the process see it too.
-                    VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString("yyyyMMddhhmmss")
+                    ' Time-based batch id, unique only to the second. "HH" is the 24-hour clock,
+                    ' so 14:05:09 gives the date followed by 140509. The value goes into the
+                    ' shared parameter class, so later requests in the process see it too.
+                    VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString("yyyyMMddHHmmss")
                     ' The combo values are cast straight to the export option enums, so each
                     ' combo's values must match those enum members.
                     _CurrentBatch = currentWebRequestEngine.GetCreateBatch(
