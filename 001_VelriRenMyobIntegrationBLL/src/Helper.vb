@@ -563,7 +563,7 @@ Public Class Helper
                 oXmlNodeList = oNode.ChildNodes
                 KeyString = "PaymentTerm_" & IsKeyExists
                 For Each oXmlNode As System.Xml.XmlNode In oXmlNodeList
-                    If oXmlNode.Attributes("key").Value.Trim = KeyString.Trim Then
+                    If oXmlNode.Attributes IsNot Nothing AndAlso oXmlNode.Attributes("key") IsNot Nothing AndAlso oXmlNode.Attributes("key").Value.Trim = KeyString.Trim Then
                         oNode.RemoveChild(oXmlNode)
                     End If
                 Next
