@@ -229,6 +229,26 @@ Public Class Program1Tests
         End Using
     End Sub
 
+    ''' <summary>The sample's credit note, paid in the range, settles 12 on one sale and 10 on another: each sale gains its own line.</summary>
+    <Fact>
+    Public Sub RetrieveInvoicesAddsEachSettlementLineOfACreditNote()
+        Using odbc As New Odbc.OdbcConnection($"Driver={{MYOAU1001}};DATABASE={_Company}")
+            odbc.Open()
+            For Each statement In {"UPDATE Sales SET TotalPaid = -22 WHERE SaleID = 3", "INSERT INTO CustomerPaymentLines (CustomerPaymentID, SaleID, AmountApplied) VALUES (1, 3, -22)",
+                             "UPDATE SettledCreditLines SET AmountSettled = 12", "INSERT INTO SettledCreditLines (SettledCreditID, SaleID, AmountSettled) VALUES (1, 1, 10)"}
+                Using command As New Odbc.OdbcCommand(statement, odbc)
+                    command.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+
+        Using conn = Connection()
+            conn.Open()
+            Dim invoices = New MyobImport(Helper.Configuration).RetrieveInvoices(New Date(2013, 3, 1), New Date(2013, 3, 31), conn)
+            Assert.Equal({340.0, 62.0, -44.0}, invoices._Invoice.Select(Function(r) r.TotalToApply))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' As the main window retrieves: the PSA batch is fetched and each document validated against the company
     ''' file. Item RT-200 is in no sample company file; job J100 is.
