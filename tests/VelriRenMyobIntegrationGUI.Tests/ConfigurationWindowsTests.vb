@@ -98,6 +98,17 @@ Public Class ConfigurationWindowsTests
         Assert.Equal(saved, File.ReadAllText(BLL.Helper.GetConfigurationFileName()))
     End Sub
 
+    <Fact>
+    Public Sub SaveReportsAProjectNameDelimiterOfTwoCharacters()
+        Dim captions As New List(Of String)
+        Using form As New frmConfiguration, closer = CloseMessageBoxes(captions)
+            form.Show()
+            Find(Of Control)(form, "txtProjectNameDelima").Text = "--"
+            Find(Of Button)(form, "btnSave").PerformClick()
+            Assert.Equal({"Validation Error"}, captions)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(_Folder, True)
