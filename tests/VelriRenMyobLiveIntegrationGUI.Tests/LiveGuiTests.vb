@@ -186,6 +186,15 @@ Public Class LiveGuiTests
     End Sub
 
     <Fact>
+    Public Sub APsaThatRefusesTheKeysIsReportedByTheWindow()
+        Helper.Configuration.VelriRenPrivateAPIKey = "privkey457"
+        Helper.SaveConfiguration(Helper.Configuration, "Default")
+        Using form = OpenMainWindow()
+            Assert.StartsWith("Error: Error retrieving data from VelriRen.", Assert.Single(_Dialogs))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ARowsStatusButtonOpensItsErrorDetails()
         Using form = OpenMainWindow()
             ClickButtonCell(form.grdInventory, Row(form.grdInventory, "PO2001"))
