@@ -216,6 +216,26 @@ Public Class LiveGuiTests
     End Sub
 
     <Fact>
+    Public Sub AProfileOfTheRetiredPsaApiVersionFailsItsConnectionTestWithTheReason()
+        ' A stored version the window does not know loads as the retired one.
+        Helper.Configuration.VelriRenAPIVersion = "2.0"
+        Helper.SaveConfiguration(Helper.Configuration, "Default")
+        _Context = New WindowContext()
+        Threading.SynchronizationContext.SetSynchronizationContext(_Context)
+        Using form As New VelriRen.MyobLiveIntegration.GUI.frmConfiguration()
+            form.Show()
+            Click(form.btnTestConnectionCW)
+            WaitFor(Function()
+                        Application.DoEvents()
+                        Return form.btnTestConnectionCW.Enabled
+                    End Function)
+
+            Assert.Empty(_Context.Thrown)
+            Assert.Contains("2.0 API connection is no longer supported", form.txtVelriRenConnectionResult.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PaymentsModuleSearchListsTheCompanyFilesPayments()
         Using form = OpenMainWindow()
             form.cboModule.SelectedIndex = 1
