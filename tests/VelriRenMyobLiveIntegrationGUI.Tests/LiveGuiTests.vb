@@ -236,6 +236,18 @@ Public Class LiveGuiTests
     End Sub
 
     <Fact>
+    Public Sub SaveReportsATimerIntervalThatIsNoNumber()
+        _Closer = CloseDialogs(_Dialogs)
+        Using form As New VelriRen.MyobLiveIntegration.GUI.frmConfiguration()
+            form.Show()
+            form.txtTimerRunInterval.Text = "6O"
+            form.btnSave.PerformClick()
+
+            Assert.Contains("Timer interval is not a valid number.", _Dialogs.Last())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PaymentsModuleSearchListsTheCompanyFilesPayments()
         Using form = OpenMainWindow()
             form.cboModule.SelectedIndex = 1
