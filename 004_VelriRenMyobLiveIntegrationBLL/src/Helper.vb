@@ -502,9 +502,8 @@ Public Class Helper
                 Dim oChildNodes As Xml.XmlNodeList = oNode.ChildNodes
                 sKey = "PaymentTerm_" & iIndex
                 For Each oChild As Xml.XmlNode In oChildNodes
-                    ' Every child of the node must carry a "key" attribute. A child without one
-                    ' fails here with a NullReferenceException.
-                    If oChild.Attributes("key").Value.Trim = sKey.Trim Then
+                    ' A child without a "key" attribute, such as a comment, is skipped.
+                    If oChild.Attributes IsNot Nothing AndAlso oChild.Attributes("key") IsNot Nothing AndAlso oChild.Attributes("key").Value.Trim = sKey.Trim Then
                         oNode.RemoveChild(oChild)
                     End If
                 Next
