@@ -449,7 +449,9 @@ Partial Public Class frmMain
     Private Function GetIcon(ByVal iconName As String) As Image
         Dim oImage As Image = Nothing
         Using memStream As Stream = Me.GetType().Assembly.GetManifestResourceStream(GetType(frmMain).Namespace & "." & iconName)
-            oImage = Image.FromStream(memStream)
+            Using oStreamImage As Image = Image.FromStream(memStream)
+                oImage = New Bitmap(oStreamImage)
+            End Using
         End Using
 
         Return oImage
