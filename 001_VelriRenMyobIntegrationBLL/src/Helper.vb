@@ -563,7 +563,7 @@ Public Class Helper
                 oXmlNodeList = oNode.ChildNodes
                 KeyString = "PaymentTerm_" & IsKeyExists
                 For Each oXmlNode As System.Xml.XmlNode In oXmlNodeList
-                    If oXmlNode.Attributes("key").Value.Trim = KeyString.Trim Then
+                    If oXmlNode.Attributes IsNot Nothing AndAlso oXmlNode.Attributes("key") IsNot Nothing AndAlso oXmlNode.Attributes("key").Value.Trim = KeyString.Trim Then
                         oNode.RemoveChild(oXmlNode)
                     End If
                 Next
@@ -1103,7 +1103,7 @@ Public Class Helper
 
         ' This changes a shared value that later web requests in the same process also read.
         ' It is a 14-character timestamp built from the current time.
-        Constants.VelriRenWebRequestParameter.GLBatchID = Date.Now.ToString("yyyyMMddhhmmss")
+        Constants.VelriRenWebRequestParameter.GLBatchID = Date.Now.ToString("yyyyMMddHHmmss")
 
         ' The result's ErrorMessage is returned as it is, so the caller gets whatever text the
         ' engine reports.

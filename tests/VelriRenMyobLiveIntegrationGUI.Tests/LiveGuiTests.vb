@@ -186,6 +186,15 @@ Public Class LiveGuiTests
     End Sub
 
     <Fact>
+    Public Sub APsaThatRefusesTheKeysIsReportedByTheWindow()
+        Helper.Configuration.VelriRenPrivateAPIKey = "privkey457"
+        Helper.SaveConfiguration(Helper.Configuration, "Default")
+        Using form = OpenMainWindow()
+            Assert.StartsWith("Error: Error retrieving data from VelriRen.", Assert.Single(_Dialogs))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ARowsStatusButtonOpensItsErrorDetails()
         Using form = OpenMainWindow()
             ClickButtonCell(form.grdInventory, Row(form.grdInventory, "PO2001"))
@@ -203,6 +212,38 @@ Public Class LiveGuiTests
 
             Assert.Equal({"frmConfiguration: "}, _Dialogs.Select(Function(d) d.Substring(0, d.IndexOf(":") + 2)))
             Assert.True(form.btnSearch.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AProfileOfTheRetiredPsaApiVersionFailsItsConnectionTestWithTheReason()
+        ' A stored version the window does not know loads as the retired one.
+        Helper.Configuration.VelriRenAPIVersion = "2.0"
+        Helper.SaveConfiguration(Helper.Configuration, "Default")
+        _Context = New WindowContext()
+        Threading.SynchronizationContext.SetSynchronizationContext(_Context)
+        Using form As New VelriRen.MyobLiveIntegration.GUI.frmConfiguration()
+            form.Show()
+            Click(form.btnTestConnectionCW)
+            WaitFor(Function()
+                        Application.DoEvents()
+                        Return form.btnTestConnectionCW.Enabled
+                    End Function)
+
+            Assert.Empty(_Context.Thrown)
+            Assert.Contains("2.0 API connection is no longer supported", form.txtVelriRenConnectionResult.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveReportsATimerIntervalThatIsNoNumber()
+        _Closer = CloseDialogs(_Dialogs)
+        Using form As New VelriRen.MyobLiveIntegration.GUI.frmConfiguration()
+            form.Show()
+            form.txtTimerRunInterval.Text = "6O"
+            form.btnSave.PerformClick()
+
+            Assert.Contains("Timer interval is not a valid number.", _Dialogs.Last())
         End Using
     End Sub
 
