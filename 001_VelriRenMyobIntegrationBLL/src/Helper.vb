@@ -1352,7 +1352,7 @@ Public Class Helper
     ''' <param name="value">Must be a non-negative integer numerical string</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Shared Function RemoveTrailingZeroes(ByVal value As String) As String
+    Public Shared Function RemoveLeadingZeroes(ByVal value As String) As String
         ' All leading zeros are removed. For example, "007" gives "7", and "000" gives an
         ' empty string.
         While value.StartsWith("0")

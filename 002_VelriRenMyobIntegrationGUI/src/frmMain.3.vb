@@ -509,7 +509,7 @@ Partial Public Class frmMain
             Me.bgwExportToCW.ReportProgress(percentageComplete, "Updating invoice payments...")
 
             ' Get Invoice Number
-            Dim invoiceNumber As String = RemoveTrailingZeroes(invoiceExportItem.InvoiceRow.InvoiceNumber)
+            Dim invoiceNumber As String = RemoveLeadingZeroes(invoiceExportItem.InvoiceRow.InvoiceNumber)
 
             ' Get Total Payment
             Dim totalPayment As Decimal = Convert.ToDecimal(invoiceExportItem.InvoiceRow.TotalToApply)

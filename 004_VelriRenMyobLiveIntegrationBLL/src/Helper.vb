@@ -1441,10 +1441,10 @@ Public Class Helper
     End Function
 
     ''' <summary>
-    ''' Strips leading zero characters only, despite the name. "000120" becomes "120", "1200" is
+    ''' Strips leading zero characters only. "000120" becomes "120", "1200" is
     ''' unchanged and "000" becomes an empty string. A null value throws.
     ''' </summary>
-    Public Shared Function RemoveTrailingZeroes(value As String) As String
+    Public Shared Function RemoveLeadingZeroes(value As String) As String
         While value.StartsWith("0")
             value = value.Remove(0, 1)
         End While

@@ -358,7 +358,7 @@ Partial Public Class frmMain
             ' Trimming changes only the number sent to VelriRen. The item and the grid keep the
             ' original number.
             If BLL.Helper.Configuration.RemoveTrailingZeroes Then
-                _InvoiceNumber = BLL.Helper.RemoveTrailingZeroes(_InvoiceExportItem.InvoiceRow.InvoiceNumber)
+                _InvoiceNumber = BLL.Helper.RemoveLeadingZeroes(_InvoiceExportItem.InvoiceRow.InvoiceNumber)
             Else
                 _InvoiceNumber = _InvoiceExportItem.InvoiceRow.InvoiceNumber
             End If

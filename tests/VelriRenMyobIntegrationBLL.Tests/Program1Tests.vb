@@ -220,7 +220,7 @@ Public Class Program1Tests
 
         ' As the main window does: each amount goes to the PSA under the number without leading zeroes.
         Dim paid = invoices._Invoice(1)
-        Dim result = Engine().UpdateInvoicePaidAmount(Helper.RemoveTrailingZeroes(paid.InvoiceNumber), CDec(paid.TotalToApply), paid.LastPaymentDate)
+        Dim result = Engine().UpdateInvoicePaidAmount(Helper.RemoveLeadingZeroes(paid.InvoiceNumber), CDec(paid.TotalToApply), paid.LastPaymentDate)
         Assert.False(result.IsError, result.ErrorMessage)
         Using client As New WebClient()
             client.Headers.Add("Authorization", "Basic " & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("velriren+pubkey123:privkey456")))
