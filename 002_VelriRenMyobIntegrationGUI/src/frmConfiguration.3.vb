@@ -137,12 +137,12 @@ Partial Public Class frmConfiguration
 
         ' The test and license buttons are disabled before RunWorkerAsync, because calling it
         ' again while the worker is busy throws.
-        DisableMYOBTestConnectionControl(False)
+        EnableMYOBTestConnectionControl(False)
 
         erpMYOBConnection.Clear()
         lblMYOBConnectionStatus.Appearance.ForeColor = Color.Black
         txtMYOBConnectionResult.Appearance.ForeColor = System.Drawing.Color.Black
-        DisableMYOBTestConnectionControl(False)
+        EnableMYOBTestConnectionControl(False)
         ' Set before RunWorkerAsync so the worker sees it when it starts.
         _IsForceCheck = True
         bgwMYOBTest.RunWorkerAsync()
@@ -158,7 +158,7 @@ Partial Public Class frmConfiguration
         erpMYOBConnection.Clear()
         lblMYOBConnectionStatus.Appearance.ForeColor = Color.Black
         txtMYOBConnectionResult.Appearance.ForeColor = System.Drawing.Color.Black
-        DisableMYOBTestConnectionControl(False)
+        EnableMYOBTestConnectionControl(False)
         _IsForceCheck = True
         bgwMYOBTest.RunWorkerAsync()
     End Sub
@@ -231,16 +231,15 @@ Partial Public Class frmConfiguration
         TestCWConnectionConfiguration()
     End Sub
     ''' <summary>
-    ''' The argument is the enabled state despite the method name: passing False disables both
-    ''' buttons.
+    ''' The argument is the enabled state: passing False disables both buttons.
     ''' </summary>
-    Private Sub DisableMYOBTestConnectionControl(IsEnable As Boolean)
-        btnTestConnectionMyob.Enabled = IsEnable
-        btnUpdateLicense.Enabled = IsEnable
+    Private Sub EnableMYOBTestConnectionControl(enable As Boolean)
+        btnTestConnectionMyob.Enabled = enable
+        btnUpdateLicense.Enabled = enable
     End Sub
 
-    Private Sub DisableCWTestConnectionControl(IsEnable As Boolean)
-        btnTestConnectionCW.Enabled = IsEnable
+    Private Sub EnableCWTestConnectionControl(enable As Boolean)
+        btnTestConnectionCW.Enabled = enable
     End Sub
 
     Private Sub btnHelp_Click(sender As System.Object, _

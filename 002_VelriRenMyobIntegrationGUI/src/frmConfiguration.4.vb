@@ -128,7 +128,7 @@ Partial Public Class frmConfiguration
         If Not ValidateVelriRenConfiguration() Then Exit Sub
         ' Check that connection works.
         Me.Cursor = Cursors.WaitCursor
-        DisableCWTestConnectionControl(False)
+        EnableCWTestConnectionControl(False)
         erpCWConnection.Clear()
         Me.lblCWConnectionStatus.Appearance.ForeColor = Color.Black
         Me.txtVelriRenConnectionResult.Appearance.ForeColor = Color.Black
@@ -322,7 +322,7 @@ Partial Public Class frmConfiguration
         End If
         ' Runs on both paths, so the timer, controls and cursor never stay in the busy state.
         tmeCWTesting.Enabled = False
-        DisableCWTestConnectionControl(True)
+        EnableCWTestConnectionControl(True)
         Me.Cursor = Cursors.Arrow
     End Sub
 
@@ -341,7 +341,7 @@ Partial Public Class frmConfiguration
             Me.txtMYOBConnectionResult.Appearance.ForeColor = Color.Red
             Me.txtMYOBConnectionResult.Text = e.Error.Message
             Me.Cursor = Cursors.Arrow
-            DisableMYOBTestConnectionControl(True)
+            EnableMYOBTestConnectionControl(True)
             Exit Sub
         End If
         Dim oResult As BLL.Helper.MYOBTestResult = CType(e.Result, BLL.Helper.MYOBTestResult)
@@ -373,7 +373,7 @@ Partial Public Class frmConfiguration
             Me.btnMYOBError.Tag = oResult.ErrorMessage
         End If
         Me.Cursor = Cursors.Arrow
-        DisableMYOBTestConnectionControl(True)
+        EnableMYOBTestConnectionControl(True)
     End Sub
 
 #End Region

@@ -390,7 +390,7 @@ Partial Public Class frmConfiguration
         End If
 
         Me.Cursor = Cursors.WaitCursor
-        DisableCWTestConnectionControl(False)
+        EnableCWTestConnectionControl(False)
         Me.erpCWConnection.Clear()
         Me.lblCWConnectionStatus.Appearance.ForeColor = Color.Black
         Me.txtVelriRenConnectionResult.Appearance.ForeColor = Color.Black

@@ -67,7 +67,7 @@ Partial Public Class frmConfiguration
         ' These three steps run on every completion, success or not, so the test controls are
         ' always re-enabled.
         tmeCWTesting.Enabled = False
-        DisableCWTestConnectionControl(True)
+        EnableCWTestConnectionControl(True)
         Cursor = System.Windows.Forms.Cursors.Arrow
     End Sub
 
@@ -110,7 +110,7 @@ Partial Public Class frmConfiguration
             btnMYOBErrorCopy.Visible = True
         End If
         Me.Cursor = Cursors.Arrow
-        DisableMYOBTestConnectionControl(True)
+        EnableMYOBTestConnectionControl(True)
     End Sub
     ''' <summary>
     ''' Returns one line per failed check. An empty string means every check passed, including both

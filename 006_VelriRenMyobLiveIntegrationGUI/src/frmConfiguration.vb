@@ -421,13 +421,13 @@ Partial Public Class frmConfiguration
         Me.Cursor = Cursors.WaitCursor
         ' The button is disabled before RunWorkerAsync, because a second start while the worker is
         ' busy throws.
-        DisableMYOBTestConnectionControl(False)
+        EnableMYOBTestConnectionControl(False)
         erpMYOBConnection.Clear()
         lblMYOBConnectionStatus.Appearance.ForeColor = Color.Black
         txtMYOBConnectionResult.Appearance.ForeColor = Color.Black
 
         'use to check if license has been verified using btnupdatelicense_click that being used in mmenu->verify license
-        DisableMYOBTestConnectionControl(False)
+        EnableMYOBTestConnectionControl(False)
         _IsForceCheck = True
         bgwMYOBTest.RunWorkerAsync()
 
@@ -442,7 +442,7 @@ Partial Public Class frmConfiguration
         txtMYOBConnectionResult.Appearance.ForeColor = Color.Black
 
         'use to check if license has been verified using btnupdatelicense_click that being used in mmenu->verify license
-        DisableMYOBTestConnectionControl(False)
+        EnableMYOBTestConnectionControl(False)
         _IsForceCheck = True
         bgwMYOBTest.RunWorkerAsync()
     End Sub
@@ -470,15 +470,14 @@ Partial Public Class frmConfiguration
     End Sub
 
     ''' <summary>
-    ''' Despite the method name, the argument is the enabled state: passing False disables the
-    ''' button.
+    ''' The argument is the enabled state: passing False disables the button.
     ''' </summary>
-    Private Sub DisableMYOBTestConnectionControl(IsEnable As Boolean)
-        btnUpdateLicense.Enabled = IsEnable
+    Private Sub EnableMYOBTestConnectionControl(enable As Boolean)
+        btnUpdateLicense.Enabled = enable
     End Sub
 
-    Private Sub DisableCWTestConnectionControl(IsEnable As Boolean)
-        btnTestConnectionCW.Enabled = IsEnable
+    Private Sub EnableCWTestConnectionControl(enable As Boolean)
+        btnTestConnectionCW.Enabled = enable
     End Sub
 
     Private Sub btnHelp_Click(sender As System.Object, e As System.EventArgs) Handles btnHelp.Click
