@@ -554,21 +554,21 @@ Public Class Helper
         ' gap stay in the file.
         If Not oConfiguration.IsUsePaymentTerm Then
             Dim oAttribute As String = String.Empty
-            Dim IsKeyExists As Integer = 1
-            Dim KeyString As String = "PaymentTerm_" & IsKeyExists
+            Dim termIndex As Integer = 1
+            Dim KeyString As String = "PaymentTerm_" & termIndex
 
             oAttribute = RetrieveElement(oNode, KeyString, False)
             Do While Not IsNothing(oAttribute)
                 Dim oXmlNodeList As System.Xml.XmlNodeList
                 oXmlNodeList = oNode.ChildNodes
-                KeyString = "PaymentTerm_" & IsKeyExists
+                KeyString = "PaymentTerm_" & termIndex
                 For Each oXmlNode As System.Xml.XmlNode In oXmlNodeList
                     If oXmlNode.Attributes IsNot Nothing AndAlso oXmlNode.Attributes("key") IsNot Nothing AndAlso oXmlNode.Attributes("key").Value.Trim = KeyString.Trim Then
                         oNode.RemoveChild(oXmlNode)
                     End If
                 Next
-                IsKeyExists = IsKeyExists + 1
-                oAttribute = RetrieveElement(oNode, "PaymentTerm_" & IsKeyExists, False)
+                termIndex = termIndex + 1
+                oAttribute = RetrieveElement(oNode, "PaymentTerm_" & termIndex, False)
             Loop
         End If
 

@@ -24,7 +24,7 @@ Partial Public Class frmConfiguration
         Return oConnectionProperties
     End Function
 
-    Private Sub IsLocalDrive()
+    Private Sub WarnIfNotLocalDrive()
         Dim di As System.IO.DriveInfo
         ' Make one for each drive.
         Dim oArrDrives() As System.IO.DriveInfo
@@ -362,7 +362,7 @@ Partial Public Class frmConfiguration
             Me.btnMYOBErrorCopy.Visible = False
             ' The note about non-fixed drives is appended to the success text, so this call must
             ' come after that text is set.
-            IsLocalDrive()
+            WarnIfNotLocalDrive()
         Else
             _TestConnectionPassed = False
             SetErrorStatusMYOB(oResult)

@@ -255,10 +255,10 @@ Partial Public Class frmMain
 
 	Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnHelp.Click
 
-		Dim oHeap As New ProcessStartInfo("http://support.example/solution/categories/116136")
+		Dim helpPage As New ProcessStartInfo("http://support.example/solution/categories/116136")
 		' On .NET Framework, Process.Start with a URL uses the shell, so the page opens in the
 		' default browser.
-		System.Diagnostics.Process.Start(oHeap)
+		System.Diagnostics.Process.Start(helpPage)
 
 	End Sub
 

@@ -121,14 +121,14 @@ Partial Public Class frmMain
         ' Appends to the caller's list and never clears it. Rows marked Exclude are skipped in all
         ' three grids. Invoices add their header GLEntryRecID and each detail's, while expenses
         ' and inventory add detail IDs only.
-        Dim blnNoItem As Boolean
+        Dim idsAdded As Boolean
         Dim blnOnlyTax As Boolean
         For Each oInvoice As Infragistics.Win.UltraWinGrid.UltraGridRow In grdInvoices.Rows
             If Not Convert.ToBoolean(oInvoice.Cells("Exclude").Value) Then
-                ' Despite its name, blnNoItem becomes True once a matching success record has been
+                ' idsAdded becomes True once a matching success record has been
                 ' found. It is reset for each invoice, and while it is False the GLTypeID check
                 ' below runs.
-                blnNoItem = False
+                idsAdded = False
                 For Each item As Cyvorix.Framework.MyobDb.WriteModel.MyobRecord In oMyobResult.SuccessRecords
                     If item.Table.TableName = MyobConstants.ItemSalesTable.TableName OrElse item.Table.TableName = MyobConstants.ServiceSalesTable.TableName Then
                         ' Tag and ID are compared as text, so both must format the same way. Each
@@ -139,7 +139,7 @@ Partial Public Class frmMain
                             For Each oInvoiceDetail As Infragistics.Win.UltraWinGrid.UltraGridRow In oInvoice.ChildBands("Transaction_TransactionDetail").Rows
                                 oGLEntryRecIDList.Add(oInvoiceDetail.Cells("GLEntryRecID").Value.ToString())
                             Next
-                            blnNoItem = True
+                            idsAdded = True
                         End If
                     End If
                 Next
@@ -147,7 +147,7 @@ Partial Public Class frmMain
                 ' No success record matched this invoice. Its IDs are still collected when every
                 ' detail row has GLTypeID "ST". With no detail rows at all, blnOnlyTax stays True,
                 ' so only the header ID is added.
-                If Not blnNoItem Then
+                If Not idsAdded Then
                     blnOnlyTax = True
                     For Each oInvoiceDetail As Infragistics.Win.UltraWinGrid.UltraGridRow In oInvoice.ChildBands("Transaction_TransactionDetail").Rows
                         blnOnlyTax = blnOnlyTax And oInvoiceDetail.Cells("GLTypeID").Value.ToString() = "ST"
@@ -157,7 +157,7 @@ Partial Public Class frmMain
                         For Each oInvoiceDetail As Infragistics.Win.UltraWinGrid.UltraGridRow In oInvoice.ChildBands("Transaction_TransactionDetail").Rows
                             oGLEntryRecIDList.Add(oInvoiceDetail.Cells("GLEntryRecID").Value.ToString())
                         Next
-                        blnNoItem = True
+                        idsAdded = True
                     End If
                 End If
             End If

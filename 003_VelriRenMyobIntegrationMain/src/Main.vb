@@ -107,9 +107,9 @@ Public Class Main
         ' The resource name is this class's namespace plus the file name, for example
         ' "VelriRen.MyobIntegration.Main.skin.isl". Moving the namespace or the file changes the
         ' name.
-        Dim fullyQualifiedNameSpace As String = MethodBase.GetCurrentMethod.ReflectedType.Namespace & "." & resourceFileName
+        Dim skinResourceName As String = MethodBase.GetCurrentMethod.ReflectedType.Namespace & "." & resourceFileName
 
-        Using rawStream = Assembly.GetExecutingAssembly.GetManifestResourceStream(fullyQualifiedNameSpace)
+        Using rawStream = Assembly.GetExecutingAssembly.GetManifestResourceStream(skinResourceName)
             GUI.Helper.InfragisticsHelper.ApplyInfragisticsStyle(rawStream)
         End Using
 
