@@ -321,8 +321,8 @@ Public Class Helper
         Return oMyobFileConnectionProperties
     End Function
 
-    Public Shared Function GetMyboMappingFileName(ByVal ApplicationExcutablePath As String) As String
-        Dim oFileName As String = System.IO.Path.GetDirectoryName(ApplicationExcutablePath)
+    Public Shared Function GetMyboMappingFileName(ByVal ApplicationExecutablePath As String) As String
+        Dim oFileName As String = System.IO.Path.GetDirectoryName(ApplicationExecutablePath)
         ' For example, "C:\App\Tool.exe" gives "C:\App\MyobMapping.xml". A missing file throws
         ' FileNotFoundException with the full path as its message.
         If Not oFileName.EndsWith("\") Then oFileName = String.Concat(oFileName, "\")
@@ -1208,13 +1208,13 @@ Public Class Helper
         Return oMyobFileConnectionProperties
     End Function
 
-    Public Shared Function RetrivingExistingMyobRecords(ByVal sqlCommand As String, ByVal identifer As String, ByVal oConn As Cyvorix.Framework.MyobDb.Connection.MyobFileConnection) As List(Of String)
+    Public Shared Function RetrivingExistingMyobRecords(ByVal sqlCommand As String, ByVal identifier As String, ByVal oConn As Cyvorix.Framework.MyobDb.Connection.MyobFileConnection) As List(Of String)
         Dim oReturnValue As New List(Of String)
         Dim oDataTable As DataTable = oConn.ReadDataTable(sqlCommand)
         For Each oDataRow As DataRow In oDataTable.Rows
             ' The identifier column must exist in the result, or Item throws. A DBNull value
             ' becomes an empty string.
-            oReturnValue.Add(oDataRow.Item(identifer).ToString)
+            oReturnValue.Add(oDataRow.Item(identifier).ToString)
         Next
         Return oReturnValue
     End Function

@@ -1742,11 +1742,11 @@ Public Class MyobExport
 
     Private Function BuildRowHeirarchyHash(oLowestLevelRow As DataRow, oMappingDatasource As MappingDatasource) As Hashtable
         Dim ReturnHash As New Hashtable
-        FillHeirarchyHash(oLowestLevelRow, oMappingDatasource.PSARelationList, ReturnHash)
+        FillHierarchyHash(oLowestLevelRow, oMappingDatasource.PSARelationList, ReturnHash)
         Return ReturnHash
     End Function
 
-    Private Sub FillHeirarchyHash(oChildRow As DataRow, oRelationList As PSARelationList, ByRef oHashToAddTo As Hashtable)
+    Private Sub FillHierarchyHash(oChildRow As DataRow, oRelationList As PSARelationList, ByRef oHashToAddTo As Hashtable)
         If IsNothing(oChildRow) Then
             Throw New ArgumentNullException("oChildRow")
         End If
@@ -1767,7 +1767,7 @@ Public Class MyobExport
             ' A missing parent comes back as Nothing, and the recursive call then throws
             ' ArgumentNullException.
             Dim ParentRowForThisRelation As DataRow = oChildRow.GetParentRow(thisRelation.RelationName)
-            FillHeirarchyHash(ParentRowForThisRelation, oRelationList, oHashToAddTo)
+            FillHierarchyHash(ParentRowForThisRelation, oRelationList, oHashToAddTo)
         Next
     End Sub
 

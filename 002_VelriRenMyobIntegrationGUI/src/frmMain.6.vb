@@ -262,9 +262,9 @@ Partial Public Class frmMain
             If Not Convert.ToBoolean(oRow.Cells("Exclude").Value) Then
                 ' Payment results are matched to grid rows by the integer ID. The ID cell must
                 ' convert to Int32, and if several results share an ID only the first is used.
-                Dim lstInvoice As IEnumerable(Of InvoiceExportItem) = (From oInovoice In oInvoicePaymentResult
-                                                                       Where oInovoice.InvoiceRow.ID = Convert.ToInt32(oRow.Cells("ID").Value)
-                                                                       Select oInovoice)
+                Dim lstInvoice As IEnumerable(Of InvoiceExportItem) = (From oInvoice In oInvoicePaymentResult
+                                                                       Where oInvoice.InvoiceRow.ID = Convert.ToInt32(oRow.Cells("ID").Value)
+                                                                       Select oInvoice)
                 Dim oResult As InvoiceExportItem = Nothing
                 If lstInvoice.Count > 0 Then oResult = lstInvoice.First
 
