@@ -365,10 +365,7 @@ Public Class Helper
         ' "...\Sync.config".
         If pApplicationName <> "" Then ApplicationName = pApplicationName
 
-        Dim sPath As String
-        sPath = direc & "\" & ApplicationName & ".config"
-
-        Return sPath
+        Return direc & "\" & ApplicationName & ".config"
     End Function
 
 

@@ -176,8 +176,7 @@ Public Class MyobExport
         oBackgroundWork.ReportProgress(90, "Process completed.")
 
         ' The result combines successes and errors from all three queues.
-        Dim oResult As New Cyvorix.Framework.MyobDb.WriteModel.MyobResultObject(oSuccessList, oErrorList)
-        Return oResult
+        Return New Cyvorix.Framework.MyobDb.WriteModel.MyobResultObject(oSuccessList, oErrorList)
 
     End Function
     Private Function CalculateProgressSteps() As Integer
@@ -861,9 +860,7 @@ Public Class MyobExport
             Throw New ArgumentNullException("oCustomerMapping")
         End If
 
-        Dim ThisRecord As MyobRecord = BuildMyobRecordFromMapping(oTransactionDetail, oCustomerMapping, Enums.DatasourceNameEnum.Customer)
-
-        Return ThisRecord
+        Return BuildMyobRecordFromMapping(oTransactionDetail, oCustomerMapping, Enums.DatasourceNameEnum.Customer)
 
     End Function
 
