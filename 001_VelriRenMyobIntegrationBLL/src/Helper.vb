@@ -1100,7 +1100,7 @@ Public Class Helper
 
         ' This changes a shared value that later web requests in the same process also read.
         ' It is a 14-character timestamp built from the current time.
-        Constants.VelriRenWebRequestParameter.GLBatchID = Date.Now.ToString("yyyyMMddHHmmss")
+        Constants.VelriRenWebRequestParameter.GLBatchID = Date.Now.ToString(Constants.VelriRenWebRequestParameter.GLBatchFormat)
 
         ' The result's ErrorMessage is returned as it is, so the caller gets whatever text the
         ' engine reports.

@@ -101,11 +101,11 @@ Partial Public Class frmMain
                     ' Time-based batch id, unique only to the second. "HH" is the 24-hour clock,
                     ' so 14:05:09 gives the date followed by 140509. The value goes into the
                     ' shared parameter class, so later requests in the process see it too.
-                    VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString("yyyyMMddHHmmss")
+                    VelriRenWebRequestParameter.GLBatchID = DateTime.Now.ToString(VelriRenWebRequestParameter.GLBatchFormat)
                     ' The combo values are cast straight to the export option enums, so each
                     ' combo's values must match those enum members.
                     _CurrentBatch = currentWebRequestEngine.GetCreateBatch(
-                        dteThruDate.DateTime, "Other", VelriRenWebRequestParameter.GLBatchID,
+                        dteThruDate.DateTime, VelriRenWebRequestParameter.GLInterfactID, VelriRenWebRequestParameter.GLBatchID,
                         chkIncludeInvoices.Checked, chkIncludeExpenses.Checked, chkIncludeInventory.Checked,
                         "", Nothing, Nothing, fileConnection, _clientToken, WebSetting,
                         CType(cboInvoiceExportOptions.Value, WebRequests.Enums.InvoiceExportOptions),
