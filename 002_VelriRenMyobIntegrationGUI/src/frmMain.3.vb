@@ -54,7 +54,7 @@ Partial Public Class frmMain
 
         BuildImageList()
 
-        'MIN-1079: Payment terms will be retrieved once and stored in configuration so that only this point of access will be made 
+        ' Payment terms will be retrieved once and stored in configuration so that only this point of access will be made 
         ' when application is loaded, If this point causes longer application startup process then move this point to under Post web service action 
         ' on application start
         ' To check whether data population is caused by ComboBox value changes
@@ -69,14 +69,14 @@ Partial Public Class frmMain
         chkIncludeExpenses.Checked = Helper.Configuration.IsIncludeExpense
         chkIncludeInventory.Checked = Helper.Configuration.IsIncludeInventory
 
-        'MIN-523: Populate Payment Terms
+        ' Populate Payment Terms
         If chkIncludeInvoices.Checked AndAlso Helper.Configuration.IsUsePaymentTerm Then
             Helper.Configuration.PaymentTermLists = Helper.ReadPaymentTermsFromConfig()
         Else
             Helper.Configuration.PaymentTermLists = Nothing
         End If
 
-        ' MIN-924: From date must be one day after the last export
+        ' From date must be one day after the last export
         If Helper.Configuration.InvoiceUpdateDateTo = DateTime.MinValue Then
             dteInvoiceDateFrom.Value = DateTime.Today
         Else
@@ -85,7 +85,7 @@ Partial Public Class frmMain
             dteInvoiceDateFrom.Value = Helper.Configuration.InvoiceUpdateDateTo.AddDays(1)
         End If
 
-        ' MIN-913: The To Date cannot be before the From Date. 
+        ' The To Date cannot be before the From Date. 
         If dteInvoiceDateFrom.DateTime >= DateTime.Today Then
             ' The To date is never earlier than the From date. A From date of today or later gives
             ' a one-day range; an earlier From date runs up to today.
@@ -95,7 +95,7 @@ Partial Public Class frmMain
         End If
 
 
-        ' MIN-1063:  If this is changed to retrieve data to import from C/W to MYOB, disable controls
+        ' If this is changed to retrieve data to import from C/W to MYOB, disable controls
         ' until the process is completed. 
         Me.UseWaitCursor = True
         ' Controls stay disabled and the wait cursor stays on until the retrieval worker finishes.
@@ -115,7 +115,7 @@ Partial Public Class frmMain
         'Check for application updates
         CheckForUpdates()
 
-        'MIN-1181: Try to retrieve from remote server instead of locally
+        ' Try to retrieve from remote server instead of locally
         RetrieveData()
 
         ' To check whether data population is caused by ComboBox value changes
@@ -132,7 +132,7 @@ Partial Public Class frmMain
     Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
 
 
-        'MIN-1063:  If this is changed to retrieve data to import from C/W to MYOB, disable controls
+        ' If this is changed to retrieve data to import from C/W to MYOB, disable controls
         ' until the process is completed. 
         Me.UseWaitCursor = True
         EnableRetrieveDataControls(False)
@@ -411,7 +411,7 @@ Partial Public Class frmMain
                 pgbProgress.Text = errorMsg
             End If
 
-            ' MIN-796 Unable to View or Print Export Summary  
+            ' Unable to View or Print Export Summary  
             resultView = New frmExportToMYOBResult
             ' The summary needs _CurrentBatch and its GLExportInfo to be set whenever an export
             ' result exists.
@@ -470,7 +470,7 @@ Partial Public Class frmMain
 
         Dim myobClientToken As ClientToken = myobWebRequestEngine.GetClientToken(myobWebRequestSettings)
 
-        'MIN-1527: Query to filter updating invoice payment's list before retrieving the data into grid
+        ' Query to filter updating invoice payment's list before retrieving the data into grid
         Dim excludedInvoicePayment As List(Of Invoice.InvoiceRow) = GetExcludedInvoicePaymentRecord()
 
         Dim filteredInvoiceExportItem As New List(Of MyobImport.InvoiceExportItem)
@@ -487,7 +487,6 @@ Partial Public Class frmMain
             End If
         Next
 
-        ' MIN-1391
         ' Assign value for totalTask
         Dim totalTask As Integer = filteredInvoiceExportItem.Count
 
@@ -498,7 +497,6 @@ Partial Public Class frmMain
         ' Progress is floor(completed * 100 / total). With 3 items it reports 33, 66 and 100. With
         ' no items the loop never runs, so total is never used as a divisor.
         For Each invoiceExportItem As MyobImport.InvoiceExportItem In filteredInvoiceExportItem
-            ' MIN-1391
             ' Every time the for loop processes one item, increment the count.
             completedTask += 1
 
