@@ -562,8 +562,8 @@ Public Class Helper
             oDoc.Save(GetConfigurationFileName)
         End If
 
-        Dim cfgn As Xml.XmlNode = multi.SelectSingleNode(String.Format(".//Config[@Name='{0}']", configname))
-        If cfgn Is Nothing Then
+        Dim configNode As Xml.XmlNode = multi.SelectSingleNode(String.Format(".//Config[@Name='{0}']", configname))
+        If configNode Is Nothing Then
             Dim cfg As Xml.XmlElement = oDoc.CreateElement("Config")
             cfg.SetAttribute("Name", configname)
             cfg.InnerText = ""
@@ -572,8 +572,8 @@ Public Class Helper
         End If
 
         ' Selected again so the element is found whether it already existed or was just appended.
-        cfgn = multi.SelectSingleNode(String.Format(".//Config[@Name='{0}']", configname))
-        AddConfigurationToNode(oConfiguration, oDoc, cfgn)
+        configNode = multi.SelectSingleNode(String.Format(".//Config[@Name='{0}']", configname))
+        AddConfigurationToNode(oConfiguration, oDoc, configNode)
 
         oDoc.Save(GetConfigurationFileName)
 
@@ -588,11 +588,11 @@ Public Class Helper
     Public Shared Sub DeleteConfig(configname As String)
         Dim xmlDoc As New Xml.XmlDocument()
         xmlDoc.Load(GetConfigurationFileName)
-        Dim C1 As Xml.XmlNode
+        Dim configNode As Xml.XmlNode
         Dim multi As Xml.XmlNode = xmlDoc.SelectSingleNode(".//MultiConfig")
 
-        C1 = multi.SelectSingleNode(String.Format(".//Config[@Name='{0}']", configname))
-        multi.RemoveChild(C1)
+        configNode = multi.SelectSingleNode(String.Format(".//Config[@Name='{0}']", configname))
+        multi.RemoveChild(configNode)
 
         xmlDoc.Save(GetConfigurationFileName)
     End Sub

@@ -179,7 +179,7 @@ Partial Public Class WebRequestEngine
 
 
         Dim JSONObjCombo As List(Of _company) = Nothing
-        Dim dummyresult As New WebRequestResultBase
+        Dim companiesResult As New WebRequestResultBase
 
 
         Try
@@ -210,18 +210,18 @@ Partial Public Class WebRequestEngine
                     jsondoc = "conditions=id+in+(" & stringjoin & ")&"
                 End If
 
-                dummyresult = CallMessage_REST("company/companies", "GET", Nothing, "", jsondoc)
+                companiesResult = CallMessage_REST("company/companies", "GET", Nothing, "", jsondoc)
                 Dim JSONObj As List(Of _company) = Nothing
 
-                JSONObj = JsonConvert.DeserializeObject(Of List(Of _company))(dummyresult.JsonDoc)
+                JSONObj = JsonConvert.DeserializeObject(Of List(Of _company))(companiesResult.JsonDoc)
                 ' If a non-empty batch returns no companies, an unfiltered company request is made
                 ' and its rows are appended in place of that batch.
                 If stringjoin <> "" And JSONObj.Count() = 0 Then
                     LoggerWriteXMLData.Debug("ConvertJSONtoXML_Batches: Company call failed to return conditional data,  catch all created")
 
-                    dummyresult = CallMessage_REST("company/companies", "GET", Nothing, "", "&")
+                    companiesResult = CallMessage_REST("company/companies", "GET", Nothing, "", "&")
                     JSONObj = Nothing
-                    JSONObj = JsonConvert.DeserializeObject(Of List(Of _company))(dummyresult.JsonDoc)
+                    JSONObj = JsonConvert.DeserializeObject(Of List(Of _company))(companiesResult.JsonDoc)
                 End If
 
 

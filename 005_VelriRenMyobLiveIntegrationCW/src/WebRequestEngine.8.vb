@@ -10,24 +10,24 @@ Partial Public Class WebRequestEngine
 
 	Public Function BuildMembers(parameters As IDictionary, arraymembers As List(Of String)) As List(Of _member)
 		Dim members As List(Of _member) = Nothing
-		Dim idCount As Object = arraymembers.Count
-		Dim idLoop As Object = 0
+		Dim total As Object = arraymembers.Count
+		Dim offset As Object = 0
 		Dim loops As Object = 0
 		Dim result As New WebRequestResultBase
 		Try
-			While idLoop < idCount
+			While offset < total
 				Dim idbatch As String = ""
 
 				' The last batch takes only the remaining IDs. For example, with 70 IDs the
 				' batches are 0–29, 30–59, then 10 IDs starting at 60.
-				If (idLoop + 30) > idCount Then
-					If idCount <= 30 Then
-						idbatch = String.Join(",", arraymembers.GetRange(CInt(idLoop), CInt(idCount)).ToArray)
+				If (offset + 30) > total Then
+					If total <= 30 Then
+						idbatch = String.Join(",", arraymembers.GetRange(CInt(offset), CInt(total)).ToArray)
 					Else
-						idbatch = String.Join(",", arraymembers.GetRange(CInt(idLoop), Math.Abs(idLoop - idCount)).ToArray)
+						idbatch = String.Join(",", arraymembers.GetRange(CInt(offset), Math.Abs(offset - total)).ToArray)
 					End If
 				Else
-					idbatch = String.Join(",", arraymembers.GetRange(CInt(idLoop), 30).ToArray)
+					idbatch = String.Join(",", arraymembers.GetRange(CInt(offset), 30).ToArray)
 				End If
 				' If the joined batch is empty, no request is sent for it.
 				If idbatch = "" Then
@@ -45,7 +45,7 @@ Partial Public Class WebRequestEngine
 					End If
 				End If
 
-				idLoop = idLoop + 30
+				offset = offset + 30
 
 			End While
 
@@ -69,25 +69,25 @@ Partial Public Class WebRequestEngine
 		Dim idList As New List(Of String)
 		idList.AddRange(members)
 		Dim Alllist As List(Of _member) = Nothing
-		Dim toDo As Object = idList.Count
-		Dim value As Object = 0
+		Dim total As Object = idList.Count
+		Dim offset As Object = 0
 		Dim loops As Object = 0
-		Dim maxSize As Object = 30
+		Dim batchSize As Object = 30
 		Dim result As WebRequestResultBase = New WebRequestResultBase()
 		Dim BatchResult As WebRequestResultBase = Nothing
 
 		Try
-			While value < toDo
+			While offset < total
 				Dim idbatch As String = ""
 
-				If (value + maxSize) > toDo Then
-					If toDo <= maxSize Then
-						idbatch = String.Join(",", idList.GetRange(CInt(value), CInt(toDo)).ToArray)
+				If (offset + batchSize) > total Then
+					If total <= batchSize Then
+						idbatch = String.Join(",", idList.GetRange(CInt(offset), CInt(total)).ToArray)
 					Else
-						idbatch = String.Join(",", idList.GetRange(CInt(value), Math.Abs(value - toDo)).ToArray)
+						idbatch = String.Join(",", idList.GetRange(CInt(offset), Math.Abs(offset - total)).ToArray)
 					End If
 				Else
-					idbatch = String.Join(",", idList.GetRange(CInt(value), 30).ToArray)
+					idbatch = String.Join(",", idList.GetRange(CInt(offset), 30).ToArray)
 				End If
 
 				' build the object for this batch -
@@ -111,7 +111,7 @@ Partial Public Class WebRequestEngine
 					BatchResult.ErrorMessage = BatchResult.ErrorMessage + result.ErrorMessage
 				End If
 
-				value = value + maxSize
+				offset = offset + batchSize
 			End While
 
 			Return BatchResult

@@ -28,17 +28,17 @@ Public Class frmDisplayErrorMessage
 
         ' Add any initialization after the InitializeComponent() call.
         If ImportExceptions.Count > 0 Then
-            Dim iresult As IEnumerable(Of ErrorHandler)
+            Dim matchingErrors As IEnumerable(Of ErrorHandler)
             ' Only errors whose ID equals Key are shown. Each one's ERRID has its line breaks
             ' removed before it is added.
-            iresult = (From errorsitems In ImportExceptions Where errorsitems.ID = Key)
-            Dim count As Integer = iresult.Count
+            matchingErrors = (From item In ImportExceptions Where item.ID = Key)
+            Dim count As Integer = matchingErrors.Count
 
-            For Each tempitem As ErrorHandler In iresult
+            For Each errorItem As ErrorHandler In matchingErrors
                 'errorid removing new lines
-                Dim temStr As String = tempitem.ERRID.Replace(Environment.NewLine, "")
-                tempitem.ERRID = temStr
-                _ImportExceptions.Add(tempitem)
+                Dim errorId As String = errorItem.ERRID.Replace(Environment.NewLine, "")
+                errorItem.ERRID = errorId
+                _ImportExceptions.Add(errorItem)
             Next
 
         ' With an empty list the grid gets no data source and stays empty.
@@ -131,8 +131,8 @@ Public Class frmDisplayErrorMessage
     Private Sub BuildErrors(ByVal ID As String, ByVal ErrorMessage As String)
         ' Line breaks are removed first, so an error may span lines. Errors are split on "~~" and
         ' fields on "::".
-        Dim temStr As String = ErrorMessage.Replace(Environment.NewLine, "")
-        Dim listErrors() As String = temStr.Split(New String() {"~~"}, StringSplitOptions.RemoveEmptyEntries)
+        Dim errorId As String = ErrorMessage.Replace(Environment.NewLine, "")
+        Dim listErrors() As String = errorId.Split(New String() {"~~"}, StringSplitOptions.RemoveEmptyEntries)
 
         For Each sError As String In listErrors
             Dim sFields() As String

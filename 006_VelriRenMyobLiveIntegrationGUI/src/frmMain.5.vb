@@ -169,7 +169,7 @@ Partial Public Class frmMain
                     ' Copies the loop row into a local for the lambda below to capture. The query
                     ' runs at once through FirstOrDefault, so each row is matched on its own
                     ' ReferenceID.
-                    Dim dummy = oRow
+                    Dim row = oRow
                     Dim strBuilder As New Text.StringBuilder
                     'Check if exclude is false, and write errors
                     If Not Convert.ToBoolean(oRow.Cells("Exclude").Value) Then
@@ -179,7 +179,7 @@ Partial Public Class frmMain
                         ' FirstOrDefault gives Nothing and the Errors access throws. The Catch
                         ' then leaves the row's status and ErrorMessage as they were. An empty
                         ' ReferenceID cell ends the same way.
-                        Dim invoiceItem As ExportResultItem = myobResult.Records.Where(Function(r) String.Equals(r.ReferenceNumber, dummy.Cells("ReferenceID").Value.ToString())).Select(Function(t) t).FirstOrDefault()
+                        Dim invoiceItem As ExportResultItem = myobResult.Records.Where(Function(r) String.Equals(r.ReferenceNumber, row.Cells("ReferenceID").Value.ToString())).Select(Function(t) t).FirstOrDefault()
                         If invoiceItem.Errors.Count > 0 Then
                             ' For reference 1001 this gives "MYOBERR::1001::Invoice Number 1001:",
                             ' a new line, the formatted errors, then two new lines, so several
@@ -242,12 +242,12 @@ Partial Public Class frmMain
         If chkIncludeExpenses.Checked Then
             For Each oRow As UltraGridRow In grdExpenses.Rows
                 Try
-                    Dim dummy = oRow
+                    Dim row = oRow
                     Dim strBuilder As New Text.StringBuilder
                     'Check if exclude is false, and write errors
                     If Not Convert.ToBoolean(oRow.Cells("Exclude").Value) Then
                         Dim errorBuilder As New Text.StringBuilder
-                        Dim expense As ExportResultItem = myobResult.Records.Where(Function(r) String.Equals(r.ReferenceNumber, dummy.Cells("ReferenceID").Value.ToString())).Select(Function(t) t).FirstOrDefault()
+                        Dim expense As ExportResultItem = myobResult.Records.Where(Function(r) String.Equals(r.ReferenceNumber, row.Cells("ReferenceID").Value.ToString())).Select(Function(t) t).FirstOrDefault()
                         If expense.Errors.Count > 0 Then
                             strBuilder.Append(String.Format("MYOBERR::{0}::Expense Number {0}:{1}{2}{1}{1}", expense.ReferenceNumber, Environment.NewLine,
                                                         expense.FormattedErrors))
@@ -295,14 +295,14 @@ Partial Public Class frmMain
         If chkIncludeInventory.Checked Then
             For Each oRow As UltraGridRow In grdInventory.Rows
                 Try
-                    Dim dummy = oRow
+                    Dim row = oRow
                     Dim strBuilder As New Text.StringBuilder
                     'Check if exclude is false, and write errors
                     If Not Convert.ToBoolean(oRow.Cells("Exclude").Value) Then
                         Dim errorBuilder As New Text.StringBuilder
                         ' Same matching as for invoices; an unmatched purchase leaves its row
                         ' unchanged.
-                        Dim purchase As ExportResultItem = myobResult.Records.Where(Function(r) String.Equals(r.ReferenceNumber, dummy.Cells("ReferenceID").Value.ToString())).Select(Function(t) t).FirstOrDefault()
+                        Dim purchase As ExportResultItem = myobResult.Records.Where(Function(r) String.Equals(r.ReferenceNumber, row.Cells("ReferenceID").Value.ToString())).Select(Function(t) t).FirstOrDefault()
                         If purchase.Errors.Count > 0 Then
                             strBuilder.Append(String.Format("MYOBERR::{0}::Purchase Order Number {0}:{1}{2}{1}{1}", purchase.ReferenceNumber, Environment.NewLine,
                                                         purchase.FormattedErrors))

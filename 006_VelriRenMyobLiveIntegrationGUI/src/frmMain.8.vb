@@ -15,17 +15,17 @@ Partial Public Class frmMain
         Log
     End Enum
 
-    Partial Friend Class f
-        Public ah As Infragistics.Win.UltraWinGrid.UltraGridRow
+    Partial Friend Class BillOrOrderResultMatcher
+        Public Row As Infragistics.Win.UltraWinGrid.UltraGridRow
 
         ''' <summary>
         ''' Matches bill or purchase order results whose Tag equals the row's ID text, compared
         ''' case-sensitively.
         ''' </summary>
         Public Function IsMatchingBillOrOrderResult(ByVal x As VelriRen.MyobLiveIntegration.MYOBLive.ExportResultItem) As Boolean
-            ' And doesn't short-circuit, so ah's ID cell is read for every result; ah must be set
+            ' And doesn't short-circuit, so Row's ID cell is read for every result; Row must be set
             ' before this runs.
-            Return (x.TableName.Equals("ItemBill") Or x.TableName.Equals("ServiceBill") Or x.TableName.Equals("ItemPurchaseOrder") Or x.TableName.Equals("ServicePurchaseOrder")) And x.Tag.Equals(ah.Cells("ID").Value.ToString())
+            Return (x.TableName.Equals("ItemBill") Or x.TableName.Equals("ServiceBill") Or x.TableName.Equals("ItemPurchaseOrder") Or x.TableName.Equals("ServicePurchaseOrder")) And x.Tag.Equals(Row.Cells("ID").Value.ToString())
         End Function
 
     End Class

@@ -73,42 +73,42 @@ Public Class MyobNetRepository
         Dim result As List(Of Invoice) = Nothing
         Dim _itemLines As List(Of ItemInvoice) = Nothing
         Dim lst As New List(Of Invoice)
-        Dim logg As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
+        Dim log As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
         Dim chunk As Integer = 1000
         Try
             Dim service As New InvoiceService(ConnectionProperties.Configuration, Nothing, ConnectionProperties.OAuthKeyService)
 
             Dim _odataFilter As String = String.Empty
             Dim _odataLimit As String = String.Empty
-            ' ec counts the IDs still to request and _a is the start index of the next batch.
-            ' Example with 75 IDs: the batches cover indexes 0-29, 30-59 and 60-74, and ec
-            ' goes 75, 45, 15, -15. The loop stops once ec drops to zero or below.
-            Dim ec As Integer = IdList.Count
-            Dim _a As Integer = 0
-            Dim _increment As Integer = 0
-            Dim _inCriterion As Integer = 30
-            If (ec > 0) Then
-                While ec > 0
+            ' remaining counts the IDs still to request and offset is the start index of the next batch.
+            ' Example with 75 IDs: the batches cover indexes 0-29, 30-59 and 60-74, and remaining
+            ' goes 75, 45, 15, -15. The loop stops once remaining drops to zero or below.
+            Dim remaining As Integer = IdList.Count
+            Dim offset As Integer = 0
+            Dim batchSize As Integer = 0
+            Dim maxIdsPerRequest As Integer = 30
+            If (remaining > 0) Then
+                While remaining > 0
                     ' The last batch can be short, so it is capped at the IDs that remain.
                     ' Otherwise GetRange would run past the end of the list.
-                    _increment = Math.Min(ec, _inCriterion)
-                    Dim range As Guid() = IdList.GetRange(_a, _increment).ToArray()
+                    batchSize = Math.Min(remaining, maxIdsPerRequest)
+                    Dim range As Guid() = IdList.GetRange(offset, batchSize).ToArray()
                     ' Each GUID is written as an OData guid literal, so the filter looks like
                     ' "(UID eq guid'...') or (UID eq guid'...')".
                     _odataFilter = String.Join(" or ", range.Select(Function(i) $"(UID eq guid'{i}')").ToArray())
-                    logg.Info($" filter {_odataFilter}")
+                    log.Info($" filter {_odataFilter}")
                     ' $top=1000 is a per-request cap. Each batch matches on at most 30 UIDs,
                     ' so it stays far below the cap.
                     _odataLimit = $"$top={chunk}&$filter={_odataFilter}"
                     result = service.GetRange(ConnectionProperties.CompanyFile, _odataLimit, ConnectionProperties.CompanyFileCredentials).Items.ToList()
 
                     lst.AddRange(result)
-                    logg.Info($" _res range added {lst.Count.ToString}")
-                    _a = _a + _increment
-                    ' This subtracts the full batch size, not _increment. It only changes the
-                    ' final, shorter pass, where ec goes negative and the loop ends.
-                    ec = ec - _inCriterion
-                    logg.Info($" _Inc var vals s: {_a} e: {ec}")
+                    log.Info($" _res range added {lst.Count.ToString}")
+                    offset = offset + batchSize
+                    ' This subtracts maxIdsPerRequest, not batchSize. It only changes the
+                    ' final, shorter pass, where remaining goes negative and the loop ends.
+                    remaining = remaining - maxIdsPerRequest
+                    log.Info($" _Inc var vals s: {offset} e: {remaining}")
                 End While
             Else
                 ' With no IDs the call is unfiltered, and only the first 100 invoices the
@@ -132,33 +132,33 @@ Public Class MyobNetRepository
         Dim result As List(Of Invoice) = Nothing
         Dim _itemLines As List(Of ItemInvoice) = Nothing
         Dim lst As New List(Of Invoice)
-        Dim logg As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
+        Dim log As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
         Dim chunk As Integer = 1000
         Try
             Dim service As New InvoiceService(ConnectionProperties.Configuration, Nothing, ConnectionProperties.OAuthKeyService)
 
             Dim _odataFilter As String = String.Empty
             Dim _odataLimit As String = String.Empty
-            Dim ec As Integer = IdList.Count
-            Dim _a As Integer = 0
-            Dim _increment As Integer = 0
-            Dim _inCriterion As Integer = 30
-            If (ec > 0) Then
-                While ec > 0
-                    _increment = Math.Min(ec, _inCriterion)
-                    Dim range As String() = IdList.GetRange(_a, _increment).ToArray()
+            Dim remaining As Integer = IdList.Count
+            Dim offset As Integer = 0
+            Dim batchSize As Integer = 0
+            Dim maxIdsPerRequest As Integer = 30
+            If (remaining > 0) Then
+                While remaining > 0
+                    batchSize = Math.Min(remaining, maxIdsPerRequest)
+                    Dim range As String() = IdList.GetRange(offset, batchSize).ToArray()
                     ' A Number can match more than one invoice, so a batch of 30 numbers may
                     ' return more than 30 rows. Each request is still capped at 1000.
                     _odataFilter = String.Join(" or ", range.Select(Function(i) $"(Number eq '{i}')").ToArray())
-                    logg.Info($" filter {_odataFilter}")
+                    log.Info($" filter {_odataFilter}")
                     _odataLimit = $"$top={chunk}&$filter={_odataFilter}"
                     result = service.GetRange(ConnectionProperties.CompanyFile, _odataLimit, ConnectionProperties.CompanyFileCredentials).Items.ToList()
 
                     lst.AddRange(result)
-                    logg.Info($" _res range added {lst.Count.ToString}")
-                    _a = _a + _increment
-                    ec = ec - _inCriterion
-                    logg.Info($" _Inc var vals s: {_a} e: {ec}")
+                    log.Info($" _res range added {lst.Count.ToString}")
+                    offset = offset + batchSize
+                    remaining = remaining - maxIdsPerRequest
+                    log.Info($" _Inc var vals s: {offset} e: {remaining}")
                 End While
             Else
                 ' An empty list falls back to the first 100 invoices, as in the GUID overload.
@@ -180,30 +180,30 @@ Public Class MyobNetRepository
     Public Function LoadMYOBPurchaseOrder(ByVal IdList As List(Of String)) As List(Of Bill)
         Dim result As List(Of Bill) = Nothing
         Dim lst As New List(Of Bill)
-        Dim logg As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
+        Dim log As ILog = LogManager.GetLogger("VelriRen.MyobIntegration.Core")
         Dim chunk As Integer = 1000
         Try
             Dim service As New BillService(ConnectionProperties.Configuration, Nothing, ConnectionProperties.OAuthKeyService)
             Dim _odataFilter As String = String.Empty
             Dim _odataLimit As String = String.Empty
-            Dim ec As Integer = IdList.Count
-            Dim _a As Integer = 0
-            Dim _increment As Integer = 0
-            Dim _inCriterion As Integer = 30
-            If (ec > 0) Then
-                While ec > 0
-                    _increment = Math.Min(ec, _inCriterion)
-                    Dim range As String() = IdList.GetRange(_a, _increment).ToArray()
+            Dim remaining As Integer = IdList.Count
+            Dim offset As Integer = 0
+            Dim batchSize As Integer = 0
+            Dim maxIdsPerRequest As Integer = 30
+            If (remaining > 0) Then
+                While remaining > 0
+                    batchSize = Math.Min(remaining, maxIdsPerRequest)
+                    Dim range As String() = IdList.GetRange(offset, batchSize).ToArray()
                     _odataFilter = String.Join(" or ", range.Select(Function(i) $"(Number eq '{i}')").ToArray())
-                    logg.Info($" filter {_odataFilter}")
+                    log.Info($" filter {_odataFilter}")
                     _odataLimit = $"$top={chunk}&$filter={_odataFilter}"
                     result = service.GetRange(ConnectionProperties.CompanyFile, _odataLimit, ConnectionProperties.CompanyFileCredentials).Items.ToList()
 
                     lst.AddRange(result)
-                    logg.Info($" _res range added {lst.Count.ToString}")
-                    _a = _a + _increment
-                    ec = ec - _inCriterion
-                    logg.Info($" _Inc var vals s: {_a} e: {ec}")
+                    log.Info($" _res range added {lst.Count.ToString}")
+                    offset = offset + batchSize
+                    remaining = remaining - maxIdsPerRequest
+                    log.Info($" _Inc var vals s: {offset} e: {remaining}")
                 End While
             Else
                 _odataLimit = "$top=100"
