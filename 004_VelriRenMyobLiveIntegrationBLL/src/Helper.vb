@@ -1740,8 +1740,8 @@ Public Class Helper
         '''' <summary>
         '''' Add String representation
         '''' </summary>
-        Public Sub New(stringRepresetation As String)
-            _AsString = stringRepresetation
+        Public Sub New(stringRepresentation As String)
+            _AsString = stringRepresentation
         End Sub
 
         '''' <summary>

@@ -227,18 +227,18 @@ Partial Public Class WebRequestEngine
             ' entries. Each entry must be a String array whose first element holds the term name.
             If _IsUsePaymentTerm Then
                 If Not _PaymentTermMappingLists Is Nothing AndAlso _PaymentTermMappingLists.Count > 0 Then
-                    Dim isPaymentTermExisit As Boolean = False
+                    Dim paymentTermExists As Boolean = False
                     For Each paymentTermRow As String() In _PaymentTermMappingLists
                         ' A term matches the mapping name case-insensitively, either as written or
                         ' with "days" removed. For example, the mapping "30 days" accepts both "30
                         ' days" and "30". Replace is case-sensitive, so "Days" is not removed.
                         If oPSATransactionRow.BillingTerms.Trim.Equals(paymentTermRow(0).Trim, StringComparison.CurrentCultureIgnoreCase) _
                             Or oPSATransactionRow.BillingTerms.Trim.Equals(paymentTermRow(0).Trim.Replace("days", String.Empty).Trim, StringComparison.CurrentCultureIgnoreCase) Then
-                            isPaymentTermExisit = True
+                            paymentTermExists = True
                             Exit For
                         End If
                     Next
-                    If Not isPaymentTermExisit Then
+                    If Not paymentTermExists Then
                         ' An unmatched term marks the header invalid, but the row is still added
                         ' below if it has lines.
                         oPSATransactionRow.IsValid = False

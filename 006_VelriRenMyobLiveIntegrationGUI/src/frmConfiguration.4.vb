@@ -225,7 +225,7 @@ Partial Public Class frmConfiguration
                 cboConfigList.SelectedItem = selected
                 Dim conf As New BLL.Configuration
 
-                SaveConfg(conf)
+                SaveConfig(conf)
                 _changedatasource = False
                 _newconfig = False
             Else

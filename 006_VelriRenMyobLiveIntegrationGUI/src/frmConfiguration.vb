@@ -186,15 +186,15 @@ Partial Public Class frmConfiguration
     End Function
 
     ''' <summary>
-    ''' SaveConfg already writes the configuration file before ValidateMyobExportSetting runs. A
+    ''' SaveConfig already writes the configuration file before ValidateMyobExportSetting runs. A
     ''' validation message keeps the form open but does not undo that write. Any exception from
-    ''' SaveConfg is discarded, so validation and the licence step below still run.
+    ''' SaveConfig is discarded, so validation and the licence step below still run.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim config As New Configuration()
 
         Try
-            SaveConfg(config)
+            SaveConfig(config)
         Catch ex As Exception
         End Try
 
@@ -205,7 +205,7 @@ Partial Public Class frmConfiguration
             Exit Sub
         End If
 
-        ' The licence result is written into the same Configuration object that SaveConfg has just
+        ' The licence result is written into the same Configuration object that SaveConfig has just
         ' filled, and only when _TestLicense is set.
         If _TestLicense Then
             Dim validator As MyobSerialLicenseValidatorMulti = Nothing
@@ -218,7 +218,7 @@ Partial Public Class frmConfiguration
         Close()
     End Sub
 
-    Private Sub SaveConfg(oConfiguration As Configuration)
+    Private Sub SaveConfig(oConfiguration As Configuration)
         ' With no profiles in the list, the name falls back to "Default", the same profile that
         ' Load reads.
         If cboConfigList.ComboBox.Items.Count = 0 Then
@@ -231,7 +231,7 @@ Partial Public Class frmConfiguration
         oConfiguration.InvoiceLookup = chkInvoiceIdLookup.Checked
         oConfiguration.PurchaseOrderLookup = chkPurchaseOrderLookup.Checked
         oConfiguration.BillIsReportable = chkIsBillReportable.Checked
-        ' Empty or non-numeric months text throws here. That stops SaveConfg before
+        ' Empty or non-numeric months text throws here. That stops SaveConfig before
         ' SaveConfiguration, so nothing is written. The timer interval CInt below behaves the
         ' same.
         oConfiguration.LookupPeriod = Convert.ToDouble(txtInvoiceIdLookupMonths.Text)

@@ -417,11 +417,11 @@ Partial Public Class frmMain
 
                 ResetErrorRowToSuccess(_ApplicationImageList)
                 SetTabState(_ListOfInvoiceExportItems)
-                Dim _NumbeOfErrorInvoiceExportItems As Integer = _ListOfInvoiceExportItems.Where(Function(i) i.FailedExport = True).Select(Function(i) i).Count
-                If _NumbeOfErrorInvoiceExportItems > 0 Then
-                    _logger.InfoFormat("VelriRen returned {0} error records.", _NumbeOfErrorInvoiceExportItems)
+                Dim _NumberOfErrorInvoiceExportItems As Integer = _ListOfInvoiceExportItems.Where(Function(i) i.FailedExport = True).Select(Function(i) i).Count
+                If _NumberOfErrorInvoiceExportItems > 0 Then
+                    _logger.InfoFormat("VelriRen returned {0} error records.", _NumberOfErrorInvoiceExportItems)
 
-                    Dim _ExportErrorMessage As String = String.Format("{0} errors were encountered exporting to VelriRen.{1}Please review any transactions highlighted in red.", _NumbeOfErrorInvoiceExportItems.ToString, Environment.NewLine)
+                    Dim _ExportErrorMessage As String = String.Format("{0} errors were encountered exporting to VelriRen.{1}Please review any transactions highlighted in red.", _NumberOfErrorInvoiceExportItems.ToString, Environment.NewLine)
                     MessageBox.Show(_ExportErrorMessage, "Export To VelriRen", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     pgbProgress.Text = _ExportErrorMessage
                 Else
