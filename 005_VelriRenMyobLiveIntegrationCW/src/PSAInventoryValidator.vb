@@ -199,7 +199,7 @@ CheckDocumentNumber:
             ' skipped.
             If (oVendorRow.AccountNumber = String.Empty) Then
                 errMsg.AppendLine(String.Format("ERRINVVEN002::{0}::Company Acc No. is not entered. Enter a valid Account for this company in the Company Finance module in CW which should match the Supplier Card ID in MYOB.", oVendorRow.AccountNumber))
-                GoTo CheckDocumentNumber
+                GoTo SetResult
             End If
 
             If oIsAddMYOBVendorCards = False AndAlso Not oRepository.ExistsSupplier(oSupplierCardPrefix & oVendorRow.AccountNumber) Then
@@ -210,8 +210,8 @@ CheckDocumentNumber:
             errMsg.AppendLine(ex.Message)
         End Try
 
-' Despite the label's name, nothing more is checked after this point; it only sets the result.
-CheckDocumentNumber:
+' Nothing more is checked after this point; it only sets the result.
+SetResult:
         If errMsg.ToString <> String.Empty Then isValid = False
 
         oVendorRow.IsValid = isValid

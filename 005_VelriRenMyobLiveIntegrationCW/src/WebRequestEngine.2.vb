@@ -209,10 +209,10 @@ Partial Public Class WebRequestEngine
         End Try
 
         'Get the error(s)
-        Dim QandAnode As XmlNode = XmlHelper.Helper.GetXmlNodeFromList("PsaError", doc.ChildNodes, False)
+        Dim psaErrorNode As XmlNode = XmlHelper.Helper.GetXmlNodeFromList("PsaError", doc.ChildNodes, False)
         ' Any PsaError text is appended after an exception message, if one was set.
-        If Not IsNothing(QandAnode) Then
-            psaMessage += Environment.NewLine & QandAnode.InnerText
+        If Not IsNothing(psaErrorNode) Then
+            psaMessage += Environment.NewLine & psaErrorNode.InnerText
         ElseIf psaMessage = String.Empty AndAlso _ClientToken Is Nothing Then
 
             'Get token back from initial load
@@ -406,11 +406,11 @@ Partial Public Class WebRequestEngine
         End Try
 
         'Get the error(s)
-        Dim QandAnode As XmlNode = XmlHelper.Helper.GetXmlNodeFromList("PsaError", doc.ChildNodes, False)
-        If Not IsNothing(QandAnode) Then
+        Dim psaErrorNode As XmlNode = XmlHelper.Helper.GetXmlNodeFromList("PsaError", doc.ChildNodes, False)
+        If Not IsNothing(psaErrorNode) Then
             ' The message order is the URL with params first, then any exception text, then the
             ' PsaError text.
-            psaMessage = ("****VELRIREN API/XML ISSUE****" & Environment.NewLine & "URL: " & URI & params & Environment.NewLine & Environment.NewLine & psaMessage & Environment.NewLine & QandAnode.InnerText)
+            psaMessage = ("****VELRIREN API/XML ISSUE****" & Environment.NewLine & "URL: " & URI & params & Environment.NewLine & Environment.NewLine & psaMessage & Environment.NewLine & psaErrorNode.InnerText)
         ElseIf psaMessage = String.Empty Then
         End If
 

@@ -56,27 +56,27 @@ Partial Public Class WebRequestEngine
 
             ' cardId keeps the full account number even when the stored one is cut. The duplicate
             ' customer matching below compares against this untruncated value.
-            Dim reservedValueCardId As String = oPSATransactionRow.CompanyAccountNumber
-            Dim cardId = reservedValueCardId
+            Dim originalCardId As String = oPSATransactionRow.CompanyAccountNumber
+            Dim cardId = originalCardId
             ' With truncation on, an account number of 16 or more characters keeps its first 15.
             ' For example, "ABCDEFGHIJKLMNOPQ" becomes "ABCDEFGHIJKLMNO".
-            If reservedValueCardId.Length > 15 AndAlso _IsTruncateCardId Then
-                oPSATransactionRow.CompanyAccountNumber = reservedValueCardId.Substring(0, 15)
+            If originalCardId.Length > 15 AndAlso _IsTruncateCardId Then
+                oPSATransactionRow.CompanyAccountNumber = originalCardId.Substring(0, 15)
                 oPSATransactionRow.IsCardIDTrancated = True
             Else
-                oPSATransactionRow.CompanyAccountNumber = reservedValueCardId
+                oPSATransactionRow.CompanyAccountNumber = originalCardId
                 oPSATransactionRow.IsCardIDTrancated = False
             End If
 
-            Dim reservedInvoiceNumber As String = oPSATransactionRow.DocumentNumber
+            Dim originalInvoiceNumber As String = oPSATransactionRow.DocumentNumber
 
             ' With truncation on, document numbers keep at most 13 characters. The summary array
             ' and the customer pass below key on this shortened number.
-            If reservedInvoiceNumber.Length > 13 AndAlso _IsTruncateInvoiceNumber Then
-                oPSATransactionRow.DocumentNumber = reservedInvoiceNumber.Substring(0, 13)
+            If originalInvoiceNumber.Length > 13 AndAlso _IsTruncateInvoiceNumber Then
+                oPSATransactionRow.DocumentNumber = originalInvoiceNumber.Substring(0, 13)
                 oPSATransactionRow.IsDocumentNumberTruncated = True
             Else
-                oPSATransactionRow.DocumentNumber = reservedInvoiceNumber
+                oPSATransactionRow.DocumentNumber = originalInvoiceNumber
                 oPSATransactionRow.IsDocumentNumberTruncated = False
             End If
 
@@ -108,10 +108,10 @@ Partial Public Class WebRequestEngine
                 Dim reserveItemNumberValue As String = obj.ItemNumber
                 If reserveItemNumberValue.Length > 30 AndAlso _IsTruncateCardId Then
                     oPSATransactionDetailRow.ItemNumber = reserveItemNumberValue.Substring(0, 30)
-                    oPSATransactionRow.IsCardIDTrancated = (reservedValueCardId.Length > 15 AndAlso _IsTruncateCardId)
+                    oPSATransactionRow.IsCardIDTrancated = (originalCardId.Length > 15 AndAlso _IsTruncateCardId)
                 Else
                     oPSATransactionDetailRow.ItemNumber = obj.ItemNumber
-                    oPSATransactionRow.IsCardIDTrancated = (reservedValueCardId.Length > 15 AndAlso _IsTruncateCardId)
+                    oPSATransactionRow.IsCardIDTrancated = (originalCardId.Length > 15 AndAlso _IsTruncateCardId)
                 End If
 
                 ' An empty description from the item display keeps the description read from the
@@ -267,7 +267,7 @@ Partial Public Class WebRequestEngine
 
         For Each transactionRow As DataRow In psaInvoiceDataSet.Transaction.Rows
             Dim documentNumber As String = CType(transactionRow, DataRow).Item("DocumentNumber")
-            Dim stopCounping As Integer = 0
+            Dim summaryIndex As Integer = 0
             Dim previousCompanyName As String = String.Empty
             Dim isDuplicate As String = String.Empty
             Dim duplicateCount As String = String.Empty
@@ -277,11 +277,11 @@ Partial Public Class WebRequestEngine
 
             ' The first summary entry with the same document number wins. The search runs only up
             ' to the entries actually written.
-            For stopCounping = 0 To indexOfTransaction - 1
-                If transactionSummaryArray(stopCounping, 0, 0, 0) = documentNumber Then
-                    previousCompanyName = transactionSummaryArray(stopCounping, 1, 0, 0)
-                    isDuplicate = transactionSummaryArray(stopCounping, 1, 1, 0)
-                    duplicateCount = transactionSummaryArray(stopCounping, 1, 1, 1)
+            For summaryIndex = 0 To indexOfTransaction - 1
+                If transactionSummaryArray(summaryIndex, 0, 0, 0) = documentNumber Then
+                    previousCompanyName = transactionSummaryArray(summaryIndex, 1, 0, 0)
+                    isDuplicate = transactionSummaryArray(summaryIndex, 1, 1, 0)
+                    duplicateCount = transactionSummaryArray(summaryIndex, 1, 1, 1)
                     Exit For
                 End If
             Next
@@ -387,14 +387,14 @@ Partial Public Class WebRequestEngine
                     oPSAExpenseTransactionRow.IsCardIDTruncated = False
                 End If
 
-                Dim reservedInvoiceNumber As String = oPSAExpenseTransactionRow.DocumentNumber
+                Dim originalInvoiceNumber As String = oPSAExpenseTransactionRow.DocumentNumber
 
                 ' Bill document numbers are always cut to 8 characters, whatever the truncation
                 ' options say.
-                If reservedInvoiceNumber.Length > 8 Then
-                    oPSAExpenseTransactionRow.DocumentNumber = reservedInvoiceNumber.Substring(0, 8)
+                If originalInvoiceNumber.Length > 8 Then
+                    oPSAExpenseTransactionRow.DocumentNumber = originalInvoiceNumber.Substring(0, 8)
                 Else
-                    oPSAExpenseTransactionRow.DocumentNumber = reservedInvoiceNumber
+                    oPSAExpenseTransactionRow.DocumentNumber = originalInvoiceNumber
                 End If
 
                 Dim oChildNode As XmlNode
@@ -453,11 +453,11 @@ Partial Public Class WebRequestEngine
 
                 'Truncate DocumentNumber
                 '-------------------
-                Dim reservedInvoiceNumber As String = oPSAExpenseRow.DocumentNumber
-                If reservedInvoiceNumber.Length > 8 Then
-                    oPSAExpenseRow.DocumentNumber = reservedInvoiceNumber.Substring(0, 8)
+                Dim originalInvoiceNumber As String = oPSAExpenseRow.DocumentNumber
+                If originalInvoiceNumber.Length > 8 Then
+                    oPSAExpenseRow.DocumentNumber = originalInvoiceNumber.Substring(0, 8)
                 Else
-                    oPSAExpenseRow.DocumentNumber = reservedInvoiceNumber
+                    oPSAExpenseRow.DocumentNumber = originalInvoiceNumber
                 End If
 
                 'Rename Memo

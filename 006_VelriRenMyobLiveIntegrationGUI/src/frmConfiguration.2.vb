@@ -195,10 +195,10 @@ Partial Public Class frmConfiguration
             ' named configuration does not reset the list and its selection back to index 0.
             If configname = "Default" Then
                 ' Rebinding raises SelectedIndexChanged, which would load "Default" again and again.
-                _changedatasource = True
+                _suppressConfigListEvents = True
                 cboConfigList.ComboBox.DataSource = Helper.GetConfigNameList()
                 cboConfigList.SelectedIndex = 0
-                _changedatasource = False
+                _suppressConfigListEvents = False
             End If
         Else
             ' With no configuration file, both connection tests count as not passed and the status
@@ -568,7 +568,7 @@ Partial Public Class frmConfiguration
                                             isVersion1_0 = rdoAPIVersion1_0.Checked
                                             isVersion2_5 = rdoAPIVersion2_5.Checked
                                         End Sub))
-            _ServerStatusBy = ServerStatusBy(site)
+            _pingReport = GetPingReport(site)
             Me.bgwCWTesting.ReportProgress(10, "HTTP Request VelriRen Server.")
 
             If isVersion1_0 Then

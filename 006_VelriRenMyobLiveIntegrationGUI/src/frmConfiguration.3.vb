@@ -54,12 +54,12 @@ Partial Public Class frmConfiguration
             '' Display Result.
             txtVelriRenConnectionResult.Text &= "Connection completed successfully."
             ' This appends with &=, so text from earlier tests stays in the box.
-            txtVelriRenConnectionResult.Text &= Environment.NewLine & _ServerStatusBy
+            txtVelriRenConnectionResult.Text &= Environment.NewLine & _pingReport
 
         ElseIf lblCWConnectionStatus.Text = "Connection failed." Then
             lblCWConnectionStatus.Appearance.ForeColor = Color.Red
             txtVelriRenConnectionResult.Appearance.ForeColor = Color.Red
-            txtVelriRenConnectionResult.Text &= _ServerStatusBy
+            txtVelriRenConnectionResult.Text &= _pingReport
             SetErrorStatusVelriRen(testStatus)
             btnCWError.Visible = True
             btnCWErrorCopy.Visible = True

@@ -165,7 +165,7 @@ Partial Public Class frmConfiguration
         ' to save the new configuration.
         _newconfig = True
         ' when changing data source of cbo, selected index is changed, cause a corrupted value in the control
-        _changedatasource = True
+        _suppressConfigListEvents = True
         ' The data source is cleared first, so the list is rebuilt from the stored names plus the
         ' new name, which is not yet saved.
         cboConfigList.ComboBox.DataSource = Nothing
@@ -180,7 +180,7 @@ Partial Public Class frmConfiguration
         MessageBox.Show("The new Company File Configuration is now ready with all settings copied from the Default configuration. Make the necessary changes and save.")
         ' Reset only after the selection is made and the message is closed. Clearing it earlier
         ' would let the handler try to read a config that does not exist.
-        _changedatasource = False
+        _suppressConfigListEvents = False
     End Sub
 
     Private Sub btnDeleteConfig_Click(sender As Object, e As EventArgs) Handles btnDeleteConfig.Click
@@ -199,7 +199,7 @@ Partial Public Class frmConfiguration
 
     Private Sub cboConfigList_SelectionChanged(sender As Object, e As EventArgs) Handles cboConfigList.SelectedIndexChanged
         ' if value has not been initialized (i.e we are changing datasource -> skip the rest)
-        If _changedatasource Then
+        If _suppressConfigListEvents Then
             Return
         End If
         ' if the selected value has been changed and not adding
@@ -219,14 +219,14 @@ Partial Public Class frmConfiguration
             If (result = DialogResult.Yes) Then
                 ' Setting SelectedItem raises SelectedIndexChanged again. The flag stops that
                 ' nested call from loading a config or asking the question again.
-                _changedatasource = True
+                _suppressConfigListEvents = True
                 ' Puts back the item captured when the drop-down opened, which is the new, unsaved
                 ' name.
                 cboConfigList.SelectedItem = selected
                 Dim conf As New BLL.Configuration
 
                 SaveConfig(conf)
-                _changedatasource = False
+                _suppressConfigListEvents = False
                 _newconfig = False
             Else
                 ' the user select no => skip saving the new tab, and displaying the previous tab
@@ -261,24 +261,24 @@ Partial Public Class frmConfiguration
         btnTestEmail.Enabled = True
     End Sub
 
-    Public Function ServerStatusBy(ByVal url As String) As String
-        _ServerStatusBy = ""
+    Public Function GetPingReport(ByVal url As String) As String
+        _pingReport = ""
         Dim result As String = ""
         ' The returned text starts with a newline and the host line, so it can be appended to
         ' other output.
         result = result + Environment.NewLine + String.Format("Ping Status of Host: {0}", url)
         ' An empty string means no exception was raised while checking the network. Only then is
         ' the ping sent.
-        _ServerStatusBy = IsDestinationReachable(url)
-        If _ServerStatusBy = "" Then
+        _pingReport = GetNetworkCheckError(url)
+        If _pingReport = "" Then
             Try
 
                 Dim oPing As New System.Net.NetworkInformation.Ping
                 Dim oReply As System.Net.NetworkInformation.PingReply
                 ' The timeout is in milliseconds, so 52000 means up to 52 seconds. A caller on the
                 ' UI thread blocks for that long.
-                Dim _Timeout As Integer = 52000
-                oReply = oPing.Send(url, _Timeout)
+                Dim pingTimeout As Integer = 52000
+                oReply = oPing.Send(url, pingTimeout)
                 If oReply.Status = IPStatus.Success Then
                     result = result + Environment.NewLine + String.Format("IP Address: {0}", oReply.Address.ToString())
                     result = result + Environment.NewLine + String.Format("RoundTrip time: {0}", oReply.RoundtripTime)
@@ -305,7 +305,7 @@ Partial Public Class frmConfiguration
     End Function
 
 
-    Function IsDestinationReachable(ByVal hostnameOrAddress As String) As String
+    Function GetNetworkCheckError(ByVal hostnameOrAddress As String) As String
 
         Dim available As Boolean
         Dim result As String = ""

@@ -71,9 +71,9 @@ Partial Public Class frmConfiguration
     Private _TestLicense As Boolean = False
     Private _IsForceCheck As Boolean = False
     Private _newconfig As Boolean = False
-    Private _changedatasource As Boolean = False
+    Private _suppressConfigListEvents As Boolean = False
     Private _firstdrop As Boolean = True
-    Private _ServerStatusBy As String = ""
+    Private _pingReport As String = ""
     Private _TestErrorMessage As New TestErrorMessage
 
     ''' <summary>

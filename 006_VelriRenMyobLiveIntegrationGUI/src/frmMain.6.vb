@@ -18,7 +18,7 @@ Partial Public Class frmMain
 #Region "Variable Declaration"
 
     Private _MyHandler As MainHandler = New MainHandler()
-    Private _isnotscreenload As Boolean = False
+    Private _isLoaded As Boolean = False
 
     Private _IsFormLoad As Boolean = True
     Private _MYOBImportLog As String = ""
@@ -368,7 +368,7 @@ Partial Public Class frmMain
     Private Sub tsCboConfigurationSelection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsCboConfigurationSelection.SelectedIndexChanged
         ' While this flag is False, selection changes are ignored, so filling the combo does not
         ' save or reload anything.
-        If _isnotscreenload Then
+        If _isLoaded Then
             _configname = tsCboConfigurationSelection.ComboBox.SelectedValue.ToString
 
             'save selection 

@@ -50,7 +50,7 @@ Partial Public Class frmMain
         RetrieveData()
 
         _FormPopulating = False
-        _isnotscreenload = True
+        _isLoaded = True
     End Sub
 
     ''' <summary>
