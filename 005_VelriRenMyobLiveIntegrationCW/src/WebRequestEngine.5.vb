@@ -266,7 +266,7 @@ Partial Public Class WebRequestEngine
         Dim index As Integer = 0
 
         For Each transactionRow As DataRow In psaInvoiceDataSet.Transaction.Rows
-            Dim documentNumber As String = CType(transactionRow, DataRow).Item("DocumentNumber")
+            Dim documentNumber As String = transactionRow.Item("DocumentNumber")
             Dim summaryIndex As Integer = 0
             Dim previousCompanyName As String = String.Empty
             Dim isDuplicate As String = String.Empty
@@ -309,8 +309,8 @@ Partial Public Class WebRequestEngine
                 ' becomes "Acme-C0012". Only the first matching customer node is added.
                 If customerNumber = previousCompanyName Then
                     previousCompanyName = previousCompanyName & Convert.ToString(index)
-                    oNewCustomerRow.SetParentRow(CType(transactionRow, DataRow))
-                    CType(transactionRow, DataRow).Item("KeyName") = previousCompanyName
+                    oNewCustomerRow.SetParentRow(transactionRow)
+                    transactionRow.Item("KeyName") = previousCompanyName
                     oNewCustomerRow.Item("KeyName") = previousCompanyName
                     psaInvoiceDataSet.Customer.Rows.Add(oNewCustomerRow)
                     Exit For

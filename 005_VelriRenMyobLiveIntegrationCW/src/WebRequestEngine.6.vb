@@ -110,8 +110,8 @@ Partial Public Class WebRequestEngine
                 End If
 
                 ' Replaces carriage return and line feed w/ spaces
-                oPurchaseDetailRow.Description = oPurchaseDetailRow.Description.Replace(CStr(vbCrLf), CStr(" "))
-                oPurchaseDetailRow.Memo = oPurchaseDetailRow.Memo.Replace(CStr(vbCrLf), CStr(" "))
+                oPurchaseDetailRow.Description = oPurchaseDetailRow.Description.Replace(vbCrLf, " ")
+                oPurchaseDetailRow.Memo = oPurchaseDetailRow.Memo.Replace(vbCrLf, " ")
 
                 ' This runs after line breaks become spaces, so the 255 limit counts those spaces.
                 If oPurchaseDetailRow.Description.Length > 255 AndAlso _IsTruncateDocumentLineDescription Then

@@ -128,7 +128,7 @@ Public Class Helper
                 Throw New ArgumentNullException("styleStream")
             End If
 
-            Infragistics.Win.AppStyling.StyleManager.Load(CType(styleStream, Stream), True)
+            Infragistics.Win.AppStyling.StyleManager.Load(styleStream, True)
 
         End Sub
 
