@@ -295,8 +295,7 @@ Public Class Helper
         If pApplicationName <> "" Then
             sApplicationName = pApplicationName
         End If
-        Dim sConfigFileName As String = sConfigFilePath & "\" & sApplicationName & ".config"
-        Return sConfigFileName
+        Return sConfigFilePath & "\" & sApplicationName & ".config"
     End Function
 
     Public Shared Sub CreateEmptyConfigurationFile()

@@ -133,9 +133,7 @@ Partial Public Class WebRequestEngine
                             LoggerWriteXMLData.Debug("CreateBatch XML RESULTSET")
                             LoggerWriteXMLData.Debug(myXml.InnerXml)
                         End If
-                        Dim thewebrequest As WebRequestResultBase
-                        thewebrequest = New WebRequestResultBase(myXml, xmlResults.ErrorMessage, _ClientToken)
-                        Return thewebrequest
+                        Return New WebRequestResultBase(myXml, xmlResults.ErrorMessage, _ClientToken)
 
                     Case "UpdateInvoicePayment"
                         'GET  /invoices/{id}/payments To see IF a payment already exists

@@ -75,8 +75,7 @@ Partial Public Class WebRequestEngine
                 End Using
             End Using
 
-            Dim x As String = stringBuilder.ToString()
-            Return x
+            Return stringBuilder.ToString()
         Catch ex As Exception
             Throw ex
         End Try

@@ -587,9 +587,7 @@ Partial Public Class WebRequestEngine
 
         Dim oMethodCallName As String = "UpdateInvoicePayment"
         Dim oParameters As Dictionary(Of String, String) = BuildParameterUpdateInvoicePayment(InvoiceNumber, PaidAmount, DatePaid)
-        Dim oWebRequestResult As IWebRequestResult = CallMessage(oMethodCallName, oParameters, "")
-
-        Return oWebRequestResult
+        Return CallMessage(oMethodCallName, oParameters, "")
 
     End Function
 

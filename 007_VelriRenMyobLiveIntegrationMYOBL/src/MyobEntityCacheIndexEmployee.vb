@@ -84,8 +84,7 @@ Public Class MyobEntityCacheIndexEmployee
     End Function
 
     Private Function ConvertEmployeeToBaseEntity(ByVal entity As Employee) As BaseEntity
-        Dim converted As BaseEntity = entity
-        Return converted
+        Return entity
     End Function
 
 End Class

@@ -67,8 +67,7 @@ Public Class MyobEntityCacheIndexItem
     End Function
 
     Private Function ConvertItemToBaseEntity(ByVal entity As Item) As BaseEntity
-        Dim converted As BaseEntity = entity
-        Return converted
+        Return entity
     End Function
 
 End Class

@@ -72,8 +72,7 @@ Public Class MyobEntityCacheIndexJob
     End Function
 
     Private Function ConvertJobToBaseEntity(ByVal entity As Job) As BaseEntity
-        Dim converted As BaseEntity = entity
-        Return converted
+        Return entity
     End Function
 
 End Class

@@ -71,8 +71,7 @@ Public Class MyobEntityCacheIndexSupplier
 
     Private Function ConvertSupplierToBaseEntity(ByVal entity As Supplier) As BaseEntity
         ' Widening to BaseEntity lets the page be stored in the shared cache list.
-        Dim converted As BaseEntity = entity
-        Return converted
+        Return entity
     End Function
 
 End Class
