@@ -212,7 +212,7 @@ Partial Public Class frmConfiguration
         configurationToolTipController.SetToolTip(networkAddressExplanationIcon, oNetworkAddressToolTipText)
 
         ' we must do this last, otherwise in an attempt to set the NetworkAddress textbox, we may overwrite the wrong value!
-        specifyPortCheckbox.Checked = Not (configuration.UsingCloud OrElse _companyFile.LibraryServerPort = 8080)
+        specifyPortCheckbox.Checked = Not (configuration.UsingCloud OrElse _companyFile.LibraryServerPort = MYOBLive.Constants.DefaultLocalAccountRightLivePort)
         portNoTextbox.Visible = specifyPortCheckbox.Checked
 
         myobUsernameTextbox.Focus()

@@ -487,7 +487,7 @@ Partial Public Class frmConfiguration
         ' An empty, zero or non-numeric port falls back to 8080.
         Dim portNo As Integer
         If String.IsNullOrEmpty(portNoTextbox.Text) OrElse Not Integer.TryParse(portNoTextbox.Text, portNo) OrElse portNo = 0 Then
-            CompanyFile.LibraryServerPort = 8080
+            CompanyFile.LibraryServerPort = MYOBLive.Constants.DefaultLocalAccountRightLivePort
         End If
     End Sub
 

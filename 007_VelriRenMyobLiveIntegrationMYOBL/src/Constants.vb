@@ -77,8 +77,7 @@ Public Class Constants
     Public Const Log4netNormalFile As String = "log4net.Normal.xml"
 
     ''' <summary>
-    ''' MyobCompanyFile.New sets "localhost" and 8080 as literals, so changing these alone does not
-    ''' change its defaults.
+    ''' MyobCompanyFile.New sets these as its defaults.
     ''' </summary>
     Public Const DefaultLocalAccountRightLiveUrl As String = "localhost"
     Public Const DefaultLocalAccountRightLivePort As Integer = 8080

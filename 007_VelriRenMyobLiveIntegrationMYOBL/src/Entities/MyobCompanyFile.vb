@@ -83,8 +83,8 @@ Public Class MyobCompanyFile
     Public Sub New()
         ResetValues()
         _scheme = "http"
-        _libraryServer = "localhost"
-        _libraryServerPort = 8080
+        _libraryServer = Constants.DefaultLocalAccountRightLiveUrl
+        _libraryServerPort = Constants.DefaultLocalAccountRightLivePort
     End Sub
     ''' <summary>
     ''' Fields are set directly, so a reset raises no PropertyChanged. Strings start empty rather
