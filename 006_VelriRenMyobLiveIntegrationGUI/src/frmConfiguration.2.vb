@@ -31,7 +31,7 @@ Partial Public Class frmConfiguration
             chkRemoveTrailingZeros.Checked = configuration.RemoveTrailingZeroes
             chkInvoiceIdLookup.Checked = configuration.InvoiceLookup
             chkCombineInvoices.Checked = configuration.CombineInvoices
-            ' Issue 4528, added PurchaseOrderLookup
+            ' Added PurchaseOrderLookup
             chkPurchaseOrderLookup.Checked = configuration.PurchaseOrderLookup
             chkIsBillReportable.Checked = configuration.BillIsReportable
 
@@ -103,7 +103,7 @@ Partial Public Class frmConfiguration
             chkDebugLogging.Checked = configuration.IsLoggingEnabled
             chkDebugJSONLogging.Checked = configuration.IsJSONLoggingEnabled
 
-            ' Issue 4528 PSA Credentials and related UI fields
+            ' PSA Credentials and related UI fields
             txtCWSite.Text = configuration.VelriRenSite
             txtCWCompanyID.Text = configuration.VelriRenCompanyID
             ' An empty or unknown stored version falls back to 1.0. One API version radio is
@@ -232,7 +232,6 @@ Partial Public Class frmConfiguration
     ''' items, so this has to run before a load.
     ''' </summary>
     Private Sub PopulateComboBox()
-        ' Issue 4528
         ' Populate Export Sales or Purchases
         PopulateExportSales()
         PopulateExportExpenses()
@@ -294,7 +293,7 @@ Partial Public Class frmConfiguration
     ''' service forms.
     ''' </summary>
     Private Sub PopulateInvoiceExportOption()
-        ' Issue 4528, populate options for invoice export
+        ' Populate options for invoice export
         ' Initialize Invoice Export List
         cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ItemSales, "Item Sales")
         cboInvoiceExportOptions.Items.Add(InvoiceExportOptions.ServiceSales, "Service Sales")
