@@ -87,7 +87,7 @@ Partial Public Class WebRequestEngine
 						idbatch = String.Join(",", idList.GetRange(CInt(offset), Math.Abs(offset - total)).ToArray)
 					End If
 				Else
-					idbatch = String.Join(",", idList.GetRange(CInt(offset), 30).ToArray)
+					idbatch = String.Join(",", idList.GetRange(CInt(offset), batchSize).ToArray)
 				End If
 
 				' build the object for this batch -
