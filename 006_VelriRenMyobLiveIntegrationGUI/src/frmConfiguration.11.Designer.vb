@@ -1,4 +1,0 @@
-Partial Class frmConfiguration
-    Inherits System.Windows.Forms.Form
-
-End Class
