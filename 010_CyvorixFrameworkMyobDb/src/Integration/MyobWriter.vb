@@ -363,7 +363,7 @@ Namespace Integration
 			_WriteResults.Clear()
 
 			' Make sure we've got exclusive access if required.
-			If _RequireExclusiveMyobAccess AndAlso HasExclusiveAccessToCompanyFile(_ConnectionProperties.DatafilePathAndFilename) Then _
+			If _RequireExclusiveMyobAccess AndAlso IsCompanyFileInUse(_ConnectionProperties.DatafilePathAndFilename) Then _
 			 Throw New MyobValidationException("Unable to write to Myob: one or more other users are still using the company file and exclusive access is required.")
 
 			' Open the connection.
@@ -427,7 +427,7 @@ Namespace Integration
 			_WriteResults.Clear()
 
 			' Make sure we've got exclusive access if required.
-			If _RequireExclusiveMyobAccess AndAlso HasExclusiveAccessToCompanyFile(_ConnectionProperties.DatafilePathAndFilename) Then _
+			If _RequireExclusiveMyobAccess AndAlso IsCompanyFileInUse(_ConnectionProperties.DatafilePathAndFilename) Then _
 			  Throw New MyobValidationException("Unable to write to Myob: one or more other users are still using the company file and exclusive access is required.")
 
 			' Open the connection.
@@ -552,10 +552,10 @@ Namespace Integration
 		End Sub
 
 		''' <summary>
-		''' Queries the file system to see if the current user has exclusive access to the indicated company file.
+		''' Queries the file system to see if the indicated company file is in use (a lock file for it exists).
 		''' </summary>
 		''' <param name="companyFilePathAndName">Name of the company file in question.</param>
-		Private Function HasExclusiveAccessToCompanyFile(ByVal companyFilePathAndName As String) As Boolean
+		Private Function IsCompanyFileInUse(ByVal companyFilePathAndName As String) As Boolean
 			' Create a myob lock file object indicating the company file in question.
 			Dim lockFile As New Connection.MyobLockFile( _
 			  System.IO.Path.GetDirectoryName(companyFilePathAndName), System.IO.Path.GetFileName(companyFilePathAndName))
@@ -563,7 +563,7 @@ Namespace Integration
 			' Load the list of current users - if we can.
 			lockFile.Load()
 
-			' Will return true if the record is empty because of a valid lock on our part.
+			' True when a lock file was found and loaded: others are using the company file.
 			Return lockFile.IsLoaded
 		End Function
 
