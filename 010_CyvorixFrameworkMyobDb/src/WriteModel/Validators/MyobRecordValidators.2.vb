@@ -37,7 +37,7 @@ Public Class ProfessionalSalePurchaseValidator135
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator135 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         ' The match uses the VB = operator, so case sensitivity follows the project's Option
         ' Compare setting. Under the default Binary setting, a table name that differs only in
@@ -46,14 +46,14 @@ Public Class ProfessionalSalePurchaseValidator135
             ' A Nothing record, or one whose Table is Nothing, fails here with
             ' NullReferenceException before any check runs.
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
         ' A record from any other table counts as a caller error. It throws instead of returning
         ' False, so a caller that only tests the Boolean will not see it.
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Professional Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -94,16 +94,16 @@ Public Class ProfessionalSalePurchaseValidator125
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator125 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Professional Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -137,16 +137,16 @@ Public Class ProfessionalSalePurchaseValidator124
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator124 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Professional Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -180,16 +180,16 @@ Public Class ProfessionalSalePurchaseValidator130
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator124 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Professional Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -223,16 +223,16 @@ Public Class ProfessionalSalePurchaseValidator111
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator111 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Professional Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -266,16 +266,16 @@ Public Class ProfessionalSalePurchaseValidator104
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator104 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Professional Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -308,16 +308,16 @@ Public Class ReceiveSpendMoneyValidator140
     ''' False.
     ''' </summary>
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Receive Money or Spend Money records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -346,16 +346,16 @@ Public Class ReceiveSpendMoneyValidator135
     ''' Never returns False; a wrong table throws ArgumentException.
     ''' </summary>
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Receive Money or Spend Money records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -382,16 +382,16 @@ Public Class ReceiveSpendMoneyValidator125
     ''' Never returns False; a wrong table throws ArgumentException.
     ''' </summary>
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Receive Money or Spend Money records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -418,16 +418,16 @@ Public Class ReceiveSpendMoneyValidator124
     ''' Never returns False; a wrong table throws ArgumentException.
     ''' </summary>
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Receive Money or Spend Money records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -454,16 +454,16 @@ Public Class ReceiveSpendMoneyValidator130
     ''' Never returns False; a wrong table throws ArgumentException.
     ''' </summary>
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Receive Money or Spend Money records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -490,16 +490,16 @@ Public Class ReceiveSpendMoneyValidator111
     ''' Never returns False; a wrong table throws ArgumentException.
     ''' </summary>
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Receive Money or Spend Money records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -526,16 +526,16 @@ Public Class ReceiveSpendMoneyValidator104
     ''' Never returns False; a wrong table throws ArgumentException.
     ''' </summary>
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Receive Money or Spend Money records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -568,18 +568,18 @@ Public Class ServiceSalePurchaseValidator140
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator140 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
         ' The message names the concrete class through GetType, so the same text stays correct in
         ' every variant.
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Service Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -613,16 +613,16 @@ Public Class ServiceSalePurchaseValidator135
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator135 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Service Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -656,16 +656,16 @@ Public Class ServiceSalePurchaseValidator125
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator125 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Service Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -699,16 +699,16 @@ Public Class ServiceSalePurchaseValidator124
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator124 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Service Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -742,16 +742,16 @@ Public Class ServiceSalePurchaseValidator130
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator124 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Service Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
@@ -785,16 +785,16 @@ Public Class ServiceSalePurchaseValidator111
     Public Function IsValidRecord(ByVal value As MyobRecord) As Boolean Implements IMyobRecordValidator.IsValidRecord
         Dim validator As CardRecordOnTransactionValidator111 = Nothing
         Dim result As Boolean
-        Dim tpr As Boolean = False
+        Dim isValidTable As Boolean = False
 
         For Each validTable As String In _ValidTables
             If value.Table.TableName = validTable Then
-                tpr = True
+                isValidTable = True
                 Exit For
             End If
         Next
 
-        If Not tpr Then
+        If Not isValidTable Then
             Throw New ArgumentException("Myob record is from table type '" & value.Table.TableName & "'. Only Service Sale and Purchase records are allowed for the " & Me.GetType().Name & ".")
         End If
 
