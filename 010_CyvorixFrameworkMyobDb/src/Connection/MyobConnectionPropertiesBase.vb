@@ -43,26 +43,26 @@ Namespace Connection
       Public ReadOnly Property WriteLogFileName() As String _
          Implements IMyobConnectionProperties.WriteLogFileName
          Get
-            Dim wlfn As String = String.Empty
+            Dim fileName As String = String.Empty
             ' AccountRight and Premier write to MYOBLOG.TXT, and the other listed types to
             ' MYOBPLOG.TXT. NotSet and any unlisted type throw.
             Select Case ApplicationType
                Case MyobApplicationEnum.AccountRight
-                  wlfn = "MYOBLOG.TXT"
+                  fileName = "MYOBLOG.TXT"
                Case MyobApplicationEnum.Premier
-                  wlfn = "MYOBLOG.TXT"
+                  fileName = "MYOBLOG.TXT"
                Case MyobApplicationEnum.SmallBusinessTrial
-                  wlfn = "MYOBPLOG.TXT"
+                  fileName = "MYOBPLOG.TXT"
                Case MyobApplicationEnum.MYOB2005
-                  wlfn = "MYOBPLOG.TXT"
+                  fileName = "MYOBPLOG.TXT"
                Case MyobApplicationEnum.SmallBusiness
-                  wlfn = "MYOBPLOG.TXT"
+                  fileName = "MYOBPLOG.TXT"
                Case MyobApplicationEnum.NotSet
                   Throw New InvalidOperationException(String.Format("Could not return WriteLogFileName for MyobApplicationEnum '{0}'.", Me.ApplicationType.ToString))
                Case Else
                   Throw New InvalidOperationException(String.Format("Could not return WriteLogFileName for MyobApplicationEnum '{0}'.", Me.ApplicationType.ToString))
             End Select
-            Return wlfn
+            Return fileName
          End Get
       End Property
 
