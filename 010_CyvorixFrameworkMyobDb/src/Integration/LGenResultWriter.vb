@@ -144,42 +144,42 @@ Namespace Integration
 
                 ps.Status = "Creating Myob result {Current} of {Last}."
 
-                Dim frs As EntityBase2
-                Dim rrs As EntityBase2
+                Dim transactionResult As EntityBase2
+                Dim recordResult As EntityBase2
                 For Each r As WriteModel.MyobResultObject In _MyobResults
                     'Creates new transaction result
-                    frs = DirectCast(_TransactionEntityFactory.Create, EntityBase2)
+                    transactionResult = DirectCast(_TransactionEntityFactory.Create, EntityBase2)
                     ' Tag must convert to Integer, or CType throws InvalidCastException.
-                    frs.SetNewFieldValue("ID", CType(r.Tag, Integer))
+                    transactionResult.SetNewFieldValue("ID", CType(r.Tag, Integer))
                     ' Marking the entity as not new makes the save an update of the existing
                     ' transaction row with this ID, not an insert.
-                    frs.IsNew = False
-                    frs.SetNewFieldValue("ResponseReceived", True)
-                    frs.SetNewFieldValue("DateResponseReceived", DateTime.Now)
+                    transactionResult.IsNew = False
+                    transactionResult.SetNewFieldValue("ResponseReceived", True)
+                    transactionResult.SetNewFieldValue("DateResponseReceived", DateTime.Now)
 
                     ' Any error at all, one or many, marks the whole transfer as failed.
                     If r.Errors.Count = 0 Then
-                        frs.SetNewFieldValue("TransferStateCode", Constants.TransferStateSuccess)
+                        transactionResult.SetNewFieldValue("TransferStateCode", Constants.TransferStateSuccess)
                     Else
-                        frs.SetNewFieldValue("TransferStateCode", Constants.TransferStateFailed)
+                        transactionResult.SetNewFieldValue("TransferStateCode", Constants.TransferStateFailed)
                     End If
 
-                    _DbQueue.AddForSave(CType(frs, IEntity2))
+                    _DbQueue.AddForSave(CType(transactionResult, IEntity2))
 
-                    For Each mo As WriteModel.MyobError In r.Errors
+                    For Each recordError As WriteModel.MyobError In r.Errors
                         'Creates new transaction record result
-                        rrs = DirectCast(_RecordResultEntityFactory.Create, EntityBase2)
+                        recordResult = DirectCast(_RecordResultEntityFactory.Create, EntityBase2)
                         ' Each error updates the record-result row tagged on its record. Two
                         ' errors on the same record queue two updates of one row.
-                        rrs.SetNewFieldValue("ID", CType(mo.Record.Tag, Integer))
-                        rrs.IsNew = False
-                        rrs.SetNewFieldValue("IsError", True)
-                        ' ErrorType is stored as the text of mo.Type.
-                        rrs.SetNewFieldValue("ErrorType", mo.Type.ToString)
-                        rrs.SetNewFieldValue("ErrorNumber", mo.Number)
-                        rrs.SetNewFieldValue("ErrorDescription", mo.Description)
+                        recordResult.SetNewFieldValue("ID", CType(recordError.Record.Tag, Integer))
+                        recordResult.IsNew = False
+                        recordResult.SetNewFieldValue("IsError", True)
+                        ' ErrorType is stored as the text of recordError.Type.
+                        recordResult.SetNewFieldValue("ErrorType", recordError.Type.ToString)
+                        recordResult.SetNewFieldValue("ErrorNumber", recordError.Number)
+                        recordResult.SetNewFieldValue("ErrorDescription", recordError.Description)
 
-                        _DbQueue.AddForSave(CType(rrs, IEntity2))
+                        _DbQueue.AddForSave(CType(recordResult, IEntity2))
                     Next
 
                     ps.Step()
