@@ -164,7 +164,7 @@ Namespace Integration
                         transactionResult.SetNewFieldValue("TransferStateCode", Constants.TransferStateFailed)
                     End If
 
-                    _DbQueue.AddForSave(CType(transactionResult, IEntity2))
+                    _DbQueue.AddForSave(transactionResult)
 
                     For Each recordError As WriteModel.MyobError In r.Errors
                         'Creates new transaction record result
@@ -179,7 +179,7 @@ Namespace Integration
                         recordResult.SetNewFieldValue("ErrorNumber", recordError.Number)
                         recordResult.SetNewFieldValue("ErrorDescription", recordError.Description)
 
-                        _DbQueue.AddForSave(CType(recordResult, IEntity2))
+                        _DbQueue.AddForSave(recordResult)
                     Next
 
                     ps.Step()
