@@ -300,16 +300,16 @@ Public Class ProgressProxy
             Throw New ArgumentNullException("status")
         End If
         ' Contains compares with Equals, which for the classes shown is reference equality.
-        Return _ProgressStack.Contains(CObj(status))
+        Return _ProgressStack.Contains(status)
     End Function
 
     Public Sub Register(ByVal status As IProgressStatus)
         ' A status can be on the stack only once, so registering it again before Complete
         ' throws. After Complete it may be registered again.
-        If Not _ProgressStack.Contains(CObj(status)) Then
+        If Not _ProgressStack.Contains(status) Then
             ' The new status becomes the top of the stack. Until it is completed, it is the
             ' only status that can be updated or completed.
-            _ProgressStack.Push(CObj(status))
+            _ProgressStack.Push(status)
             ' Listeners get an immediate event with the starting values, whatever
             ' WillRaiseEvent says.
             RaiseEvent ProgressUpdate(Me, status.CurrentEventArgs)
@@ -333,7 +333,7 @@ Public Class ProgressProxy
         ' Only the status on top of the stack, the most recently registered one not yet
         ' completed, may report progress. Identity is checked with Is, so an equal but
         ' distinct instance is not accepted here.
-        If _ProgressStack.Peek Is CObj(status) Then
+        If _ProgressStack.Peek Is status Then
             ' A forced update, as used by the Status setter, bypasses WillRaiseEvent so that a
             ' text change is always shown.
             If force Then
@@ -344,7 +344,7 @@ Public Class ProgressProxy
         Else
             ' Contains is used only to pick the error message: a status buried under a nested
             ' one versus a status that was never registered.
-            If _ProgressStack.Contains(CObj(status)) Then
+            If _ProgressStack.Contains(status) Then
                 Throw New InvalidOperationException( _
                   "Unable to Update progress: the specified progress status " & _
                   "is not the current status." _
@@ -371,14 +371,14 @@ Public Class ProgressProxy
         End If
         ' Statuses must be completed in the reverse order of registration. Completing an outer
         ' status while an inner one is still open throws.
-        If (_ProgressStack.Peek Is CObj(status)) Then
+        If (_ProgressStack.Peek Is status) Then
             ' The status is popped before the event is raised. Handlers therefore already see
             ' the reduced ProgressStatusCount, and IsRegistered returns False for this status.
             ' The event carries FinalEventArgs, not CurrentEventArgs.
             _ProgressStack.Pop()
             RaiseEvent ProgressUpdate(Me, status.FinalEventArgs)
         Else
-            If (_ProgressStack.Contains(CObj(status))) Then
+            If (_ProgressStack.Contains(status)) Then
                 Throw New InvalidOperationException( _
                   "Unable to Complete progress: the specified progress status " & _
                   "is not the current status." _
@@ -679,10 +679,10 @@ Public MustInherit Class ProgressStatusBase
                 ' A status with no proxy, or one not yet registered, only stores the text and
                 ' raises no event.
                 If Not (_Proxy Is Nothing) Then
-                    If _Proxy.IsRegistered(DirectCast(Me, IProgressStatus)) Then
+                    If _Proxy.IsRegistered(Me) Then
                         ' The update is forced so that a text change reaches listeners even
                         ' when Current is not a multiple of UpdateFrequency.
-                        _Proxy.Update(DirectCast(Me, IProgressStatus), True)
+                        _Proxy.Update(Me, True)
                     End If
                 End If
             End If
