@@ -576,20 +576,20 @@ Public MustInherit Class ProgressStatusBase
     ''' <param name="name">The name of the progress bar.</param>
     ''' <param name="first">The first amount of the progress bar.</param>
     ''' <param name="stepAmount">The step amount of the progress bar.</param>
-    ''' <param name="updateFrequencey">The update frequency of the progress bar.</param>
+    ''' <param name="updateFrequency">The update frequency of the progress bar.</param>
     Public Sub New( _
       ByVal proxy As ProgressProxy, _
       ByVal last As Integer, _
       ByVal name As String, _
       ByVal first As Integer, _
       ByVal stepAmount As Integer, _
-      ByVal updateFrequencey As Integer)
+      ByVal updateFrequency As Integer)
         _Proxy = proxy
         _Last = last
         _First = first
         _Current = first
         _Step = stepAmount
-        _UpdateFrequency = updateFrequencey
+        _UpdateFrequency = updateFrequency
         _Name = name
     End Sub
 

@@ -512,7 +512,7 @@ Namespace Import
                                 _Logger.Info(String.Format("Reading data from MYOB for table '{0}'.", table.MyobTableName))
                                 dt = SourceStronglyTyped.ReadDataTable(CreateMyobSelectCommand(table))
 
-                                ' IsSuperAnnuationTableName tests dt.TableName inside the insert
+                                ' IsSuperannuationTableName tests dt.TableName inside the insert
                                 ' methods, so the name must be set before any Do* call.
                                 dt.TableName = Helper.CreateTableString(table.DbTableName, _sqlSchema, _tablePrefix, _TempTablePrefix)
 
@@ -993,10 +993,10 @@ Namespace Import
 
             For Each dr As DataRow In dt.Rows
                 For col As Integer = 0 To dt.Columns.Count - 1
-                    ' Superannuation tables, as IsSuperAnnuationTableName judges from
+                    ' Superannuation tables, as IsSuperannuationTableName judges from
                     ' dt.TableName, pass every value unchanged. Other tables cut the columns
                     ' listed below to their first one or two characters.
-                    If IsSuperAnnuationTableName(dt.TableName) Then
+                    If IsSuperannuationTableName(dt.TableName) Then
                         ' Parameters were added in column order, so index col matches column col.
                         cmd.Parameters(col).Value = dr(col)
                     Else
@@ -1207,7 +1207,7 @@ Namespace Import
         ''' case. The whole table string is tested, so the schema and prefixes count as well. For
         ''' example, a name ending in SuperannuationFunds returns False.
         ''' </summary>
-        Private Function IsSuperAnnuationTableName(ByVal tableName As String) As Boolean
+        Private Function IsSuperannuationTableName(ByVal tableName As String) As Boolean
             Return tableName.ToUpper.IndexOf("SUPERANNUATION") <> -1 AndAlso tableName.ToUpper.IndexOf("PAY") = -1 AndAlso tableName.ToUpper.IndexOf("FUNDS") = -1 AndAlso tableName.ToUpper.IndexOf("HISTORY") = -1
         End Function
 
@@ -1231,7 +1231,7 @@ Namespace Import
                 Return String.Empty
             Else
                 For i As Integer = 0 To row.Table.Columns.Count - 1
-                    If IsSuperAnnuationTableName(row.Table.TableName) Then
+                    If IsSuperannuationTableName(row.Table.TableName) Then
                         'Now lets handle the irregular fields.
                         If row.Item(i) Is DBNull.Value Then
                             'Simple, we just append nothing, if no data was found to insert
