@@ -259,10 +259,10 @@ Namespace WriteModel
             Get
                 ' Every MyobTableEnum member must carry MyobTableInformationAttribute; GetValue(0)
                 ' throws when the attribute is absent.
-                Dim mtef As FieldInfo = GetType(MyobTableEnum).GetField(System.Enum.GetName(GetType(MyobTableEnum), _Table))
-                Dim mttia As MyobTableInformationAttribute = _
-                  CType(mtef.GetCustomAttributes(GetType(MyobTableInformationAttribute), False).GetValue(0), MyobTableInformationAttribute)
-                Return mttia
+                Dim tableField As FieldInfo = GetType(MyobTableEnum).GetField(System.Enum.GetName(GetType(MyobTableEnum), _Table))
+                Dim tableAttribute As MyobTableInformationAttribute = _
+                  CType(tableField.GetCustomAttributes(GetType(MyobTableInformationAttribute), False).GetValue(0), MyobTableInformationAttribute)
+                Return tableAttribute
             End Get
         End Property
 
@@ -274,10 +274,10 @@ Namespace WriteModel
             Get
                 ' Every MyobSchemaVersionEnum2 member must carry MyobSchemaVersionAttribute;
                 ' GetValue(0) throws when the attribute is absent.
-                Dim mtef As FieldInfo = GetType(MyobSchemaVersionEnum2).GetField(System.Enum.GetName(GetType(MyobSchemaVersionEnum2), _TableSchema))
-                Dim mttia As MyobSchemaVersionAttribute = _
-                  CType(mtef.GetCustomAttributes(GetType(MyobSchemaVersionAttribute), False).GetValue(0), MyobSchemaVersionAttribute)
-                Return mttia
+                Dim schemaField As FieldInfo = GetType(MyobSchemaVersionEnum2).GetField(System.Enum.GetName(GetType(MyobSchemaVersionEnum2), _TableSchema))
+                Dim schemaAttribute As MyobSchemaVersionAttribute = _
+                  CType(schemaField.GetCustomAttributes(GetType(MyobSchemaVersionAttribute), False).GetValue(0), MyobSchemaVersionAttribute)
+                Return schemaAttribute
             End Get
         End Property
 
@@ -366,15 +366,15 @@ Namespace WriteModel
             Dim newFields As New MyobFieldCollection(Me)
 
             'Get the value for the version of Myob for which we are initialising
-            Dim mvef As FieldInfo = GetType(MyobSchemaVersionEnum2).GetField(System.Enum.GetName(GetType(MyobSchemaVersionEnum2), schema))
-            Dim mvi As MyobSchemaVersionAttribute = _
-               CType(mvef.GetCustomAttributes(GetType(MyobSchemaVersionAttribute), False).GetValue(0), MyobSchemaVersionAttribute)
-            Dim mv As Double = mvi.SchemaVersion
+            Dim schemaField As FieldInfo = GetType(MyobSchemaVersionEnum2).GetField(System.Enum.GetName(GetType(MyobSchemaVersionEnum2), schema))
+            Dim schemaAttribute As MyobSchemaVersionAttribute = _
+               CType(schemaField.GetCustomAttributes(GetType(MyobSchemaVersionAttribute), False).GetValue(0), MyobSchemaVersionAttribute)
+            Dim mv As Double = schemaAttribute.SchemaVersion
 
             'Get the value of the table in which we are interested
-            Dim mtef As FieldInfo = GetType(MyobTableEnum).GetField(System.Enum.GetName(GetType(MyobTableEnum), table))
-            Dim mtti As MyobTableInformationAttribute = _
-               CType(mtef.GetCustomAttributes(GetType(MyobTableInformationAttribute), False).GetValue(0), MyobTableInformationAttribute)
+            Dim tableField As FieldInfo = GetType(MyobTableEnum).GetField(System.Enum.GetName(GetType(MyobTableEnum), table))
+            Dim tableAttribute As MyobTableInformationAttribute = _
+               CType(tableField.GetCustomAttributes(GetType(MyobTableInformationAttribute), False).GetValue(0), MyobTableInformationAttribute)
 
             ' Each MyobCountryEnum member must carry MyobCountryCodeAttribute. The code is
             ' compared case-insensitively with the schema's countryCode attribute using the
@@ -406,7 +406,7 @@ Namespace WriteModel
                             'Read the table configurations
                             For Each mySchemaTable As System.Xml.XmlNode In myobSchema
                                 ' Table names are matched case-insensitively via ToLower.
-                                If mySchemaTable.Name.ToLower() = mtti.TableName.ToLower() Then
+                                If mySchemaTable.Name.ToLower() = tableAttribute.TableName.ToLower() Then
 
                                     ' idx restarts at 0 for each matching table element, so a
                                     ' second match would append fields with repeated indexes. Only
@@ -472,7 +472,7 @@ Namespace WriteModel
                                                 If GetType(IMyobFieldMangler).IsAssignableFrom(t) Then
                                                     newMyobField.ManglerInternal = CType(t.InvokeMember(".ctor", BindingFlags.CreateInstance, Nothing, t, New System.Object() {}), IMyobFieldMangler)
                                                 Else
-                                                    Throw New MyobSchemaXmlException("Invalid field mangler type '" & t.Name & "' found for table '" & mtti.TableName & "'. Field manglers must implement IMyobFieldMangler.")
+                                                    Throw New MyobSchemaXmlException("Invalid field mangler type '" & t.Name & "' found for table '" & tableAttribute.TableName & "'. Field manglers must implement IMyobFieldMangler.")
                                                 End If
                                             End If
 
@@ -497,7 +497,7 @@ Namespace WriteModel
                                                     If t IsNot Nothing AndAlso GetType(IMyobFieldValidator).IsAssignableFrom(t) Then
                                                         validation.Add(CType(t.InvokeMember(".ctor", BindingFlags.CreateInstance, Nothing, t, New System.Object() {}), IMyobFieldValidator))
                                                     Else
-                                                        Throw New MyobSchemaXmlException("Invalid field validator type '" & If(t IsNot Nothing, t.Name, typeName.Trim()) & "' found for table '" & mtti.TableName & "'. Field validators must implement IMyobFieldValidator.")
+                                                        Throw New MyobSchemaXmlException("Invalid field validator type '" & If(t IsNot Nothing, t.Name, typeName.Trim()) & "' found for table '" & tableAttribute.TableName & "'. Field validators must implement IMyobFieldValidator.")
                                                     End If
                                                 Next
 
@@ -520,7 +520,7 @@ Namespace WriteModel
                                             If GetType(IMyobRecordValidator).IsAssignableFrom(t) Then
                                                 validators.Add(CType(Activator.CreateInstance(t, New System.Object() {}), IMyobRecordValidator))
                                             Else
-                                                Throw New MyobSchemaXmlException("Invalid record validator type '" & t.Name & "' found for table '" & mtti.TableName & "'. Record validators must implement IMyobRecordValidator.")
+                                                Throw New MyobSchemaXmlException("Invalid record validator type '" & t.Name & "' found for table '" & tableAttribute.TableName & "'. Record validators must implement IMyobRecordValidator.")
                                             End If
 
                                         ElseIf tmpField.Name = "refetcher" AndAlso tmpField.Attributes("Type").Value <> String.Empty Then
@@ -531,7 +531,7 @@ Namespace WriteModel
                                                 ' is kept.
                                                 _Refetcher = CType(Activator.CreateInstance(t, New System.Object() {}), IMyobRefetchQuery)
                                             Else
-                                                Throw New MyobSchemaXmlException("Invalid refetcher type '" & t.Name & "' found for table '" & mtti.TableName & "'. Record refetchers must implement IMyobRefetchQuery.")
+                                                Throw New MyobSchemaXmlException("Invalid refetcher type '" & t.Name & "' found for table '" & tableAttribute.TableName & "'. Record refetchers must implement IMyobRefetchQuery.")
                                             End If
 
                                         ElseIf (tmpField.Name = "readID") Then
@@ -622,10 +622,10 @@ Namespace WriteModel
         ''' its zero value, not a null.
         ''' </summary>
         Private Function ConvertToNewMyobSchemaEnum(ByVal old As MyobSchemaVersionEnum) As MyobSchemaVersionEnum2
-            Dim mvef As FieldInfo = GetType(MyobSchemaVersionEnum).GetField(System.Enum.GetName(GetType(MyobSchemaVersionEnum), old))
-            Dim mvi As MyobSchemaVersionAttribute = _
-               CType(mvef.GetCustomAttributes(GetType(MyobSchemaVersionAttribute), False).GetValue(0), MyobSchemaVersionAttribute)
-            Dim v As Double = mvi.SchemaVersion
+            Dim schemaField As FieldInfo = GetType(MyobSchemaVersionEnum).GetField(System.Enum.GetName(GetType(MyobSchemaVersionEnum), old))
+            Dim schemaAttribute As MyobSchemaVersionAttribute = _
+               CType(schemaField.GetCustomAttributes(GetType(MyobSchemaVersionAttribute), False).GetValue(0), MyobSchemaVersionAttribute)
+            Dim v As Double = schemaAttribute.SchemaVersion
             If v = 8 Then
                 Return MyobSchemaVersionEnum2.Version80
             ElseIf v = 10.4 Then
