@@ -506,14 +506,14 @@ Namespace Integration
 		Private Function CloneIList(ByVal list As IList) As IList
 			' Copies element references only. The elements are the same objects the connection
 			' holds; only the list itself is new.
-			Dim listToCLone As IList = New ArrayList(list.Count)
-			Dim lastElement As Object
+			Dim clonedList As IList = New ArrayList(list.Count)
+			Dim element As Object
 
-			For Each lastElement In list
-				listToCLone.Add(lastElement)
+			For Each element In list
+				clonedList.Add(element)
 			Next
 
-			Return listToCLone
+			Return clonedList
 		End Function
 
 		''' <summary>
