@@ -582,8 +582,7 @@ Namespace Connection
 
 			' The range check guarantees five digits, so "#-0000" puts exactly one digit before
 			' the dash: 12345 becomes "1-2345".
-			Dim returnValue As String = accountCode.ToString("#-0000")
-			Return returnValue
+			Return accountCode.ToString("#-0000")
 		End Function
 
       '''<summary>

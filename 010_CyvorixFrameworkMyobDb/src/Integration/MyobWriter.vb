@@ -625,13 +625,9 @@ Namespace Integration
 		'''		Converts a boolean string into a boolean
 		''' </summary>
 		Protected Function TranslateBooleanFromString(ByVal booleanAsString As String) As Boolean
-			Dim boolValue As Boolean
-
 			' Boolean.Parse accepts only "True" or "False" in any case, with surrounding white
 			' space. Values such as "1" or "yes" throw FormatException.
-			boolValue = CType(Boolean.Parse(booleanAsString), Boolean)
-
-			Return boolValue
+			Return Boolean.Parse(booleanAsString)
 		End Function
 
 #End Region

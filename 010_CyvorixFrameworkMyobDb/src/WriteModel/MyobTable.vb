@@ -342,8 +342,7 @@ Namespace WriteModel
         ''' <returns>A new blank row of the current table</returns>
         Public Function NewRow() As MyobRecord
             ' The new row is not added to Rows; pass it to AddRow to include it.
-            Dim mr As New MyobRecord(_Fields, Me)
-            Return mr
+            Return New MyobRecord(_Fields, Me)
         End Function
 
         ''' <summary>
