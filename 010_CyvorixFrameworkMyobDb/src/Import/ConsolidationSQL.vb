@@ -378,7 +378,7 @@ Namespace Import
                         ' imported unless locked.
                         If ccf.MyobCompanyFileConnection.ConnectionProperties.GetType Is GetType(MyobFileConnectionProperties) Then
 
-                            ' Error handling added for issue 131.
+                            ' Error handling added.
                             Dim ccfp As MyobFileConnectionProperties = DirectCast(ccf.MyobCompanyFileConnection.ConnectionProperties, MyobFileConnectionProperties)
                             If ccfp.DatafilePathAndFilename Is Nothing OrElse ccfp.DatafilePathAndFilename = String.Empty Then
                                 Me._Logger.WarnFormat("The company file with ID {0} has no DatafilePathAndFilename set. Skipping import.", ccf.FileId)
@@ -505,10 +505,9 @@ Namespace Import
 
                 Try
                     ' begin TRY
-                    'ID#27
 
                     For Each table As Table In Tables
-                        '202004 issue: transaction error unable to rollback 
+                        'transaction error unable to rollback 
                         'changing transaction level from Table level to File level
                         If CopyTempToLiveTransactionLevel = TransactionLevel.PerFile Then
                             ' PerFile opens a new transaction for each table and commits it after
@@ -536,7 +535,7 @@ Namespace Import
                         ' was skipped; otherwise the live rows of skipped files would be lost,
                         ' since their temp data was never loaded.
                         If _UseTruncateToClearTables Then
-                            '202004 issue: skipped files are not deleted in upgrade
+                            'skipped files are not deleted in upgrade
                             'going for delete command if any file get skipped. 
                             If _SkippedCompanyFiles.Count > 0 Then
                                 'delete old
