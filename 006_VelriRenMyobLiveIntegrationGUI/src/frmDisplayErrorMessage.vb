@@ -131,8 +131,8 @@ Public Class frmDisplayErrorMessage
     Private Sub BuildErrors(ByVal ID As String, ByVal ErrorMessage As String)
         ' Line breaks are removed first, so an error may span lines. Errors are split on "~~" and
         ' fields on "::".
-        Dim errorId As String = ErrorMessage.Replace(Environment.NewLine, "")
-        Dim listErrors() As String = errorId.Split(New String() {"~~"}, StringSplitOptions.RemoveEmptyEntries)
+        Dim messageText As String = ErrorMessage.Replace(Environment.NewLine, "")
+        Dim listErrors() As String = messageText.Split(New String() {"~~"}, StringSplitOptions.RemoveEmptyEntries)
 
         For Each sError As String In listErrors
             Dim sFields() As String
