@@ -2,6 +2,7 @@ Imports System.Data.Odbc
 Imports System.IO
 Imports Cyvorix.Framework.MyobDb.Common
 Imports Cyvorix.Framework.MyobDb.Connection
+Imports Cyvorix.Framework.MyobDb.Import
 Imports Cyvorix.Framework.MyobDb.WriteModel
 Imports Xunit
 
@@ -66,6 +67,20 @@ Public Class MyobDbTests
         Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Read))
             conn.Open()
             Assert.Equal(0, conn.ReadRecordSet("SELECT CardIdentification FROM Customers WHERE CardIdentification = 'NONE'").RecordCount)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportsANewTableIntoAnEmptyDataSet()
+        Using conn As New MyobFileConnection(Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Read))
+            Dim import As New ImportToDataSet(conn)
+            import.Tables.Add(New Table("Customers"))
+
+            import.Import()
+
+            Dim customers As DataTable = CType(import.Target, DataSet).Tables("MYOB_Customers")
+            Assert.Equal(2, customers.Rows.Count)
+            Assert.True(customers.Columns.Contains("CardIdentification"))
         End Using
     End Sub
 

@@ -143,13 +143,13 @@ Namespace Import
 		End Sub
 
 		''' <summary>
-		''' Throws unless the table is already in the DataSet. Returns its column names in column
-		''' order.
+		''' Returns the column names of the DataSet's table in column order, or "*" (all of the
+		''' MYOB table's columns) when the table is not yet in the DataSet.
 		''' </summary>
 		Protected Overrides Function GetColumnsToImport(ByVal table As Table) As String()
 			' It is assumed that the DataSet contains only tables, not columns, that imported from Myob.
 			If Not TargetStronglyTyped.Tables.Contains(table.DbTableName) Then
-				Throw New ArgumentException(String.Format("Unable to find columns to import for table '{0}': the table does not exist in the dataset.", table.DbTableName))
+				Return New String() {"*"}
 			End If
 
 			Dim columns As ArrayList = New ArrayList(TargetStronglyTyped.Tables(table.DbTableName).Columns.Count)
