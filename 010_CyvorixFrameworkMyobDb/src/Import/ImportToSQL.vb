@@ -993,10 +993,11 @@ Namespace Import
 
             For Each dr As DataRow In dt.Rows
                 For col As Integer = 0 To dt.Columns.Count - 1
-                    ' Superannuation tables, as IsSuperannuationTableName judges from
-                    ' dt.TableName, pass every value unchanged. Other tables cut the columns
-                    ' listed below to their first one or two characters.
-                    If IsSuperannuationTableName(dt.TableName) Then
+                    ' As in the bulk insert file, only superannuation tables, as
+                    ' IsSuperannuationTableName judges from dt.TableName, cut the columns listed
+                    ' below to their first one or two characters. Other tables and nulls pass
+                    ' unchanged.
+                    If Not IsSuperannuationTableName(dt.TableName) OrElse dr(col) Is DBNull.Value Then
                         ' Parameters were added in column order, so index col matches column col.
                         cmd.Parameters(col).Value = dr(col)
                     Else
