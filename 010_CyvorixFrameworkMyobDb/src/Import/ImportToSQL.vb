@@ -1116,8 +1116,10 @@ Namespace Import
                     Dim rowNumberList As Integer() = ParseBulkExceptionRowNumbers(sqlEx, BulkInsertParseMessage)
                     Dim errorSummary As String = String.Format("Could not bulk import all data to SQL as some data in MYOB is corrupt. Current table is: {0}", tableName)
                     For Each rowNumber As Integer In rowNumberList
-                        If Not IsNothing(dt.Columns(0)) AndAlso Not IsNothing(dt.Rows(rowNumber)) AndAlso Not IsNothing(dt.Rows(rowNumber)(0)) Then
-                            errorSummary &= Environment.NewLine & "Row number " & rowNumber.ToString & " was invalid (" & dt.Columns(0).ColumnName & " " & CStr(dt.Rows(rowNumber)(0)) & ")."
+                        ' The reported row counts the file's lines from 1, header included, so
+                        ' file row 2 is DataTable row 0.
+                        If Not IsNothing(dt.Columns(0)) AndAlso Not dt.Rows(rowNumber - 2).IsNull(0) Then
+                            errorSummary &= Environment.NewLine & "Row number " & rowNumber.ToString & " was invalid (" & dt.Columns(0).ColumnName & " " & CStr(dt.Rows(rowNumber - 2)(0)) & ")."
                         Else
                             errorSummary &= Environment.NewLine & "Row number " & rowNumber.ToString & " was invalid, could not trace relevant MYOB ID field."
                         End If
