@@ -175,4 +175,26 @@ Public Class MyobDbTests
         Assert.Throws(Of MyobConnectionStringException)(Function() p.ToConnectionString())
     End Sub
 
+    <Fact>
+    Public Sub ConvertsTheDayOfMonthTermsCodeToOnDayOfMonth()
+        Dim p As MyobFileConnectionProperties = Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Write)
+        Using db As New OdbcConnection(p.ToConnectionString())
+            db.Open()
+            For Each sql As String In New String() {"CREATE TABLE Address (CardRecordID INTEGER, Location INTEGER)", "CREATE TABLE Terms (TermsID VARCHAR(5), TermsOfPaymentID VARCHAR(4), DiscountDays INTEGER, BalanceDueDays INTEGER)", "INSERT INTO Terms VALUES ('T1', 'DOM', 0, 15)"}
+                Call New OdbcCommand(sql, db).ExecuteNonQuery()
+            Next
+        End Using
+        Dim exclusions As List(Of KeyValuePair(Of String, String)) = ("LastName CardIdentification IsInactive Picture Notes IdentifierID CustomList1ID CustomList2ID CustomList3ID CustomField1 CustomField2 CustomField3 CreditLimit TaxIDNumber PaymentNotes ABN ABNBranch VolumeDiscount PaymentMemo PurchaseLayoutID InvoiceDeliveryID PrintedForm TaxCodeID MethodOfPaymentID ExpenseAccountID PurchaseCommentID ShippingMethodID FreightTaxCodeID UseSupplierTaxCode").Split(" "c).Select(Function(f) New KeyValuePair(Of String, String)("Supplier_Cards", f)).ToList()
+        Dim supplier As New DataTable
+        For Each column As String In New String() {"IsIndividual", "IsInactive", "UseSupplierTaxCode", "CardRecordID", "TermsID"}
+            supplier.Columns.Add(column)
+        Next
+        Dim row As DataRow = supplier.Rows.Add("N", "N", "N", "7", "T1")
+
+        Using converter As New Cyvorix.Framework.MyobDb.Import.MYOBReadRowConverter(New MyobFileConnection(Properties(p.DatafilePathAndFilename, MyobConnectionAccessTypeEnum.Read)), MyobSchemaVersionEnum2.Version135, exclusions)
+            Dim record As MyobRecord = converter.ConvertReadToWriteRow(row, Cyvorix.Framework.MyobDb.Import.MYOBReadRowConverter.ReadTableTypeEnum.Suppliers, Cyvorix.Framework.MyobDb.Import.MYOBReadRowConverter.RecordTypeEnum.UpdateRecord)
+            Assert.Equal(MyobPaymentIsDue.OnDayOfMonth, record.Item("PaymentIsDue").Value)
+        End Using
+    End Sub
+
 End Class

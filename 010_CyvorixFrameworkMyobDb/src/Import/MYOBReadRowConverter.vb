@@ -1141,7 +1141,7 @@ Namespace Import
                 Case "GND"
                     Return MyobPaymentIsDue.InNumberOfDays
                 Case "DOM"
-                    Return MyobPaymentIsDue.DayOfMonthAfterEndOfMnoth
+                    Return MyobPaymentIsDue.OnDayOfMonth
                 Case "NDAE"
                     Return MyobPaymentIsDue.NumberOfDaysAfterEndOfMonth
                 Case Else
