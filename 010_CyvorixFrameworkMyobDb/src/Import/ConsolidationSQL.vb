@@ -390,10 +390,12 @@ Namespace Import
                         End If
 
                         ' A locked file counts as skipped; a file is skipped only when it is
-                        ' locked or unchanged.
+                        ' locked, file-based with no data file path, or unchanged.
                         If ccf.IsLocked Then
                             Me._SkippedCompanyFiles.Add(ccf)
                             Me._Logger.WarnFormat("Skipping import for company file with ID {0}: company file is locked.", ccf.FileId)
+                        ElseIf fi Is Nothing AndAlso ccf.MyobCompanyFileConnection.ConnectionProperties.GetType Is GetType(MyobFileConnectionProperties) Then
+                            Me._SkippedCompanyFiles.Add(ccf)
                         ElseIf isUpdated AndAlso Me._ForceImportNonUpdated = False Then
                             Me._SkippedCompanyFiles.Add(ccf)
                             If fi Is Nothing Then
