@@ -197,4 +197,13 @@ Public Class MyobDbTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WriterKeepsItsSettingsWhenTheConfigurationLacksItsSection()
+        Using writer As New Cyvorix.Framework.MyobDb.Integration.MyobWriter
+            writer.ConnectionProperties.Username = "Administrator"
+            writer.InitialiseFromConfiguration()
+            Assert.Equal("Administrator", writer.ConnectionProperties.Username)
+        End Using
+    End Sub
+
 End Class

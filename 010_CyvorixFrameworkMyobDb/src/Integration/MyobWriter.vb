@@ -296,6 +296,8 @@ Namespace Integration
 			Dim settings As IDictionary = ConfigurationManager.GetSection(configurationSection)
 			_LoggerDebug.Debug("Read configuration dictionary, " & _
 				CStr(IIf(settings Is Nothing, "was not loaded successfully.", "was loaded successfully.")))
+			' A missing section is read as one with no keys, so every current value is kept.
+			If settings Is Nothing Then settings = New Hashtable
 
 			' Take the required settings for a connection and put them all together.
 			If settings.Contains("FileNameAndPath") AndAlso CType(settings("FileNameAndPath"), String) <> String.Empty Then _ConnectionProperties.DatafilePathAndFilename = CType(settings("FileNameAndPath"), String)
