@@ -206,4 +206,13 @@ Public Class MyobDbTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MessageQueueTransportKeepsItsLabelWhenTheConfigurationLacksItsSection()
+        Using transport As New Cyvorix.Framework.MyobDb.Integration.MessageQueueTransport
+            transport.MessageLabel = "Invoices"
+            transport.InitialiseFromConfiguration()
+            Assert.Equal("Invoices", transport.MessageLabel)
+        End Using
+    End Sub
+
 End Class

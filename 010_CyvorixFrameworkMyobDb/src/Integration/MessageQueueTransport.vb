@@ -33,6 +33,8 @@ Public Class MessageQueueTransport
     Public Overridable Sub InitialiseFromConfiguration(ByVal configurationSection As String) Implements ITransport.InitialiseFromConfiguration
 
         Dim config As System.Collections.IDictionary = CType(System.Configuration.ConfigurationManager.GetSection(configurationSection), System.Collections.IDictionary)
+        ' A missing section is read as one with no keys, so every current value is kept.
+        If config Is Nothing Then config = New Hashtable
 
         Dim hasKey As Boolean
 
