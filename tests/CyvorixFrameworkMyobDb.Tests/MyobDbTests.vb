@@ -215,4 +215,21 @@ Public Class MyobDbTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WritesToAnAccountingFileExpectedToBeAccounting()
+        Dim p As MyobFileConnectionProperties = Properties(CopyOfSampleCompany(), MyobConnectionAccessTypeEnum.Write)
+        Using odbc As New OdbcConnection(p.ToConnectionString())
+            odbc.Open()
+            Call New OdbcCommand("UPDATE ProductInformation SET ProductID = 'MYOB Accounting'", odbc).ExecuteNonQuery()
+        End Using
+        p.ExpectedApplicationType = MyobApplicationEnum.Accounting
+        Using conn As New MyobFileConnection(p)
+            conn.Open()
+            Dim sale As MyobRecord = NewSaleRow(New MyobTable(MyobSchemaVersionEnum2.Version135, MyobTableEnum.ServiceSales), "Installation", 200.0)
+            sale.IsFirstMultiLineRecord = True
+            conn.WriteRecord(sale)
+            Assert.Equal(1, conn.ReadScalarInt32("SELECT count(*) FROM Sales WHERE InvoiceNumber = '00000200'"))
+        End Using
+    End Sub
+
 End Class

@@ -2334,8 +2334,8 @@ Namespace Connection
                         System.Threading.Thread.Sleep(waitTime)
                     End If
                     oReturn = Me.GetApplicationType()
-                    ' Accounting is compared as AccountingPlus.
-                    If (oReturn = MyobApplicationEnum.Accounting) Then
+                    ' Accounting also matches an expected AccountingPlus.
+                    If (oReturn = MyobApplicationEnum.Accounting AndAlso Me.ConnectionPropertiesStronglyTyped.ExpectedApplicationType = MyobApplicationEnum.AccountingPlus) Then
                         oReturn = MyobApplicationEnum.AccountingPlus
                     End If
                     _loggerDebug.DebugFormat("Attempt {0} of {1} - GetApplicationType() returned '{2}'.", iAttempt, iMaxAttempts, oReturn)
