@@ -449,8 +449,8 @@ Public Class Helper
         UpdateElement(oNode, oDoc, "VelriRenSite", oConfiguration.VelriRenSite, False)
         UpdateElement(oNode, oDoc, "VelriRenCompanyID", oConfiguration.VelriRenCompanyID, False)
         UpdateElement(oNode, oDoc, "VelriRenUserName", oConfiguration.VelriRenUserName, False)
-        ' Only VelriRenPassword, VelriRenPrivateAPIKey and MyobLivePassword are passed True.
-        ' LoadConfiguration decrypts exactly these three keys, so a change to this flag must be
+        ' The passwords, the private API key and the cloud tokens are passed True.
+        ' LoadConfiguration decrypts exactly these keys, so a change to this flag must be
         ' made on both sides together.
         UpdateElement(oNode, oDoc, "VelriRenPassword", oConfiguration.VelriRenPassword, True)
         UpdateElement(oNode, oDoc, "VelriRenPublicAPIKey", oConfiguration.VelriRenPublicAPIKey, False)
@@ -524,11 +524,11 @@ Public Class Helper
         UpdateElement(oNode, oDoc, "AccountRightLiveCompanyFileId", oConfiguration.AccountRightLiveCompanyFileId, False)
         UpdateElement(oNode, oDoc, "UsingCloud", oConfiguration.UsingCloud.ToString, False)
         ' Cloud related
-        UpdateElement(oNode, oDoc, "CloudAccessToken", oConfiguration.CloudAccessToken, False)
+        UpdateElement(oNode, oDoc, "CloudAccessToken", oConfiguration.CloudAccessToken, True)
         UpdateElement(oNode, oDoc, "CloudTokenExpiresIn", oConfiguration.CloudTokenExpiresIn.ToString, False)
         UpdateElement(oNode, oDoc, "CloudTokenHasExpired", oConfiguration.CloudTokenHasExpired.ToString, False)
         UpdateElement(oNode, oDoc, "CloudTokenReceivedTime", oConfiguration.CloudTokenReceivedTime, False)
-        UpdateElement(oNode, oDoc, "CloudRefreshToken", oConfiguration.CloudRefreshToken, False)
+        UpdateElement(oNode, oDoc, "CloudRefreshToken", oConfiguration.CloudRefreshToken, True)
         UpdateElement(oNode, oDoc, "CloudTokenScope", oConfiguration.CloudTokenScope, False)
         UpdateElement(oNode, oDoc, "CloudTokenType", oConfiguration.CloudTokenType, False)
 
@@ -536,7 +536,7 @@ Public Class Helper
         UpdateElement(oNode, oDoc, "TimerEmailCheck", oConfiguration.TimerEmailCheck.ToString, False)
         UpdateElement(oNode, oDoc, "EmailSMTP", oConfiguration.EmailSMTP, False)
         UpdateElement(oNode, oDoc, "EmailUsername", oConfiguration.EmailUsername, False)
-        UpdateElement(oNode, oDoc, "EmailPassword", oConfiguration.EmailPassword, False)
+        UpdateElement(oNode, oDoc, "EmailPassword", oConfiguration.EmailPassword, True)
         UpdateElement(oNode, oDoc, "EmailFromEmail", oConfiguration.EmailFromEmail, False)
         UpdateElement(oNode, oDoc, "EmailFromName", oConfiguration.EmailFromName, False)
         UpdateElement(oNode, oDoc, "EmailToEmail", oConfiguration.EmailToEmail, False)
@@ -664,7 +664,8 @@ Public Class Helper
 
     ''' <summary>
     ''' Returns Nothing when the key is absent and an empty string when the element has no value
-    ''' attribute. Decryption is applied only to a value that was found.
+    ''' attribute. Decryption is applied only to a value that was found; a value that does not
+    ''' decrypt, as one saved in clear text before its key was encrypted, is returned as stored.
     ''' </summary>
     Public Shared Function RetrieveElement(oNode As Xml.XmlNode, key As String, IsDecryptRequired As Boolean) As String
         Dim value As String
@@ -676,7 +677,10 @@ Public Class Helper
         End If
         If IsDecryptRequired And value IsNot Nothing Then
             Dim oSimpleCryptography As New Cyvorix.Framework.Crypto.SimpleCryptography(Constants.KeyAndIvForConfig)
-            value = oSimpleCryptography.Decrypt(value)
+            Try
+                value = oSimpleCryptography.Decrypt(value)
+            Catch ex As System.Security.Cryptography.CryptographicException
+            End Try
         End If
 
         Return value
@@ -1006,11 +1010,11 @@ Public Class Helper
             oConfiguration.UsingCloud = CBool(RetrieveElement(appnode, "UsingCloud", False))
 
             If oConfiguration.UsingCloud Then
-                oConfiguration.CloudAccessToken = RetrieveElement(appnode, "CloudAccessToken", False)
+                oConfiguration.CloudAccessToken = RetrieveElement(appnode, "CloudAccessToken", True)
                 oConfiguration.CloudTokenExpiresIn = CInt(RetrieveElement(appnode, "CloudTokenExpiresIn", False))
                 oConfiguration.CloudTokenHasExpired = CBool(RetrieveElement(appnode, "CloudTokenHasExpired", False))
                 oConfiguration.CloudTokenReceivedTime = RetrieveElement(appnode, "CloudTokenReceivedTime", False)
-                oConfiguration.CloudRefreshToken = RetrieveElement(appnode, "CloudRefreshToken", False)
+                oConfiguration.CloudRefreshToken = RetrieveElement(appnode, "CloudRefreshToken", True)
                 oConfiguration.CloudTokenScope = RetrieveElement(appnode, "CloudTokenScope", False)
                 oConfiguration.CloudTokenType = RetrieveElement(appnode, "CloudTokenType", False)
             Else
@@ -1053,7 +1057,7 @@ Public Class Helper
 
             oConfiguration.EmailSMTP = RetrieveElement(appnode, "EmailSMTP", False)
             oConfiguration.EmailUsername = RetrieveElement(appnode, "EmailUsername", False)
-            oConfiguration.EmailPassword = RetrieveElement(appnode, "EmailPassword", False)
+            oConfiguration.EmailPassword = RetrieveElement(appnode, "EmailPassword", True)
             oConfiguration.EmailFromEmail = RetrieveElement(appnode, "EmailFromEmail", False)
             oConfiguration.EmailFromName = RetrieveElement(appnode, "EmailFromName", False)
             oConfiguration.EmailToEmail = RetrieveElement(appnode, "EmailToEmail", False)

@@ -64,6 +64,24 @@ Public Class LiveBllTests
         Assert.Equal({"Default", "Office"}, Helper.GetConfigNameList())
     End Sub
 
+    <Fact>
+    Public Sub ConfigurationSavedAndLoadedKeepsEmailPasswordAndCloudTokensEncrypted()
+        Dim configuration = NewConfiguration()
+        configuration.EmailPassword = "smtp-secret"
+        configuration.UsingCloud = True
+        configuration.CloudAccessToken = "access-token-1"
+        configuration.CloudRefreshToken = "refresh-token-2"
+        Helper.SaveConfiguration(configuration, "Office")
+
+        Dim loaded As Configuration = Helper.LoadConfiguration("Office")
+        Dim text As String = File.ReadAllText(Helper.GetConfigurationFileName())
+
+        Assert.Equal({"smtp-secret", "access-token-1", "refresh-token-2"}, {loaded.EmailPassword, loaded.CloudAccessToken, loaded.CloudRefreshToken})
+        Assert.DoesNotContain("smtp-secret", text)
+        Assert.DoesNotContain("access-token-1", text)
+        Assert.DoesNotContain("refresh-token-2", text)
+    End Sub
+
     ''' <summary>Payment-term rows saved as the mapping window saves them, payment terms off: the splash's load and save.</summary>
     <Fact>
     Public Sub SavingWithPaymentTermsOffRemovesThePaymentTermRows()
