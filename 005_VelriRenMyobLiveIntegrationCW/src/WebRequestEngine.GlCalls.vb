@@ -111,14 +111,15 @@ Partial Public Class WebRequestEngine
             Dim params As String = String.Empty 'Generate the parameter list if there are any
             ' An empty dictionary sends an empty body. For example, {a:1, b:2} becomes
             ' "&paramlist=a_1|b_2". The order is the dictionary's enumeration order, and no "|"
-            ' follows the last pair.
+            ' follows the last pair. Each name and value is form-encoded, so "&", "=", "+" and
+            ' "%" in a value reach the server as they are.
             If parameters.Count <> 0 Then
                 params = "&paramlist="
                 'For each of the Parameters, add params to query string, in form of:
                 '<param name>_<param value>|
                 Dim iCount As Integer = 0
                 For Each keyValPair As DictionaryEntry In parameters
-                    params += Convert.ToString(keyValPair.Key) & "_" & Convert.ToString(keyValPair.Value)
+                    params += WebUtility.UrlEncode(Convert.ToString(keyValPair.Key)) & "_" & WebUtility.UrlEncode(Convert.ToString(keyValPair.Value))
                     iCount += 1
                     If iCount <> parameters.Count Then
                         params += "|"
@@ -314,7 +315,7 @@ Partial Public Class WebRequestEngine
                 '<param name>_<param value>|
                 Dim iCount As Integer = 0
                 For Each keyValPair As DictionaryEntry In parameters
-                    params += Convert.ToString(keyValPair.Key) & "_" & Convert.ToString(keyValPair.Value)
+                    params += WebUtility.UrlEncode(Convert.ToString(keyValPair.Key)) & "_" & WebUtility.UrlEncode(Convert.ToString(keyValPair.Value))
                     iCount += 1
                     If iCount <> parameters.Count Then
                         params += "|"

@@ -90,10 +90,10 @@ Public Module Program
         Return values
     End Function
 
-    ''' <summary>The GL calls post "&amp;paramlist=name_value|name_value".</summary>
+    ''' <summary>The GL calls post "&amp;paramlist=name_value|name_value", form-encoded.</summary>
     Private Function ParseParamList(body As String) As Dictionary(Of String, String)
         Dim values As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        Dim list = body.Replace("&paramlist=", "")
+        Dim list = If(HttpUtility.ParseQueryString(body)("paramlist"), "")
         For Each pair In list.Split("|"c)
             Dim cut = pair.IndexOf("_"c)
             If cut > 0 Then values(pair.Substring(0, cut)) = pair.Substring(cut + 1)

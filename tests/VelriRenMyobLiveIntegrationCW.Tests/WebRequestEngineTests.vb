@@ -78,6 +78,14 @@ Public Class WebRequestEngineTests
     End Sub
 
     <Fact>
+    Public Sub GetCreateBatch_OverGL25_SendsABatchIDHoldingAmpersandPlusAndEqualsAsItIs()
+        Using psa As New PsaStandIn()
+            Dim batch = psa.Engine(apiVersion:="2.5").GetCreateBatch(ThruDate, "Other", "R&D+Ops=1", True, True, True, "").Batch
+            Assert.Equal("R&D+Ops=1", batch.GLExportInfo.GLBatchID)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UpdateBatch_PostsTheDocumentsSoTheyAreNotFetchedAgain()
         Using psa As New PsaStandIn()
             Dim engine = psa.Engine()
