@@ -62,10 +62,9 @@ Public Class Helper
                 Dim editorText As String = CStr(conversionArgs.Value)
                 'Strip out the percentage symbol.
                 editorText = editorText.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, String.Empty)
-                'Treat a lone negative sign as zero.
-                If editorText = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NegativeSign Then editorText = "0"
-                ' Parsing uses the current culture. Text left empty after stripping the symbol
-                ' makes Double.Parse throw.
+                'Treat empty text or a lone negative sign as zero.
+                If editorText = String.Empty OrElse editorText = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NegativeSign Then editorText = "0"
+                ' Parsing uses the current culture.
                 Dim value As Double = Math.Round(Double.Parse(editorText), 4)
                 conversionArgs.Handled = True
                 Return value

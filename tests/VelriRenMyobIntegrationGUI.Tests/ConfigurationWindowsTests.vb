@@ -109,6 +109,12 @@ Public Class ConfigurationWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ThePercentageFilterReadsAClearedFieldAsZero()
+        Dim args As New Infragistics.Win.EditorDataFilterConvertArgs(Infragistics.Win.ConversionDirection.EditorToValue, String.Empty)
+        Assert.Equal(0.0, CDbl(New Helper.PercentageDataFilter().Convert(args)))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(_Folder, True)
