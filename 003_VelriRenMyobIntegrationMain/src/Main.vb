@@ -168,7 +168,7 @@ Public Class Main
             AddHandler Application.ApplicationExit, AddressOf ApplicationClosed
             Application.Run(mainForm)
         Catch ex As Exception
-            Setup.Handle(ex, ApplicationClass.Console, DefaultExceptionFlags.Empty)
+            Setup.Handle(ex, ApplicationClass.WindowsForms, DefaultExceptionFlags.Empty)
         End Try
     End Sub
 

@@ -57,6 +57,35 @@ Public Class ProgramStartTests
         Assert.Equal(order, order.OrderBy(Function(line) text.IndexOf(line)).Where(Function(line) text.Contains(line)))
     End Sub
 
+    <Fact>
+    Public Sub ABrokenMappingFileIsReportedInTheErrorWindowThatWaitsForTheUser()
+        ' A copy of the program (run.sh and its build output) whose MyobMapping.xml is cut short.
+        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(root, "003_VelriRenMyobIntegrationMain"))
+            root = Path.GetDirectoryName(root.TrimEnd("/"c))
+        Loop
+        Dim copy As String = Path.Combine(_Folder, "003")
+        CopyFolder(Path.Combine(root, "003_VelriRenMyobIntegrationMain", "src", "bin", "Debug", "net48"), Path.Combine(copy, "src", "bin", "Debug", "net48"))
+        File.Copy(Path.Combine(root, "003_VelriRenMyobIntegrationMain", "run.sh"), Path.Combine(copy, "run.sh"))
+        File.WriteAllText(Path.Combine(copy, "src", "bin", "Debug", "net48", "MyobMapping.xml"), "<MyobMapping")
+        Dim start As New ProcessStartInfo("sh", Path.Combine(copy, "run.sh")) With {.UseShellExecute = False}
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = _Folder
+        _Program = Process.Start(start)
+
+        Dim log As String = Path.Combine(_Folder, "Cyvorix", "UnhandledExceptions.log")
+        For i = 1 To 600
+            If File.Exists(log) Then
+                Using reader As New StreamReader(New FileStream(log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                    If reader.ReadToEnd().Contains("XmlException") Then Exit For
+                End Using
+            End If
+            Threading.Thread.Sleep(100)
+        Next
+
+        ' The error is reported in the error window, which stays open until the user closes it.
+        Assert.False(_Program.WaitForExit(5000))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If _Program IsNot Nothing AndAlso Not _Program.HasExited Then _Program.Kill()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
