@@ -27,7 +27,7 @@ Public Class MyobEntityCache
         _entityCache1.Add("Job", New MyobEntityCacheHandlerJob())
         _entityCache1.Add("TaxCode", New MyobEntityCacheHandlerTaxCode())
         _entityCache1.Add("Category", New MyobEntityCacheHandlerCategory())
-        _entityCache1.Add("ItemInvoice", New MyobEntityCacheHandlerCategory())
+        _entityCache1.Add("ItemInvoice", New MyobEntityCacheHandlerInvoice())
     End Sub
 
     ''' <summary>

@@ -298,6 +298,19 @@ Public Class MyobEntityCacheHandlerTaxCode
 
 End Class
 
+''' <summary>
+''' Looks up sale invoices by Number. Invoices have no cache entry, so each lookup is one request.
+''' </summary>
+Public Class MyobEntityCacheHandlerInvoice
+    Inherits MyobEntityCacheHandler
+
+    Public Overrides Function GetEntity(Code As String) As BaseEntity
+        Dim service As New Services.Sale.InvoiceService(ConnectionProperties.Configuration, Nothing, ConnectionProperties.OAuthKeyService)
+        Return service.GetRange(ConnectionProperties.CompanyFile, String.Format("$filter=Number eq '{0}'", Code), ConnectionProperties.CompanyFileCredentials).Items.FirstOrDefault
+    End Function
+
+End Class
+
 #Region "Entity Cache Indexes"
 ''' <summary>
 ''' Lazily paged cache of one record type for one index key. Pages are fetched only when a

@@ -117,6 +117,14 @@ Public Class MyobLiveTests
     End Sub
 
     <Fact>
+    Public Sub RepositoryFindsAnInvoiceByItsNumber()
+        Dim repository As MyobNetRepository = OpenRepository()
+
+        Assert.True(repository.ExistInvoice("00000123"))
+        Assert.False(repository.ExistInvoice("00000999"))
+    End Sub
+
+    <Fact>
     Public Sub ExportQueueInsertsInvoiceAndBillAndReportsRefusedRecord()
         Dim repository As MyobNetRepository = OpenRepository()
         Dim queue As New MyobExportQueue()
