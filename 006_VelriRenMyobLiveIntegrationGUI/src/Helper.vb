@@ -44,9 +44,9 @@ Public Class Helper
                 ' Only the current culture's percent symbol is stripped; the rest must parse as a
                 ' Double in that culture.
                 str = str.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, String.Empty)
-                ' A lone negative sign, as typed at the start of a negative entry, counts as zero
-                ' so Double.Parse does not throw.
-                If str = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NegativeSign Then str = "0"
+                ' Empty text, or a lone negative sign as typed at the start of a negative entry,
+                ' counts as zero so Double.Parse does not throw.
+                If str = String.Empty OrElse str = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NegativeSign Then str = "0"
 
                 Dim num As Double = Math.Round(Double.Parse(str), 4)
 

@@ -248,6 +248,12 @@ Public Class LiveGuiTests
     End Sub
 
     <Fact>
+    Public Sub ThePercentageFilterReadsAClearedFieldAsZero()
+        Dim args As New Infragistics.Win.EditorDataFilterConvertArgs(Infragistics.Win.ConversionDirection.OwnerToEditor, String.Empty)
+        Assert.Equal(0.0, CDbl(New VelriRen.MyobLiveIntegration.GUI.Helper.PercentageDataFilter().Convert(args)))
+    End Sub
+
+    <Fact>
     Public Sub PaymentsModuleSearchListsTheCompanyFilesPayments()
         Using form = OpenMainWindow()
             form.cboModule.SelectedIndex = 1
