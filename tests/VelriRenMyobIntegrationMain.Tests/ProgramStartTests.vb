@@ -31,25 +31,12 @@ Public Class ProgramStartTests
             .VelriRenPublicAPIKey = "pubkey123", .VelriRenPrivateAPIKey = "privkey456", .VelriRenAPIVersion = "3.0", .IsLoggingEnabled = True})
         File.Move(Helper.GetConfigurationFileName(), Helper.GetConfigurationFileName("VelriRenMyobIntegrationMain"))
 
-        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(root, "003_VelriRenMyobIntegrationMain"))
-            root = Path.GetDirectoryName(root.TrimEnd("/"c))
-        Loop
+        Dim root As String = RepositoryRoot()
         Dim start As New ProcessStartInfo("sh", Path.Combine(root, "003_VelriRenMyobIntegrationMain", "run.sh")) With {.UseShellExecute = False}
         start.EnvironmentVariables("XDG_CONFIG_HOME") = _Folder
         _Program = Process.Start(start)
 
-        Dim log As String = Path.Combine(_Folder, "Cyvorix", "VelriRenMyobIntegration.log")
-        Dim text As String = String.Empty
-        For i = 1 To 600
-            If File.Exists(log) Then
-                Using reader As New StreamReader(New FileStream(log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                    text = reader.ReadToEnd()
-                End Using
-                If text.Contains("Launching starting form") Then Exit For
-            End If
-            Threading.Thread.Sleep(100)
-        Next
+        Dim text As String = WaitForLog("VelriRenMyobIntegration.log", "Launching starting form")
 
         Assert.False(_Program.HasExited)
         Dim order = {"Splash screen loaded.", "MYOB connection test failed: license is invalid", "Splash screen closed with invalid configuration file.",
@@ -60,10 +47,7 @@ Public Class ProgramStartTests
     <Fact>
     Public Sub ABrokenMappingFileIsReportedInTheErrorWindowThatWaitsForTheUser()
         ' A copy of the program (run.sh and its build output) whose MyobMapping.xml is cut short.
-        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(root, "003_VelriRenMyobIntegrationMain"))
-            root = Path.GetDirectoryName(root.TrimEnd("/"c))
-        Loop
+        Dim root As String = RepositoryRoot()
         Dim copy As String = Path.Combine(_Folder, "003")
         CopyFolder(Path.Combine(root, "003_VelriRenMyobIntegrationMain", "src", "bin", "Debug", "net48"), Path.Combine(copy, "src", "bin", "Debug", "net48"))
         File.Copy(Path.Combine(root, "003_VelriRenMyobIntegrationMain", "run.sh"), Path.Combine(copy, "run.sh"))
@@ -72,19 +56,36 @@ Public Class ProgramStartTests
         start.EnvironmentVariables("XDG_CONFIG_HOME") = _Folder
         _Program = Process.Start(start)
 
-        Dim log As String = Path.Combine(_Folder, "Cyvorix", "UnhandledExceptions.log")
-        For i = 1 To 600
-            If File.Exists(log) Then
-                Using reader As New StreamReader(New FileStream(log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                    If reader.ReadToEnd().Contains("XmlException") Then Exit For
-                End Using
-            End If
-            Threading.Thread.Sleep(100)
-        Next
+        WaitForLog("UnhandledExceptions.log", "XmlException")
 
         ' The error is reported in the error window, which stays open until the user closes it.
         Assert.False(_Program.WaitForExit(5000))
     End Sub
+
+    ''' <summary>The checkout's root folder, found upwards from the test's build output.</summary>
+    Private Shared Function RepositoryRoot() As String
+        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(root, "003_VelriRenMyobIntegrationMain"))
+            root = Path.GetDirectoryName(root.TrimEnd("/"c))
+        Loop
+        Return root
+    End Function
+
+    ''' <summary>Reads the program's log under the test's config folder until it holds the text, for up to a minute.</summary>
+    Private Function WaitForLog(ByVal fileName As String, ByVal expected As String) As String
+        Dim log As String = Path.Combine(_Folder, "Cyvorix", fileName)
+        Dim text As String = String.Empty
+        For i = 1 To 600
+            If File.Exists(log) Then
+                Using reader As New StreamReader(New FileStream(log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                    text = reader.ReadToEnd()
+                End Using
+                If text.Contains(expected) Then Exit For
+            End If
+            Threading.Thread.Sleep(100)
+        Next
+        Return text
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If _Program IsNot Nothing AndAlso Not _Program.HasExited Then _Program.Kill()
